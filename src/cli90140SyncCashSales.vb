@@ -1,0 +1,37 @@
+Imports System
+Imports System.Windows.Forms
+Imports RemObjects.DataAbstract
+Imports RemObjects.DataAbstract.Linq
+Imports RemObjects.SDK
+
+Public Class cli90140SyncCashSales
+    Inherits SmartIMSSQLClientSocket.SmartSyncControlBase
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        ' Stores the name text "CashSales", not the value 1.
+        Me.AcClientSocketSyncID = AcClientSocketSyncIDEnum.CashSales.ToString()
+    End Sub
+
+    Protected Overrides Sub StartProcess()
+
+        Application.DoEvents()
+        Dim SyncCashSales As SyncCashSales
+        SyncCashSales = New SyncCashSales(ProcessIsDownloadAll)
+
+        ' Passed through a local and assigned back, so ProcessLog ends as whatever the call leaves
+        ' there.
+        Dim _ProcessLog As SmartAccErrMsgList = ProcessLog
+
+        SyncCashSales.SynchronizeData(Me.pbarMaster, _ProcessLog)
+
+
+        ProcessLog = _ProcessLog
+
+    End Sub
+
+    Private Sub btnUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpload.Click
+        DoUploadNow()
+    End Sub
+End Class

@@ -1,0 +1,520 @@
+Partial Class sql20040SetupWizard
+    Inherits SmartIMSSQLClientSocket.smartScreenBase
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponentPart4()
+        Dim StyleFormatCondition4 As DevExpress.XtraGrid.StyleFormatCondition = New DevExpress.XtraGrid.StyleFormatCondition()
+        Dim StyleFormatCondition5 As DevExpress.XtraGrid.StyleFormatCondition = New DevExpress.XtraGrid.StyleFormatCondition()
+        '
+        'txtPassword
+        '
+        Me.txtPassword.Properties.AppearanceDisabled.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtPassword.Properties.AppearanceDisabled.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtPassword.Properties.AppearanceDisabled.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtPassword.Properties.AppearanceDisabled.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtPassword.Properties.AppearanceDisabled.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtPassword.Properties.AppearanceFocused.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtPassword.Properties.AppearanceFocused.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtPassword.Properties.AppearanceFocused.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtPassword.Properties.AppearanceFocused.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtPassword.Properties.AppearanceFocused.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtPassword.Properties.AppearanceFocused.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtPassword.Properties.AppearanceReadOnly.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtPassword.Properties.AppearanceReadOnly.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtPassword.Properties.AppearanceReadOnly.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtPassword.Properties.AppearanceReadOnly.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtPassword.Properties.AppearanceReadOnly.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtPassword.Properties.AppearanceReadOnly.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtPassword.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Default
+        Me.txtPassword.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
+        Me.txtPassword.Properties.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
+        Me.txtPassword.Properties.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.Default
+        Me.txtPassword.Properties.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
+        Me.txtPassword.Properties.Mask.AutoComplete = DevExpress.XtraEditors.Mask.AutoCompleteType.Default
+        Me.txtPassword.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.None
+        Me.txtPassword.Properties.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
+        Me.txtPassword.Size = New System.Drawing.Size(188, 20)
+        Me.txtPassword.TabIndex = 3
+        Me.txtPassword.ToolTip = "Password to login the SQL Server engine instance when configured as Mixed Mode."
+        Me.txtPassword.ToolTipIconType = DevExpress.Utils.ToolTipIconType.Hand
+        Me.txtPassword.ToolTipTitle = "Password"
+        '
+        'txtUserName
+        '
+        Me.txtUserName.AllowHtmlTextInToolTip = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.txtUserName.Location = New System.Drawing.Point(263, 120)
+        Me.txtUserName.Name = "txtUserName"
+        Me.txtUserName.Properties.AccessibleRole = System.Windows.Forms.AccessibleRole.Default
+        Me.txtUserName.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.txtUserName.Properties.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtUserName.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtUserName.Properties.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtUserName.Properties.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtUserName.Properties.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtUserName.Properties.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtUserName.Properties.AppearanceDisabled.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtUserName.Properties.AppearanceDisabled.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtUserName.Properties.AppearanceDisabled.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtUserName.Properties.AppearanceDisabled.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtUserName.Properties.AppearanceDisabled.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtUserName.Properties.AppearanceDisabled.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtUserName.Properties.AppearanceFocused.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtUserName.Properties.AppearanceFocused.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtUserName.Properties.AppearanceFocused.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtUserName.Properties.AppearanceFocused.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtUserName.Properties.AppearanceFocused.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtUserName.Properties.AppearanceFocused.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtUserName.Properties.AppearanceReadOnly.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.txtUserName.Properties.AppearanceReadOnly.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.txtUserName.Properties.AppearanceReadOnly.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.txtUserName.Properties.AppearanceReadOnly.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.txtUserName.Properties.AppearanceReadOnly.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.txtUserName.Properties.AppearanceReadOnly.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.txtUserName.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Default
+        Me.txtUserName.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Normal
+        Me.txtUserName.Properties.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
+        Me.txtUserName.Properties.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.Default
+        Me.txtUserName.Properties.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
+        Me.txtUserName.Properties.Mask.AutoComplete = DevExpress.XtraEditors.Mask.AutoCompleteType.Default
+        Me.txtUserName.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.None
+        Me.txtUserName.Size = New System.Drawing.Size(188, 20)
+        Me.txtUserName.TabIndex = 2
+        Me.txtUserName.ToolTip = "Database user name. Eg: sa"
+        Me.txtUserName.ToolTipIconType = DevExpress.Utils.ToolTipIconType.Hand
+        Me.txtUserName.ToolTipTitle = "User Name"
+        '
+        'wzStep03
+        '
+        Me.wzStep03.Controls.Add(Me.btnUpdateLocation)
+        Me.wzStep03.Controls.Add(Me.grdLocation)
+        Me.wzStep03.Controls.Add(Me.LabelControl1)
+        Me.wzStep03.Controls.Add(Me.lblConnectStatus3)
+        Me.wzStep03.Controls.Add(Me.btnRetrieveLocationFromICenter)
+        Me.wzStep03.Controls.Add(Me.btnSaveStep3Setting)
+        Me.wzStep03.Controls.Add(Me.LabelControl22)
+        Me.wzStep03.Controls.Add(Me.LabelControl19)
+        Me.wzStep03.Controls.Add(Me.cboAcLocation)
+        Me.wzStep03.Controls.Add(Me.txtAcClientSocketID)
+        Me.wzStep03.DescriptionText = "You will need to complete Step 1 and 2 then only able to continue with this step."
+        Me.wzStep03.Name = "wzStep03"
+        Me.wzStep03.Size = New System.Drawing.Size(745, 428)
+        Me.wzStep03.Text = "Step 3 of 3: Register Client Socket"
+        '
+        'btnUpdateLocation
+        '
+        Me.btnUpdateLocation.AllowHtmlTextInToolTip = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.btnUpdateLocation.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.btnUpdateLocation.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.btnUpdateLocation.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.btnUpdateLocation.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.btnUpdateLocation.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.btnUpdateLocation.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.btnUpdateLocation.ButtonStyle = DevExpress.XtraEditors.Controls.BorderStyles.Default
+        Me.btnUpdateLocation.DialogResult = System.Windows.Forms.DialogResult.None
+        Me.btnUpdateLocation.Image = Global.SmartIMSSQLClientSocket.My.Resources.Resources.disk_blue_32
+        Me.btnUpdateLocation.ImageLocation = DevExpress.XtraEditors.ImageLocation.Default
+        Me.btnUpdateLocation.Location = New System.Drawing.Point(449, 341)
+        Me.btnUpdateLocation.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
+        Me.btnUpdateLocation.Name = "btnUpdateLocation"
+        Me.btnUpdateLocation.Size = New System.Drawing.Size(247, 46)
+        Me.btnUpdateLocation.TabIndex = 115
+        Me.btnUpdateLocation.Text = "Update Location to i-Center"
+        Me.btnUpdateLocation.ToolTipIconType = DevExpress.Utils.ToolTipIconType.WindLogo
+        '
+        'grdLocation
+        '
+        Me.grdLocation.AllowRestoreSelectionAndFocusedRow = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.grdLocation.EmbeddedNavigator.AllowHtmlTextInToolTip = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.grdLocation.EmbeddedNavigator.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.grdLocation.EmbeddedNavigator.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.grdLocation.EmbeddedNavigator.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.grdLocation.EmbeddedNavigator.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.grdLocation.EmbeddedNavigator.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.grdLocation.EmbeddedNavigator.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.grdLocation.EmbeddedNavigator.ButtonStyle = DevExpress.XtraEditors.Controls.BorderStyles.Default
+        Me.grdLocation.EmbeddedNavigator.TextLocation = DevExpress.XtraEditors.NavigatorButtonsTextLocation.[End]
+        Me.grdLocation.EmbeddedNavigator.ToolTipIconType = DevExpress.Utils.ToolTipIconType.WindLogo
+        Me.grdLocation.Location = New System.Drawing.Point(173, 165)
+        Me.grdLocation.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
+        Me.grdLocation.MainView = Me.gvLocation
+        Me.grdLocation.Name = "grdLocation"
+        Me.grdLocation.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.chkIsSync})
+        Me.grdLocation.Size = New System.Drawing.Size(523, 164)
+        Me.grdLocation.TabIndex = 114
+        Me.grdLocation.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.gvLocation})
+        '
+        'gvLocation
+        '
+        Me.gvLocation.Appearance.ColumnFilterButton.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.ColumnFilterButton.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.ColumnFilterButton.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.ColumnFilterButton.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.ColumnFilterButton.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.ColumnFilterButton.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.ColumnFilterButtonActive.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.CustomizationFormHint.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.CustomizationFormHint.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.CustomizationFormHint.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.CustomizationFormHint.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.CustomizationFormHint.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.CustomizationFormHint.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.DetailTip.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.DetailTip.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.DetailTip.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.DetailTip.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.DetailTip.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.DetailTip.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.Empty.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.Empty.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.Empty.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.Empty.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.Empty.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.Empty.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.EvenRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.EvenRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.EvenRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.EvenRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.EvenRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.EvenRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FilterCloseButton.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FilterCloseButton.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FilterCloseButton.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FilterCloseButton.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FilterCloseButton.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FilterCloseButton.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FilterPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FilterPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FilterPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FilterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FilterPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FilterPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FixedLine.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FixedLine.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FixedLine.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FixedLine.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FixedLine.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FixedLine.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FocusedCell.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.FocusedCell.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FocusedCell.Options.UseBackColor = True
+        Me.gvLocation.Appearance.FocusedCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FocusedCell.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FocusedCell.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FocusedCell.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FocusedCell.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FocusedRow.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.FocusedRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FocusedRow.Options.UseBackColor = True
+        Me.gvLocation.Appearance.FocusedRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FocusedRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FocusedRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FocusedRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FocusedRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.FooterPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.FooterPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.FooterPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.FooterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.FooterPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.FooterPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.GroupButton.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.GroupButton.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.GroupButton.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.GroupButton.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.GroupButton.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.GroupButton.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.GroupFooter.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.GroupFooter.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.GroupFooter.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.GroupFooter.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.GroupFooter.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.GroupFooter.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.GroupPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.GroupPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.GroupPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.GroupPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.GroupPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.GroupPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.GroupRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.GroupRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.GroupRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.GroupRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.GroupRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.GroupRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.HeaderPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.HeaderPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.HeaderPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.HeaderPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.HeaderPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.HeaderPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.HideSelectionRow.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.HideSelectionRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.HideSelectionRow.Options.UseBackColor = True
+        Me.gvLocation.Appearance.HideSelectionRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.HideSelectionRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.HideSelectionRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.HideSelectionRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.HideSelectionRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.HorzLine.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.HorzLine.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.HorzLine.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.HorzLine.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.HorzLine.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.HorzLine.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.OddRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.OddRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.OddRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.OddRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.OddRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.OddRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.Preview.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.Preview.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.Preview.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.Preview.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.Preview.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.Preview.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.Row.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.Row.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.Row.Options.UseBackColor = True
+        Me.gvLocation.Appearance.Row.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.Row.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.Row.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.Row.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.Row.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.RowSeparator.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.RowSeparator.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.RowSeparator.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.RowSeparator.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.RowSeparator.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.RowSeparator.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.SelectedRow.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.SelectedRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.SelectedRow.Options.UseBackColor = True
+        Me.gvLocation.Appearance.SelectedRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.SelectedRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.SelectedRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.SelectedRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.SelectedRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.TopNewRow.BackColor = System.Drawing.Color.Transparent
+        Me.gvLocation.Appearance.TopNewRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.TopNewRow.Options.UseBackColor = True
+        Me.gvLocation.Appearance.TopNewRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.TopNewRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.TopNewRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.TopNewRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.TopNewRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.VertLine.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.VertLine.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.VertLine.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.VertLine.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.VertLine.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.VertLine.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.Appearance.ViewCaption.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.Appearance.ViewCaption.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.Appearance.ViewCaption.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.Appearance.ViewCaption.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.Appearance.ViewCaption.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.Appearance.ViewCaption.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.EvenRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.EvenRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.EvenRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.EvenRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.EvenRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.EvenRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.FilterPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.FilterPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.FilterPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.FilterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.FilterPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.FilterPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.FooterPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.FooterPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.FooterPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.FooterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.FooterPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.FooterPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.GroupFooter.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.GroupFooter.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.GroupFooter.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.GroupFooter.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.GroupFooter.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.GroupFooter.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.GroupRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.GroupRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.GroupRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.GroupRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.GroupRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.GroupRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.HeaderPanel.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.HeaderPanel.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.HeaderPanel.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.HeaderPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.HeaderPanel.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.HeaderPanel.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.Lines.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.Lines.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.Lines.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.Lines.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.Lines.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.Lines.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.OddRow.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.OddRow.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.OddRow.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.OddRow.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.OddRow.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.OddRow.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.Preview.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.Preview.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.Preview.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.Preview.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.Preview.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.Preview.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.AppearancePrint.Row.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.gvLocation.AppearancePrint.Row.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.gvLocation.AppearancePrint.Row.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.gvLocation.AppearancePrint.Row.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.gvLocation.AppearancePrint.Row.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.gvLocation.AppearancePrint.Row.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.gvLocation.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.Default
+        Me.gvLocation.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.colAcLocationID, Me.colIsSync, Me.colIsConfirm})
+        Me.gvLocation.CustomizationFormBounds = New System.Drawing.Rectangle(776, 419, 216, 178)
+        Me.gvLocation.DetailTabHeaderLocation = DevExpress.XtraTab.TabHeaderLocation.Bottom
+        Me.gvLocation.FocusRectStyle = DevExpress.XtraGrid.Views.Grid.DrawFocusRectStyle.RowFocus
+        StyleFormatCondition4.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        StyleFormatCondition4.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        StyleFormatCondition4.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        StyleFormatCondition4.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        StyleFormatCondition4.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        StyleFormatCondition4.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        StyleFormatCondition4.ApplyToRow = True
+        StyleFormatCondition4.Column = Me.colIsConfirm
+        StyleFormatCondition4.Condition = DevExpress.XtraGrid.FormatConditionEnum.Equal
+        StyleFormatCondition4.Value1 = "N"
+        StyleFormatCondition5.Appearance.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        StyleFormatCondition5.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        StyleFormatCondition5.Appearance.Options.UseBackColor = True
+        StyleFormatCondition5.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        StyleFormatCondition5.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        StyleFormatCondition5.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        StyleFormatCondition5.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        StyleFormatCondition5.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        StyleFormatCondition5.ApplyToRow = True
+        StyleFormatCondition5.Column = Me.colIsConfirm
+        StyleFormatCondition5.Condition = DevExpress.XtraGrid.FormatConditionEnum.Equal
+        StyleFormatCondition5.Value1 = "Y"
+        Me.gvLocation.FormatConditions.AddRange(New DevExpress.XtraGrid.StyleFormatCondition() {StyleFormatCondition4, StyleFormatCondition5})
+        Me.gvLocation.GridControl = Me.grdLocation
+        Me.gvLocation.GroupFooterShowMode = DevExpress.XtraGrid.Views.Grid.GroupFooterShowMode.VisibleIfExpanded
+        Me.gvLocation.HorzScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Auto
+        Me.gvLocation.Name = "gvLocation"
+        Me.gvLocation.OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.gvLocation.OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.gvLocation.OptionsBehavior.CacheValuesOnRowUpdating = DevExpress.Data.CacheRowValuesMode.CacheAll
+        Me.gvLocation.OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
+        Me.gvLocation.OptionsCustomization.AllowColumnMoving = False
+        Me.gvLocation.OptionsCustomization.AllowGroup = False
+        Me.gvLocation.OptionsCustomization.AllowQuickHideColumns = False
+        Me.gvLocation.OptionsDetail.SmartDetailExpandButtonMode = DevExpress.XtraGrid.Views.Grid.DetailExpandButtonMode.Default
+        Me.gvLocation.OptionsLayout.Columns.AddNewColumns = False
+        Me.gvLocation.OptionsLayout.Columns.RemoveOldColumns = False
+        Me.gvLocation.OptionsLayout.Columns.StoreLayout = False
+        Me.gvLocation.OptionsMenu.EnableColumnMenu = False
+        Me.gvLocation.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.RowSelect
+        Me.gvLocation.OptionsView.AnimationType = DevExpress.XtraGrid.Views.Base.GridAnimationType.Default
+        Me.gvLocation.OptionsView.GroupDrawMode = DevExpress.XtraGrid.Views.Grid.GroupDrawMode.Default
+        Me.gvLocation.OptionsView.HeaderFilterButtonShowMode = DevExpress.XtraEditors.Controls.FilterButtonShowMode.Default
+        Me.gvLocation.OptionsView.NewItemRowPosition = DevExpress.XtraGrid.Views.Grid.NewItemRowPosition.None
+        Me.gvLocation.OptionsView.ShowFilterPanelMode = DevExpress.XtraGrid.Views.Base.ShowFilterPanelMode.Default
+        Me.gvLocation.OptionsView.ShowGroupPanel = False
+        Me.gvLocation.ShowButtonMode = DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum.ShowForFocusedCell
+        Me.gvLocation.VertScrollVisibility = DevExpress.XtraGrid.Views.Base.ScrollVisibility.Auto
+        '
+        'colAcLocationID
+        '
+        Me.colAcLocationID.AppearanceCell.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.colAcLocationID.AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.colAcLocationID.AppearanceCell.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.colAcLocationID.AppearanceCell.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.colAcLocationID.AppearanceCell.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.colAcLocationID.AppearanceCell.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.colAcLocationID.AppearanceHeader.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.colAcLocationID.AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.colAcLocationID.AppearanceHeader.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.colAcLocationID.AppearanceHeader.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.colAcLocationID.AppearanceHeader.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.colAcLocationID.AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.colAcLocationID.Caption = "Code"
+        Me.colAcLocationID.FieldName = "AcLocationID"
+        Me.colAcLocationID.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.Value
+        Me.colAcLocationID.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.None
+        Me.colAcLocationID.GroupInterval = DevExpress.XtraGrid.ColumnGroupInterval.Default
+        Me.colAcLocationID.ImageAlignment = System.Drawing.StringAlignment.Near
+        Me.colAcLocationID.Name = "colAcLocationID"
+        Me.colAcLocationID.OptionsColumn.AllowEdit = False
+        Me.colAcLocationID.OptionsColumn.AllowGroup = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colAcLocationID.OptionsColumn.AllowMerge = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colAcLocationID.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colAcLocationID.OptionsColumn.ReadOnly = True
+        Me.colAcLocationID.OptionsFilter.AutoFilterCondition = DevExpress.XtraGrid.Columns.AutoFilterCondition.Default
+        Me.colAcLocationID.OptionsFilter.FilterPopupMode = DevExpress.XtraGrid.Columns.FilterPopupMode.Default
+        Me.colAcLocationID.OptionsFilter.ImmediateUpdatePopupDateFilterOnCheck = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colAcLocationID.OptionsFilter.ImmediateUpdatePopupDateFilterOnDateChange = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colAcLocationID.ShowButtonMode = DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum.Default
+        Me.colAcLocationID.SortMode = DevExpress.XtraGrid.ColumnSortMode.Default
+        Me.colAcLocationID.UnboundType = DevExpress.Data.UnboundColumnType.Bound
+        Me.colAcLocationID.Visible = True
+        Me.colAcLocationID.VisibleIndex = 0
+        '
+        'colIsSync
+        '
+        Me.colIsSync.AppearanceCell.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.colIsSync.AppearanceCell.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.colIsSync.AppearanceCell.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.colIsSync.AppearanceCell.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.colIsSync.AppearanceCell.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.colIsSync.AppearanceCell.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.colIsSync.AppearanceHeader.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.colIsSync.AppearanceHeader.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.colIsSync.AppearanceHeader.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.colIsSync.AppearanceHeader.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.colIsSync.AppearanceHeader.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.colIsSync.AppearanceHeader.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.colIsSync.Caption = "Is Sync"
+        Me.colIsSync.ColumnEdit = Me.chkIsSync
+        Me.colIsSync.FieldName = "IsSync"
+        Me.colIsSync.FilterMode = DevExpress.XtraGrid.ColumnFilterMode.Value
+        Me.colIsSync.Fixed = DevExpress.XtraGrid.Columns.FixedStyle.None
+        Me.colIsSync.GroupInterval = DevExpress.XtraGrid.ColumnGroupInterval.Default
+        Me.colIsSync.ImageAlignment = System.Drawing.StringAlignment.Near
+        Me.colIsSync.Name = "colIsSync"
+        Me.colIsSync.OptionsColumn.AllowGroup = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colIsSync.OptionsColumn.AllowMerge = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colIsSync.OptionsColumn.AllowSort = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colIsSync.OptionsFilter.AutoFilterCondition = DevExpress.XtraGrid.Columns.AutoFilterCondition.Default
+        Me.colIsSync.OptionsFilter.FilterPopupMode = DevExpress.XtraGrid.Columns.FilterPopupMode.Default
+        Me.colIsSync.OptionsFilter.ImmediateUpdatePopupDateFilterOnCheck = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colIsSync.OptionsFilter.ImmediateUpdatePopupDateFilterOnDateChange = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.colIsSync.ShowButtonMode = DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum.Default
+        Me.colIsSync.SortMode = DevExpress.XtraGrid.ColumnSortMode.Default
+        Me.colIsSync.UnboundType = DevExpress.Data.UnboundColumnType.Bound
+        Me.colIsSync.Visible = True
+        Me.colIsSync.VisibleIndex = 1
+        '
+        'chkIsSync
+        '
+        Me.chkIsSync.AccessibleRole = System.Windows.Forms.AccessibleRole.Default
+        Me.chkIsSync.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.chkIsSync.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.chkIsSync.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.chkIsSync.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.chkIsSync.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.chkIsSync.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+    End Sub
+End Class
