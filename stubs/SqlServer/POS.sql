@@ -1,0 +1,16 @@
+-- Stands in for Microsoft SQL Server: the local POS database, created from this file the first time it is opened.
+-- Chunks end at a line holding only GO. Tables (CREATE TABLE with T-SQL types) and starting rows (INSERT) run only
+-- when the database file is new; procedures are read each time the stand-in starts, defined as:
+--   CREATE PROCEDURE name @A nvarchar(50), @B int AS
+--   Select Code From AcStkCt Where Code = @A
+--   GO
+-- Arguments bind by position or by name (missing ones are NULL); every SELECT of the body returns its rows.
+-- A procedure that no schema defines is recorded as a row in a table named after it. Details: Database.vb.
+
+-- SmartSQLClient.GetSmartSQLSysParam: the POS database version and the oldest client socket version it accepts.
+CREATE TABLE SmartSQLSysParam (SmartSQLVersion nvarchar(50), SmartSQLSocketCompatibleVersion nvarchar(50))
+INSERT INTO SmartSQLSysParam (SmartSQLVersion, SmartSQLSocketCompatibleVersion) VALUES ('2013.2 Build 0004', '2013.2 Build 0004')
+GO
+-- The POS counters (sql00000.CheckSQLCounter: Select Code From AcStkCt).
+CREATE TABLE AcStkCt (Code nvarchar(20) NOT NULL PRIMARY KEY)
+GO
