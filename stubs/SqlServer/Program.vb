@@ -157,7 +157,7 @@ Class Session
             If rs IsNot Nothing Then
                 w.Result(rs) : w.Done(tok, &H11, rs.Rows.Count)
             Else
-                w.Done(tok, If(C.NoCount, 1, &H11), CLng(o))
+                w.Done(tok, If(C.NoCount OrElse CLng(o) < 0, 1, &H11), Math.Max(0L, CLng(o)))
             End If
         Next
         If failed IsNot Nothing Then w.ErrorTok(50000, 16, Database.Message(failed))

@@ -42,7 +42,9 @@ Public Class ColType
         End Select
     End Function
 
-    ''' <summary>The type of an expression column, from the values it holds.</summary>
+    Shared ReadOnly StoredDate As New Text.RegularExpressions.Regex("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d\.\d{3}$")
+
+    ''' <summary>The type of an expression column, from the values it holds (text in the stored date form is a date).</summary>
     Public Shared Function FromValues(vals As IEnumerable(Of Object)) As ColType
         Dim v = vals.Where(Function(x) Not TypeOf x Is DBNull).ToList()
         If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Long) Then
@@ -50,6 +52,7 @@ Public Class ColType
         End If
         If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Long OrElse TypeOf x Is Double) Then Return New ColType(FLTN, 8)
         If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Byte()) Then Return New ColType(VARBIN, -1)
+        If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is String AndAlso StoredDate.IsMatch(x)) Then Return New ColType(DATETIMN, 8)
         Return New ColType(NVARCHAR, -1)
     End Function
 
