@@ -1,6 +1,6 @@
 ' Stands in for Microsoft SQL Server: one database (the login's Initial Catalog) is one SQLite file, DATA/<NAME>.db.
 '
-' Schema files: <NAME>.sql beside SqlServer.exe (POS.sql, ICENTER.sql), read each time the stand-in opens the database.
+' Schema files: <NAME>.sql beside SqlServer.exe (POS.sql, ICENTER.sql), read when the running stand-in first opens the database.
 ' The text is split into chunks at lines that hold only GO.
 '  * A chunk starting with CREATE PROCEDURE (or CREATE PROC) defines a procedure, kept in memory:
 '        CREATE PROCEDURE name @A nvarchar(50), @B int, @C datetime AS
@@ -11,7 +11,8 @@
 '    as a batch, with the same rewrites; every SELECT in it returns its rows.
 '  * Every other chunk (CREATE TABLE, INSERT of starting rows) runs as a batch, only when the database file is new.
 '    Column types are T-SQL types (nvarchar(n), int, bigint, bit, float, decimal(p,s), money, datetime, uniqueidentifier,
-'    varbinary(max), image, ...); the client gets them back as the matching TDS types.
+'    varbinary(max), image, ...); the client gets them back as the matching TDS types. decimal alone is decimal(18,4).
+'    Text compares case-insensitively; dates are stored as 'yyyy-MM-dd HH:mm:ss.fff' text.
 ' A call to a procedure that no schema defines is recorded: a row in a table named after the procedure, one column per
 ' argument, named after the parameter when the call names it and p1, p2, ... when it does not (CallTime when there
 ' are no arguments). The call returns no rows.
