@@ -34,6 +34,7 @@ Public Class SmartSyncControl
         POSUser = 23
         DepositSales = 24
         StockImage = 25
+        ReSyncMemberPoint = 26
     End Enum
     ''' <summary>
     ''' Success is 0, so a new panel reads as Success before any run.

@@ -26,6 +26,7 @@ Partial Public Class sql00000
         DevExpress.UserSkins.OfficeSkins.Register()
         DevExpress.Skins.SkinManager.EnableFormSkins()
         DevExpress.LookAndFeel.LookAndFeelHelper.ForceDefaultLookAndFeelChanged()
+        Application.Run(My.Forms.sql00000)
     End Sub
 
     Private Sub sql00000_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -85,10 +86,11 @@ Partial Public Class sql00000
     ''' The text boxes only show values already loaded into the embedded DB instance. Call
     ''' RefreshProperty first so they are current.
     ''' </summary>
-    Private Sub RefreshConnectionDashBoard()
+    Friend Sub RefreshConnectionDashBoard()
         txtICenterDatabase.Text = SmartClientEmbeddedDB.Instance().LastDatabaseName
         txtAcClientSocketID.Text = SmartClientEmbeddedDB.Instance().AcClientSocketID
         txtPOSDatabaseName.Text = SmartClientEmbeddedDB.Instance().POSDatabaseName
+        txtAcCompanyID.Text = SmartClientEmbeddedDB.Instance().AcCompanyID
     End Sub
 
     Private Function IsInformationRegistered() As Boolean

@@ -44,6 +44,8 @@ Partial Class sql00000
         Me.LabelControl5 = New DevExpress.XtraEditors.LabelControl
         Me.LabelControl4 = New DevExpress.XtraEditors.LabelControl
         Me.txtAcClientSocketID = New DevExpress.XtraEditors.TextEdit
+        Me.lblAcCompanyID = New DevExpress.XtraEditors.LabelControl
+        Me.txtAcCompanyID = New DevExpress.XtraEditors.TextEdit
         Me.pnlConnectionAction = New DevExpress.XtraEditors.PanelControl
         Me.lblConnectStatus = New DevExpress.XtraEditors.LabelControl
         Me.mdiManager = New DevExpress.XtraTabbedMdi.XtraTabbedMdiManager(Me.components)
@@ -385,6 +387,8 @@ Partial Class sql00000
         Me.gcConnectionDashBoard.Controls.Add(Me.LabelControl5)
         Me.gcConnectionDashBoard.Controls.Add(Me.LabelControl4)
         Me.gcConnectionDashBoard.Controls.Add(Me.txtAcClientSocketID)
+        Me.gcConnectionDashBoard.Controls.Add(Me.lblAcCompanyID)
+        Me.gcConnectionDashBoard.Controls.Add(Me.txtAcCompanyID)
         Me.gcConnectionDashBoard.Controls.Add(Me.pnlConnectionAction)
         Me.gcConnectionDashBoard.Dock = System.Windows.Forms.DockStyle.Left
         Me.gcConnectionDashBoard.Location = New System.Drawing.Point(0, 143)
@@ -847,6 +851,20 @@ Partial Class sql00000
         Me.txtAcClientSocketID.Size = New System.Drawing.Size(250, 20)
         Me.txtAcClientSocketID.TabIndex = 66
         Me.txtAcClientSocketID.ToolTipIconType = DevExpress.Utils.ToolTipIconType.WindLogo
+        '
+        'lblAcCompanyID
+        '
+        Me.lblAcCompanyID.Location = New System.Drawing.Point(21, 240)
+        Me.lblAcCompanyID.Name = "lblAcCompanyID"
+        Me.lblAcCompanyID.Size = New System.Drawing.Size(60, 13)
+        Me.lblAcCompanyID.Text = "Company ID"
+        '
+        'txtAcCompanyID
+        '
+        Me.txtAcCompanyID.Location = New System.Drawing.Point(21, 259)
+        Me.txtAcCompanyID.Name = "txtAcCompanyID"
+        Me.txtAcCompanyID.Properties.ReadOnly = True
+        Me.txtAcCompanyID.Size = New System.Drawing.Size(250, 20)
         '
         'pnlConnectionAction
         '

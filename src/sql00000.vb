@@ -55,6 +55,8 @@ Partial Class sql00000
     Friend WithEvents chkMinimize As DevExpress.XtraBars.BarEditItem
     Friend WithEvents RepositoryItemCheckEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
     Friend WithEvents lblCheckSQLCounter As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblAcCompanyID As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAcCompanyID As DevExpress.XtraEditors.TextEdit
 
 #Region "Connection"
     Private Const STR_SmartIMSService As String = "SmartIMSService"

@@ -515,7 +515,7 @@ Public Class SmartIMSService_Proxy
 
         Return __Result
     End Function
-    Public Overridable Function CheckEldeNixWebSite() As String Implements ISmartIMSService.CheckEldeNixWebSite
+    Public Overridable Function CheckEldeNixWebSite() As String Implements ISmartIMSService.CheckSmartAccWebSite
         Dim lReqMsg As IMessage = Me.__GetMessage()
         lReqMsg.InitializeRequestMessage(Me.__ClientChannel, "SmartIMSLibrary", Me.__GetActiveInterfaceName, "CheckEldeNixWebSite")
         lReqMsg.FinalizeMessage()

@@ -7,8 +7,9 @@
 -- Arguments bind by position or by name (missing ones are NULL); every SELECT of the body returns its rows.
 -- A procedure that no schema defines is recorded as a row in a table named after it. Details: Database.vb.
 
--- SmartSQLClient.GetSmartSQLSysParam: the POS database version and the oldest client socket version it accepts.
-CREATE TABLE SmartSQLSysParam (SmartSQLVersion nvarchar(50), SmartSQLSocketCompatibleVersion nvarchar(50))
+-- SmartSQLClient.GetSmartSQLSysParam: the POS database version and the oldest client socket version it accepts;
+-- SmartUpdaterInfo.UpdateSmartSQLIntegration records the client socket version that integrates it.
+CREATE TABLE SmartSQLSysParam (SmartSQLVersion nvarchar(50), SmartSQLSocketCompatibleVersion nvarchar(50), ClientSocketVersion nvarchar(50))
 INSERT INTO SmartSQLSysParam (SmartSQLVersion, SmartSQLSocketCompatibleVersion) VALUES ('2013.2 Build 0004', '2013.2 Build 0004')
 GO
 -- The POS counters (sql00000.CheckSQLCounter: Select Code From AcStkCt).

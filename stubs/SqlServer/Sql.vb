@@ -10,6 +10,7 @@
 '   DateAdd(yyyy, n, x)        -> strftime(..., x, (n)||' years')
 '   NEWID()                    -> a random uppercase GUID text
 '   DELETE T WHERE             -> DELETE FROM T WHERE
+'   INFORMATION_SCHEMA.TABLES  -> the tables of sqlite_master as TABLE_NAME (SmartUpdaterInfo's table check)
 ' Statements are split by keyword at paren depth 0 (they arrive joined by CRLF, ';', a space or nothing);
 ' IF/ELSE, SET, BEGIN TRAN/COMMIT/ROLLBACK and Exec are run by Database itself.
 Imports System.Globalization
@@ -85,6 +86,8 @@ Public Module Sql
                 Dim r As New List(Of String) From {"strftime", "(", "'%Y-%m-%d %H:%M:%f'", ","}
                 r.AddRange(a(2)) : r.AddRange({",", "("}) : r.AddRange(a(1)) : r.AddRange({")", "||", "' years'", ")"})
                 t.RemoveRange(i, e - i) : t.InsertRange(i, r)
+            ElseIf u = "INFORMATION_SCHEMA" AndAlso nx = "." AndAlso i + 2 < t.Count AndAlso t(i + 2).ToUpperInvariant() = "TABLES" Then
+                t.RemoveRange(i, 3) : t.Insert(i, "(SELECT name AS TABLE_NAME FROM sqlite_master WHERE type='table')")
             ElseIf u = "DELETE" AndAlso nx <> "FROM" Then
                 t.Insert(i + 1, "FROM")
             End If
