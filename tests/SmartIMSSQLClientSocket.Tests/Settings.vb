@@ -1,5 +1,3 @@
-Imports SmartIMSSQLClientSocket
-
 ''' <summary>Writes the program's settings file (SmartClientEmbeddedDB.xml) as the setup wizard would, and reloads it.</summary>
 Public Module Settings
 

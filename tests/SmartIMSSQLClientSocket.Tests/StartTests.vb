@@ -1,6 +1,3 @@
-Imports SmartIMSSQLClientSocket
-Imports Xunit
-
 Public Class StartTests
 
     <Fact>

@@ -1,0 +1,42 @@
+Imports System.IO
+
+''' <summary>
+''' Starts the SQL Server stand-in once for the tests that need it, with a fresh data folder, and points the
+''' program's settings at it. The processes end with the test run.
+''' </summary>
+Public Class StandIns
+    Implements IDisposable
+
+    Public Const SqlPort As Integer = 24331
+    Public Shared ReadOnly PosConnectionString As String = String.Format("Data Source=127.0.0.1,{0};Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=5", SqlPort)
+
+    Private ReadOnly FProcesses As New List(Of Process)
+    Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "smartims-tests-" & Guid.NewGuid.ToString("N"))
+
+    Public Sub New()
+        Start("SqlServer.exe", SqlPort & " """ & DataFolder & """", "listening")
+        Settings.Save(New Dictionary(Of String, String) From {{"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
+        SmartIMSSQLClientSocket.SmartSQLClient.ReInitInstance()
+    End Sub
+
+    ''' <summary>Runs a stand-in beside the tests under mono and waits for the line that says it is ready.</summary>
+    Private Sub Start(ByVal exe As String, ByVal arguments As String, ByVal readyText As String)
+        Dim info As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe) & """ " & arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+        Dim p As Process = Process.Start(info)
+        FProcesses.Add(p)
+        Dim line As String = p.StandardOutput.ReadLine()
+        If line Is Nothing OrElse Not line.Contains(readyText) Then Throw New InvalidOperationException(exe & " did not start: " & line)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each p As Process In FProcesses
+            If Not p.HasExited Then p.Kill()
+        Next
+    End Sub
+
+End Class
+
+<CollectionDefinition("stand-ins")>
+Public Class StandInsCollection
+    Implements ICollectionFixture(Of StandIns)
+End Class
