@@ -41,4 +41,19 @@ Public Class SmartClientEmbeddedDB
         End Using
     End Sub
 
+    ''' <summary>Writes the given settings into DatasetFile, keeping the others, then reads them all again.</summary>
+    Public Sub SaveProperty(ByVal values As IDictionary(Of String, String))
+        Using ds As New DataSet
+            If File.Exists(DatasetFile) Then ds.ReadXml(DatasetFile)
+            Dim table As DataTable = If(ds.Tables("AcApplication"), ds.Tables.Add("AcApplication"))
+            If table.Rows.Count = 0 Then table.Rows.Add(table.NewRow)
+            For Each setting As KeyValuePair(Of String, String) In values
+                If Not table.Columns.Contains(setting.Key) Then table.Columns.Add(setting.Key)
+                table.Rows(0)(setting.Key) = setting.Value
+            Next
+            ds.WriteXml(DatasetFile)
+        End Using
+        RefreshProperty()
+    End Sub
+
 End Class

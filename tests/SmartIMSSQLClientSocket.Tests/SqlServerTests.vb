@@ -4,12 +4,12 @@ Public Class SqlServerTests
     <Fact>
     Public Sub CheckConnectionIsOpenTellsARunningServerFromAClosedPort()
         Assert.True(SmartSQLClient.Instance.CheckConnectionIsOpen())
-        Settings.Save(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", "Data Source=127.0.0.1,24399;Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=1"}})
+        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", "Data Source=127.0.0.1,24399;Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=1"}})
         SmartSQLClient.ReInitInstance()
         Try
             Assert.False(SmartSQLClient.Instance.CheckConnectionIsOpen())
         Finally
-            Settings.Save(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", StandIns.PosConnectionString}})
+            SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", StandIns.PosConnectionString}})
             SmartSQLClient.ReInitInstance()
         End Try
     End Sub

@@ -15,7 +15,7 @@ Public Class StandIns
 
     Public Sub New()
         Start("SqlServer.exe", SqlPort & " """ & DataFolder & """", "listening")
-        Settings.Save(New Dictionary(Of String, String) From {{"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
+        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
         SmartIMSSQLClientSocket.SmartSQLClient.ReInitInstance()
     End Sub
 

@@ -2,7 +2,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainFormLoadShowsTheSavedConnectionOnItsDashboard()
-        Settings.Save(New Dictionary(Of String, String) From {{"LastDatabaseName", "ICENTER"}, {"AcClientSocketID", "SOCKET01"}, {"POSDatabaseName", "POS"}, {"AcCompanyID", "COMP01"}})
+        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"LastDatabaseName", "ICENTER"}, {"AcClientSocketID", "SOCKET01"}, {"POSDatabaseName", "POS"}, {"AcCompanyID", "COMP01"}})
         Dim form As sql00000 = SmartIMSSQLClientSocket.My.MyProject.Forms.sql00000
         Try
             form.Show()
