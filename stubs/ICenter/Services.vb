@@ -40,7 +40,7 @@ Module Services
                 If db Is Nothing Then Throw New ArgumentException("Unknown connection name.")
                 m.InitializeResponseMessage()
                 m.WriteAnsiString("Result", String.Format("MSSQL.NET?Server={0};Database={1};UserID={2};Password={3};", SqlServer, db, SqlUser, SqlPassword))
-            Case "SmartIMSService.CustomSQLGetData"
+            Case "SmartIMSService.CustomSQLGetData" ' first result set; the format always carries the schema (aIncludeSchema)
                 Dim table As New DataTable()
                 Using cmd = Command(m), cn = cmd.Connection
                     Dim max = m.ReadInt32("aMaxRecords")
