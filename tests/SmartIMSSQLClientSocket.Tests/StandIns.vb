@@ -1,13 +1,14 @@
 Imports System.IO
 
 ''' <summary>
-''' Starts the SQL Server stand-in once for the tests that need it, with a fresh data folder, and points the
-''' program's settings at it. The processes end with the test run.
+''' Starts the SQL Server and i-Center stand-ins once for the tests that need them, with a fresh data folder, and
+''' points the program's settings at them. The processes end with the test run.
 ''' </summary>
 Public Class StandIns
     Implements IDisposable
 
     Public Const SqlPort As Integer = 24331
+    Public Const ICenterPort As Integer = 28001
     Public Shared ReadOnly PosConnectionString As String = String.Format("Data Source=127.0.0.1,{0};Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=5", SqlPort)
 
     Private ReadOnly FProcesses As New List(Of Process)
@@ -15,9 +16,27 @@ Public Class StandIns
 
     Public Sub New()
         Start("SqlServer.exe", SqlPort & " """ & DataFolder & """", "listening")
-        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
-        SmartIMSSQLClientSocket.SmartSQLClient.ReInitInstance()
+        Start("ICenter.exe", ICenterPort & " 127.0.0.1," & SqlPort & " ADMIN ICENTER", "listening")
+        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {
+            {"AcServerIPHost", "127.0.0.1"}, {"AcServerPort", ICenterPort.ToString}, {"AcServerProtocol", "http"},
+            {"LastDatabaseName", "ICENTER"}, {"LastUserName", "ADMIN"}, {"LastPassword", "secret"},
+            {"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
+        SmartSQLClient.ReInitInstance()
+        ResetConnection()
     End Sub
+
+    ''' <summary>A new i-Center session from the settings, as the main form makes it.</summary>
+    Public Shared Sub ResetConnection()
+        SmartConnectionLib.ResetInstance(String.Format("http://127.0.0.1:{0}/bin", ICenterPort), "SmartIMSService")
+    End Sub
+
+    ''' <summary>Logs in with the saved settings, as PerformLogin does.</summary>
+    Public Shared Function Login() As Boolean
+        Dim security As New SmartAccLibrary.Security.SmartAccSecurity(SmartAccSecureKey.SmartTripleDesKey(), SmartAccSecureKey.SmartTripleDesIV())
+        With SmartClientEmbeddedDB.Instance
+            Return SmartConnectionLib.Instance.SmartLoginService.Login(.LastUserName, security.Encrypt(.LastPassword.ToLower()), .LastDatabaseName, SmartConnectionLib.Instance.SmartUserInfo)
+        End With
+    End Function
 
     ''' <summary>Runs a stand-in beside the tests under mono and waits for the line that says it is ready.</summary>
     Private Sub Start(ByVal exe As String, ByVal arguments As String, ByVal readyText As String)
