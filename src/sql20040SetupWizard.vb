@@ -191,15 +191,16 @@ Partial Public Class sql20040SetupWizard
     End Sub
 
     ''' <summary>Writes this socket's counters to i-Center: one AcClientSocketSQLCounter row for each counter to sync.</summary>
-    Private Sub WriteCounters(ByVal errs As SmartAccErrMsgList)
+    Private Sub WriteCounters(ByVal companyID As String, ByVal errs As SmartAccErrMsgList)
         Dim cmd As New SmartCommand("Delete From AcClientSocketSQLCounter Where AcClientSocketSQLID=@AcClientSocketSQLID#s")
         cmd.SetParameter("AcClientSocketSQLID", txtAcClientSocketID.Text)
         cmd.ExecuteNonQueryCommand(errs)
         If dtCounter Is Nothing Then Exit Sub
         For Each row As DataRow In dtCounter.Rows
             If row.RowState <> DataRowState.Deleted AndAlso row("IsSync").ToString = "Y" Then
-                cmd = New SmartCommand("Insert Into AcClientSocketSQLCounter (AcClientSocketSQLID, AcLocationID, IsSync, IsConfirm) Values (@AcClientSocketSQLID#s, @AcLocationID#s, @IsSync#s, @IsConfirm#s)")
+                cmd = New SmartCommand("Insert Into AcClientSocketSQLCounter (AcClientSocketSQLID, AcCompanyID, AcLocationID, IsSync, IsConfirm) Values (@AcClientSocketSQLID#s, @AcCompanyID#s, @AcLocationID#s, @IsSync#s, @IsConfirm#s)")
                 cmd.SetParameter("AcClientSocketSQLID", txtAcClientSocketID.Text)
+                cmd.SetParameter("AcCompanyID", companyID)
                 cmd.SetParameter("AcLocationID", row("AcLocationID").ToString)
                 cmd.SetParameter("IsSync", "Y")
                 cmd.SetParameter("IsConfirm", If(row("IsConfirm").ToString = "Y", "Y", "N"))
@@ -222,7 +223,7 @@ Partial Public Class sql20040SetupWizard
         cmd.SetParameter("LocalDatabaseName", SmartClientEmbeddedDB.Instance.POSDatabaseName)
         cmd.SetParameter("LocalConnectionString", SmartClientEmbeddedDB.Instance.POSDatabaseConnectionString)
         cmd.ExecuteNonQueryCommand(errs)
-        If errs.Count = 0 Then WriteCounters(errs)
+        If errs.Count = 0 Then WriteCounters(cboAcLocation.EditValue.ToString, errs)
         Logout()
         If errs.Count > 0 Then
             lblConnectStatus3.Text = "Message: " & errs.Text
@@ -236,7 +237,7 @@ Partial Public Class sql20040SetupWizard
     Private Sub btnUpdateLocation_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnUpdateLocation.Click
         If Not Login(lblConnectStatus3) Then Exit Sub
         Dim errs As New SmartAccErrMsgList
-        WriteCounters(errs)
+        WriteCounters(SmartClientEmbeddedDB.Instance.AcCompanyID, errs)
         Logout()
         lblConnectStatus3.Text = If(errs.Count > 0, "Message: " & errs.Text, "Message: Location updated.")
     End Sub

@@ -9,6 +9,7 @@
 '    Arguments bind by position or by name (Exec name 'x', 1 / Exec name @B=1 / an RPC with SqlParameters); a missing
 '    argument is NULL, and each is turned to its declared type (dates to 'yyyy-MM-dd HH:mm:ss.fff' text). The body runs
 '    as a batch, with the same rewrites; every SELECT in it returns its rows.
+'  * A chunk starting with CREATE TRIGGER is SQLite's own trigger syntax, run as it is when the database file is new.
 '  * Every other chunk (CREATE TABLE, INSERT of starting rows) runs as a batch, only when the database file is new.
 '    Column types are T-SQL types (nvarchar(n), int, bigint, bit, float, decimal(p,s), money, datetime, uniqueidentifier,
 '    varbinary(max), image, ...); the client gets them back as the matching TDS types. decimal alone is decimal(18,4).
@@ -64,6 +65,10 @@ Public Class Database
                 Dim t = Sql.Tokens(chunk)
                 If t.Count > 2 AndAlso t(0).ToUpperInvariant() = "CREATE" AndAlso t(1).ToUpperInvariant().StartsWith("PROC") Then
                     AddProc(Sql.Rewrite(t))
+                ElseIf isNew AndAlso t.Count > 1 AndAlso t(0).ToUpperInvariant() = "CREATE" AndAlso t(1).ToUpperInvariant() = "TRIGGER" Then
+                    Using cmd As New SqliteCommand(chunk, Conn)
+                        cmd.ExecuteNonQuery()
+                    End Using
                 ElseIf isNew Then
                     Run(chunk, NewVars(), New Ctx())
                 End If

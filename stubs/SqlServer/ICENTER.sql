@@ -55,3 +55,40 @@ CREATE TABLE AcClientSocketSQLSyncAs (
     SyncLog nvarchar(max),
     PRIMARY KEY (AcClientSocketSQLID, AcClientSocketSQLSyncID))
 GO
+
+-- The companies that a client socket can be registered to (the setup wizard's company list), and their settings.
+CREATE TABLE AcCompany (AcCompanyID nvarchar(50) NOT NULL PRIMARY KEY, AcCompanyName nvarchar(100))
+INSERT INTO AcCompany (AcCompanyID, AcCompanyName) VALUES ('HQ', 'Head Office')
+INSERT INTO AcCompanySystemSetting (AcCompanyID, SmartSQLPostingAction, SmartSQLPostingMethod) VALUES ('HQ', 'MANUAL', 'SUMMARY')
+GO
+
+-- The sync jobs (SmartSyncControl.AcClientSocketSyncIDEnum). When a client socket is registered, the database
+-- itself gives it one AcClientSocketSQLSyncAs row per job, not synced yet and not run automatically.
+CREATE TABLE AcClientSocketSQLSync (AcClientSocketSQLSyncID nvarchar(50) NOT NULL PRIMARY KEY)
+INSERT INTO AcClientSocketSQLSync (AcClientSocketSQLSyncID) VALUES ('CashSales'), ('Stock'), ('StockBrand'), ('StockGroup'),
+    ('StockCategory'), ('StockColor'), ('StockSize'), ('StockUom'), ('Location'), ('StockLocation'), ('Member'), ('MemberEthnic'),
+    ('CusGroup'), ('Salesman'), ('MemberIncome'), ('MemberInterest'), ('MemberOccupation'), ('Area'), ('Term'), ('MemberSetting'),
+    ('ConfirmSales'), ('MemberPoint'), ('POSUser'), ('DepositSales'), ('StockImage'), ('ReSyncMemberPoint')
+GO
+-- A trigger chunk is SQLite's own trigger syntax, run as it is.
+CREATE TRIGGER AcClientSocketSQLSyncAsOfNewSocket AFTER INSERT ON AcClientSocketSQL
+BEGIN
+    INSERT INTO AcClientSocketSQLSyncAs (AcClientSocketSQLID, AcClientSocketSQLSyncID, SyncAutoRunEnabled, SyncAutoRunInMinute, SyncIsUseFixedTime)
+    SELECT NEW.AcClientSocketSQLID, s.AcClientSocketSQLSyncID, 'N', 60, 'N' FROM AcClientSocketSQLSync s
+    WHERE NOT EXISTS (SELECT 1 FROM AcClientSocketSQLSyncAs a WHERE a.AcClientSocketSQLID = NEW.AcClientSocketSQLID AND a.AcClientSocketSQLSyncID = s.AcClientSocketSQLSyncID);
+END
+GO
+
+-- A panel's auto-run setting (SmartSyncControlBase.LoadSetting and the setting's two editors).
+CREATE PROCEDURE pfGetAcClientSocketSQLSyncAsSetting @AcClientSocketID nvarchar(50), @AcClientSocketSyncID nvarchar(50) AS
+Select SyncAutoRunEnabled, SyncAutoRunInMinute From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = @AcClientSocketID And AcClientSocketSQLSyncID = @AcClientSocketSyncID
+GO
+CREATE PROCEDURE pfSetAcClientSocketSQLSyncAsSetting @AcClientSocketID nvarchar(50), @AcClientSocketSyncID nvarchar(50), @SyncAutoRunInMinute int, @SyncAutoRunEnabled nvarchar(1) AS
+Update AcClientSocketSQLSyncAs Set SyncAutoRunInMinute = @SyncAutoRunInMinute, SyncAutoRunEnabled = @SyncAutoRunEnabled Where AcClientSocketSQLID = @AcClientSocketID And AcClientSocketSQLSyncID = @AcClientSocketSyncID
+GO
+-- The log of a run; a successful run also records its sync date, from which the next update reads.
+CREATE PROCEDURE pfSetAcClientSocketSQLSyncAsProcessLog @AcClientSocketID nvarchar(50), @AcClientSocketSyncID nvarchar(50), @SyncDate datetime, @SyncStartTime datetime, @SyncEndTime datetime, @SyncStatus nvarchar(20), @SyncTriggerMethod nvarchar(20), @SyncLog nvarchar(max) AS
+Update AcClientSocketSQLSyncAs Set SyncStartTime = @SyncStartTime, SyncEndTime = @SyncEndTime, SyncStatus = @SyncStatus, SyncTriggerMethod = @SyncTriggerMethod, SyncLog = @SyncLog,
+    SyncDate = Case When @SyncStatus = 'Success' Then @SyncDate Else SyncDate End
+Where AcClientSocketSQLID = @AcClientSocketID And AcClientSocketSQLSyncID = @AcClientSocketSyncID
+GO

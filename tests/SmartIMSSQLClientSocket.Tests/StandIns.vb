@@ -20,9 +20,23 @@ Public Class StandIns
         SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {
             {"AcServerIPHost", "127.0.0.1"}, {"AcServerPort", ICenterPort.ToString}, {"AcServerProtocol", "http"},
             {"LastDatabaseName", "ICENTER"}, {"LastUserName", "ADMIN"}, {"LastPassword", "secret"},
-            {"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}})
+            {"POSDatabaseName", "POS"}, {"POSDatabaseConnectionString", PosConnectionString}, {"AcClientSocketID", "SOCKET01"}, {"AcCompanyID", "HQ"}})
         SmartSQLClient.ReInitInstance()
         ResetConnection()
+        Login()
+        Run(New SmartCommand("Insert Into AcClientSocketSQL (AcClientSocketSQLID, AcCompanyID) Values ('SOCKET01', 'HQ')"))
+    End Sub
+
+    ''' <summary>Runs cmd and fails the test on an error.</summary>
+    Public Shared Sub Run(ByVal cmd As SmartCommand)
+        Dim errs As New SmartAccErrMsgList
+        cmd.ExecuteNonQueryCommand(errs)
+        If errs.Count > 0 Then Throw New InvalidOperationException(errs.Text)
+    End Sub
+
+    ''' <summary>Raises a button's Click, as a click on it does.</summary>
+    Public Shared Sub Click(ByVal button As Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(button, {EventArgs.Empty})
     End Sub
 
     ''' <summary>A new i-Center session from the settings, as the main form makes it.</summary>
