@@ -92,3 +92,27 @@ Update AcClientSocketSQLSyncAs Set SyncStartTime = @SyncStartTime, SyncEndTime =
     SyncDate = Case When @SyncStatus = 'Success' Then @SyncDate Else SyncDate End
 Where AcClientSocketSQLID = @AcClientSocketID And AcClientSocketSQLSyncID = @AcClientSocketSyncID
 GO
+
+-- ==== Stock Information panel (cli90070SyncStock) ====
+
+GO
+
+-- ==== Member panel (cli90110SyncMember) ====
+
+GO
+
+-- ==== Sales Summary Posting (sql90010SyncConfirmSales: SyncCashSales) ====
+
+GO
+
+-- ==== Member Point Posting and ReSync Member Point (sql90020SyncMemberPoint, sql90060ReSyncMemberPoint) ====
+
+GO
+
+-- ==== Deposit Sales (sql90040SyncDepositSales) ====
+
+GO
+
+-- ==== POS User and Stock Image (sql90030SyncAcPersonal, sql90050SyncStockImage) ====
+
+GO

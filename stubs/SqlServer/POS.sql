@@ -15,3 +15,27 @@ GO
 -- The POS counters (sql00000.CheckSQLCounter: Select Code From AcStkCt).
 CREATE TABLE AcStkCt (Code nvarchar(20) NOT NULL PRIMARY KEY)
 GO
+
+-- ==== Stock Information panel (cli90070SyncStock) ====
+
+GO
+
+-- ==== Member panel (cli90110SyncMember) ====
+
+GO
+
+-- ==== Sales Summary Posting (sql90010SyncConfirmSales: SyncCashSales) ====
+
+GO
+
+-- ==== Member Point Posting and ReSync Member Point (sql90020SyncMemberPoint, sql90060ReSyncMemberPoint) ====
+
+GO
+
+-- ==== Deposit Sales (sql90040SyncDepositSales) ====
+
+GO
+
+-- ==== POS User and Stock Image (sql90030SyncAcPersonal, sql90050SyncStockImage) ====
+
+GO

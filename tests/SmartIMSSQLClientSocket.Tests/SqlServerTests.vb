@@ -4,7 +4,7 @@ Public Class SqlServerTests
     <Fact>
     Public Sub CheckConnectionIsOpenTellsARunningServerFromAClosedPort()
         Assert.True(SmartSQLClient.Instance.CheckConnectionIsOpen())
-        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", "Data Source=127.0.0.1,24399;Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=1"}})
+        SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", "Data Source=127.0.0.1," & StandIns.FreePort() & ";Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=1"}})
         SmartSQLClient.ReInitInstance()
         Try
             Assert.False(SmartSQLClient.Instance.CheckConnectionIsOpen())

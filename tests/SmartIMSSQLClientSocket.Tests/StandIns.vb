@@ -7,8 +7,8 @@ Imports System.IO
 Public Class StandIns
     Implements IDisposable
 
-    Public Const SqlPort As Integer = 24331
-    Public Const ICenterPort As Integer = 28001
+    Public Shared ReadOnly SqlPort As Integer = FreePort()
+    Public Shared ReadOnly ICenterPort As Integer = FreePort()
     Public Shared ReadOnly PosConnectionString As String = String.Format("Data Source=127.0.0.1,{0};Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=5", SqlPort)
 
     Private ReadOnly FProcesses As New List(Of Process)
@@ -28,6 +28,18 @@ Public Class StandIns
     End Sub
 
     ''' <summary>Runs cmd and fails the test on an error.</summary>
+    Public Shared Function FreePort() As Integer
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+        listener.Stop()
+    End Function
+
+    ''' <summary>One tick of a panel's timer, which runs the panel's process when it is due, as the timer does.</summary>
+    Public Shared Sub Tick(ByVal panel As SmartSyncControlBase)
+        GetType(SmartSyncControlBase).GetMethod("tmrMain_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
+    End Sub
+
     Public Shared Sub Run(ByVal cmd As SmartCommand)
         Dim errs As New SmartAccErrMsgList
         cmd.ExecuteNonQueryCommand(errs)

@@ -28,7 +28,7 @@ Public Class WizardTests
     Public Sub Step2SavesAWorkingPOSConnectionAndRejectsAClosedPort()
         Using wizard As New sql20040SetupWizard
             wizard.Show()
-            wizard.cboSQLServerInstanceName.Text = "127.0.0.1,24399"
+            wizard.cboSQLServerInstanceName.Text = "127.0.0.1," & StandIns.FreePort()
             StandIns.Click(wizard.btnSaveStep2Setting)
             Assert.NotEqual("Message:", wizard.lblConnectStatus2.Text)
             Assert.Equal(StandIns.PosConnectionString, SmartClientEmbeddedDB.Instance.POSDatabaseConnectionString)
