@@ -46,9 +46,14 @@ Public Class StandIns
         If errs.Count > 0 Then Throw New InvalidOperationException(errs.Text)
     End Sub
 
-    ''' <summary>Raises a button's Click, as a click on it does.</summary>
-    Public Shared Sub Click(ByVal button As Control)
-        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(button, {EventArgs.Empty})
+    ''' <summary>Raises a button's Click, or a ribbon item's ItemClick, as a click on it does.</summary>
+    Public Shared Sub Click(ByVal target As Object)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        If TypeOf target Is DevExpress.XtraBars.BarItem Then
+            GetType(DevExpress.XtraBars.BarItem).GetMethod("OnItemClick", flags).Invoke(target, Nothing)
+        Else
+            GetType(Control).GetMethod("OnClick", flags).Invoke(target, {EventArgs.Empty})
+        End If
     End Sub
 
     ''' <summary>A new i-Center session from the settings, as the main form makes it.</summary>
