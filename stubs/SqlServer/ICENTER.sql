@@ -114,5 +114,17 @@ GO
 GO
 
 -- ==== POS User and Stock Image (sql90030SyncAcPersonal, sql90050SyncStockImage) ====
+-- The company's POS users, which SyncPOSUser copies into the POS database.
+CREATE TABLE AcPersonal (AcCompanyID nvarchar(50) NOT NULL, Code nvarchar(20) NOT NULL, Name nvarchar(100), Password nvarchar(50),
+    IsSupervisor nvarchar(1), MaxDiscPercD float, Active nvarchar(1), CreateBy nvarchar(50), CreateDate datetime, EditBy nvarchar(50),
+    EditDate datetime, PRIMARY KEY (AcCompanyID, Code))
+GO
+CREATE PROCEDURE pfSyncSQLAcPersonalSelect @AcCompanyID nvarchar(50) AS
+Select Code, Name, Password, IsSupervisor, CreateBy, CreateDate, EditBy, EditDate, Active, MaxDiscPercD From AcPersonal Where AcCompanyID = @AcCompanyID
+GO
+-- The POS stock pictures per company, stock and unit of measure, which SyncStockImage writes straight into this database.
+CREATE TABLE AcStockPOSImage (AcStockCompanyID uniqueidentifier NOT NULL PRIMARY KEY, AcCompanyID nvarchar(50) NOT NULL,
+    AcStockID nvarchar(30) NOT NULL, AcStockUOMID nvarchar(20) NOT NULL, ImageDisplay image, Stamp int,
+    CreateBy nvarchar(50), CreateDate datetime, EditBy nvarchar(50), EditDate datetime)
 
 GO

@@ -17,6 +17,9 @@ CREATE TABLE AcStkCt (Code nvarchar(20) NOT NULL PRIMARY KEY)
 GO
 
 -- ==== Stock Information panel (cli90070SyncStock) ====
+-- AcStk with the columns Stock Image (SyncStockImage) reads; to be merged with the Stock Information definition.
+CREATE TABLE AcStk (Code nvarchar(30) NOT NULL PRIMARY KEY, UnitOfMeasure nvarchar(20), Picture1 image, Barcode nvarchar(50),
+    CreateDate datetime, CreateBy nvarchar(50), EditDate datetime, EditBy nvarchar(50))
 
 GO
 
@@ -37,5 +40,21 @@ GO
 GO
 
 -- ==== POS User and Stock Image (sql90030SyncAcPersonal, sql90050SyncStockImage) ====
+-- The POS cashiers, which SyncPOSUser brings from i-Center's AcPersonal.
+CREATE TABLE AcPersonal (Code nvarchar(20) NOT NULL PRIMARY KEY, Name nvarchar(100), Password nvarchar(50), IsSupervisor nvarchar(1),
+    OpeningAmt money, CreateBy nvarchar(50), CreateDate datetime, EditBy nvarchar(50), EditDate datetime, Active nvarchar(1),
+    IsDelItem nvarchar(1), IsDelAllItem nvarchar(1), IsGiveDiscM nvarchar(1), IsGiveDiscD nvarchar(1), MaxDiscPercD float,
+    IsChgPrice nvarchar(1), IsChgNegQty nvarchar(1), IsVoidHoldSales nvarchar(1), FNBPassword nvarchar(50), IsExcMinPrice nvarchar(1))
+GO
+-- A cashier from i-Center, replacing the one with its code.
+CREATE PROCEDURE pfICenterSyncAcPersonalInsert @Code nvarchar(20), @Name nvarchar(100), @Password nvarchar(50), @IsSupervisor nvarchar(1),
+    @OpeningAmt money, @CreateBy nvarchar(50), @CreateDate datetime, @EditBy nvarchar(50), @EditDate datetime, @Active nvarchar(1),
+    @IsDelItem nvarchar(1), @IsDelAllItem nvarchar(1), @IsGiveDiscM nvarchar(1), @IsGiveDiscD nvarchar(1), @MaxDiscPercD float,
+    @IsChgPrice nvarchar(1), @IsChgNegQty nvarchar(1), @IsVoidHoldSales nvarchar(1), @FNBPassword nvarchar(50), @IsExcMinPrice nvarchar(1) AS
+Delete AcPersonal Where Code = @Code
+Insert Into AcPersonal (Code, Name, Password, IsSupervisor, OpeningAmt, CreateBy, CreateDate, EditBy, EditDate, Active, IsDelItem, IsDelAllItem,
+    IsGiveDiscM, IsGiveDiscD, MaxDiscPercD, IsChgPrice, IsChgNegQty, IsVoidHoldSales, FNBPassword, IsExcMinPrice)
+Values (@Code, @Name, @Password, @IsSupervisor, @OpeningAmt, @CreateBy, @CreateDate, @EditBy, @EditDate, @Active, @IsDelItem, @IsDelAllItem,
+    @IsGiveDiscM, @IsGiveDiscD, @MaxDiscPercD, @IsChgPrice, @IsChgNegQty, @IsVoidHoldSales, @FNBPassword, @IsExcMinPrice)
 
 GO
