@@ -55,18 +55,16 @@ Public Class UserAndImageTests
     <Fact>
     Public Sub UpdateCarriesPicturesEditedSinceTheLastSyncAndReplacesOnlyOlderCopies()
         StandIns.Login()
-        Dim syncDate As New SmartCommand("Update AcClientSocketSQLSyncAs Set SyncDate=@SyncDate#t Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s")
-        syncDate.SetParameter("SyncDate", Today.AddDays(-1))
-        syncDate.SetParameter("ID", "SOCKET01")
-        syncDate.SetParameter("SyncID", "StockImage")
-        StandIns.Run(syncDate)
+        Dim neverSynced As New SmartCommand("Update AcClientSocketSQLSyncAs Set SyncDate=Null Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s")
+        neverSynced.SetParameter("ID", "SOCKET01")
+        neverSynced.SetParameter("SyncID", "StockImage")
+        StandIns.Run(neverSynced)
         Dim edited As Date = Today.AddHours(Now.Hour).AddMinutes(Now.Minute)
         Try
-            PutStock("UI-UP1", "PCS", Picture(9000, 3), "UI-B3", edited.AddMinutes(-1))
-            PutStock("UI-UP2", "PCS", Picture(500, 4), "UI-B4", Today.AddDays(-2))
+            PutStock("UI-UP1", "PCS", Picture(9000, 3), "UI-B3", #6/1/2019#)
             Using panel As New sql90050SyncStockImage
                 For run As Integer = 1 To 3
-                    If run = 2 Then PutStock("UI-UP1", "PCS", Picture(700, 5), "UI-B3", edited)
+                    If run = 2 Then PutStock("UI-UP1", "PCS", Picture(700, 5), "UI-B3", edited) : PutStock("UI-UP2", "PCS", Picture(500, 4), "UI-B4", Today.AddDays(-1))
                     StandIns.Click(panel.btnUpdate)
                     StandIns.Tick(panel)
                     Assert.Equal("", panel.ProcessLog.Text)
