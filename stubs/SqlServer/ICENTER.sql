@@ -102,7 +102,10 @@ GO
 GO
 
 -- ==== Sales Summary Posting (sql90010SyncConfirmSales: SyncCashSales) ====
-
+-- Also read by Deposit Sales (sql90040SyncDepositSales: the payment-code check and the payment select): a company's
+-- GL account for each payment code ("GL Payment Mapping").
+CREATE TABLE AcGLPaymentMapping (AcCompanyID nvarchar(50) NOT NULL, AcPaymentCode nvarchar(50) NOT NULL, GLCode nvarchar(50),
+    PRIMARY KEY (AcCompanyID, AcPaymentCode))
 GO
 
 -- ==== Member Point Posting and ReSync Member Point (sql90020SyncMemberPoint, sql90060ReSyncMemberPoint) ====
@@ -110,7 +113,127 @@ GO
 GO
 
 -- ==== Deposit Sales (sql90040SyncDepositSales) ====
-
+-- Deposit documents of a company, with their items and payments; dates and numbers the upload converts default to
+-- 1900-01-01 and 0. A document is confirmed (taken by a client socket) once AcCSMDepositConfirm holds it.
+CREATE TABLE AcCSMDeposit (
+    AcCompanyID nvarchar(50), DocumentNo nvarchar(50) NOT NULL, CardID nvarchar(100),
+    DocumentDate datetime DEFAULT '1900-01-01', SalesPerson nvarchar(100), Area nvarchar(100), ShipVia nvarchar(100),
+    ShipAttention nvarchar(100), ShipAddress1 nvarchar(100), ShipAddress2 nvarchar(100), ShipAddress3 nvarchar(100),
+    ShipAddress4 nvarchar(100), ShipTel1 nvarchar(100), ShipTel2 nvarchar(100), Amount decimal(18,4) DEFAULT 0,
+    Discount decimal(18,4) DEFAULT 0, Tax decimal(18,4) DEFAULT 0, Remark nvarchar(100), JobNo nvarchar(100),
+    ControlAccount nvarchar(100), ControlDepartment nvarchar(100), DiscountAccount nvarchar(100),
+    DiscountDepartment nvarchar(100), TaxAccount nvarchar(100), TaxDepartment nvarchar(100),
+    TrxDate datetime DEFAULT '1900-01-01', CreateBy nvarchar(100), CreateDate datetime DEFAULT '1900-01-01',
+    EditBy nvarchar(100), EditDate datetime DEFAULT '1900-01-01', Counter nvarchar(100), Mirror_Front nvarchar(100),
+    Mirror_Side1 nvarchar(100), Mirror_Side2 nvarchar(100), Mirror_Side3 nvarchar(100), Mirror_Back nvarchar(100),
+    Mirror_7Half nvarchar(100), Mirror_Other nvarchar(100), Install_Front_By nvarchar(100),
+    Install_Side1_By nvarchar(100), Install_Side2_By nvarchar(100), Install_Side3_By nvarchar(100),
+    Install_Back_By nvarchar(100), Install_7Half_By nvarchar(100), Install_Other_By nvarchar(100),
+    Mechanic nvarchar(100), NewMileage decimal(18,4) DEFAULT 0, LastMileage decimal(18,4) DEFAULT 0,
+    SalesOrder nvarchar(100), Package nvarchar(100), Card decimal(18,4) DEFAULT 0, CardAccount nvarchar(100),
+    BankCharges decimal(18,4) DEFAULT 0, BankChargesAcc nvarchar(100), Cash decimal(18,4) DEFAULT 0,
+    Other decimal(18,4) DEFAULT 0, OtherAccount nvarchar(100), DepositDate datetime DEFAULT '1900-01-01',
+    ReceiptNo nvarchar(100), Deposit decimal(18,4) DEFAULT 0, CashDepartment nvarchar(100), CashRemark nvarchar(100),
+    CardDepartment nvarchar(100), CardRemark nvarchar(100), OtherDepartment nvarchar(100), OtherRemark nvarchar(100),
+    BankChargesDept nvarchar(100), BankChargesRemark nvarchar(100), ServiceID nvarchar(100), ServiceDesc nvarchar(100),
+    TableNo nvarchar(100), POSCash decimal(18,4) DEFAULT 0, Terminal nvarchar(100), Cashier nvarchar(100),
+    TotalQty decimal(18,4) DEFAULT 0, IsHold nvarchar(100), Tax1 decimal(18,4) DEFAULT 0, Tax1Account nvarchar(100),
+    Tax1Department nvarchar(100), BankChargesType nvarchar(100), ReceiptType nvarchar(100), AllowPoint nvarchar(100),
+    Point1 decimal(18,4) DEFAULT 0, Point2 decimal(18,4) DEFAULT 0, Point3 decimal(18,4) DEFAULT 0,
+    PointMethod nvarchar(100), CollectionDate datetime DEFAULT '1900-01-01', Points decimal(18,4) DEFAULT 0,
+    PointAmount decimal(18,4) DEFAULT 0, Currency nvarchar(100), ExchangeRate decimal(18,4) DEFAULT 0,
+    IsPOS nvarchar(100), ExcludeDiscount nvarchar(100), Void nvarchar(100), CreditTermLogin nvarchar(100),
+    ControlComm decimal(18,4), CardComm decimal(18,4), OtherComm decimal(18,4), Change decimal(18,4) DEFAULT 0,
+    OtherBalAcc nvarchar(100), OtherBalDept nvarchar(100), VatDate datetime DEFAULT '1900-01-01',
+    VatTrxDate datetime DEFAULT '1900-01-01', IsEnableVat nvarchar(100), IsVatInclude nvarchar(100),
+    VatType nvarchar(100), VatRate decimal(18,4), ApprovalCode nvarchar(100), CardType nvarchar(100),
+    SupervisorLogin nvarchar(100), DocumentTime datetime DEFAULT '1900-01-01', CardNo nvarchar(100),
+    OtherBalance decimal(18,4) DEFAULT 0, Point4 decimal(18,4) DEFAULT 0, VoidLogin nvarchar(100),
+    DiscountLogin nvarchar(100), HandPhone nvarchar(100), VoucherAccount nvarchar(100),
+    VoucherDepartment nvarchar(100), Voucher decimal(18,4) DEFAULT 0, VoucherRemark nvarchar(100),
+    CouponAccount nvarchar(100), CouponDepartment nvarchar(100), Coupon decimal(18,4) DEFAULT 0,
+    CouponRemark nvarchar(100), IsMemDay nvarchar(100), IsMemBonus nvarchar(100), sAllowGST nvarchar(100),
+    fGSTAmt decimal(18,4) DEFAULT 0, fGSTRate decimal(18,4) DEFAULT 0, GSTAcc nvarchar(100), GSTDept nvarchar(100),
+    DeleteLogin nvarchar(100), fLocalGSTAmt decimal(18,4) DEFAULT 0, IsOnlineVOC nvarchar(100),
+    IsRoundCents nvarchar(100), RoundAmt decimal(18,4) DEFAULT 0, RoundDept nvarchar(100), RoundAcc nvarchar(100),
+    RefundReceiptNo nvarchar(100), IsGstReg nvarchar(100), IsGstPrice nvarchar(100), CentsAdj decimal(18,4) DEFAULT 0,
+    LocalCentsAdj decimal(18,4) DEFAULT 0, fGstAdj decimal(18,4) DEFAULT 0, fLocalGstAdj decimal(18,4) DEFAULT 0,
+    IsIntegrate nvarchar(100), DepositNo nvarchar(100), IsCheque nvarchar(100), IsExportCSV nvarchar(100),
+    fGSTAmtExc decimal(18,4) DEFAULT 0, fLocalGSTAmtExc decimal(18,4) DEFAULT 0, IsImpExp nvarchar(100),
+    IsCapGoods nvarchar(100), Tax1fGSTAmt decimal(18,4) DEFAULT 0, Tax1WGST decimal(18,4) DEFAULT 0,
+    Tax1WOGST decimal(18,4) DEFAULT 0, IsTax1CompoundTax nvarchar(100), Tax1AcGstTaxCode nvarchar(100),
+    DocumentStatus nvarchar(100), RefNo nvarchar(100), DepositCollectionDate datetime DEFAULT '1900-01-01',
+    IsDepositVoid nvarchar(100), DepositRemark nvarchar(100), IsDepositRefund nvarchar(100),
+    AmountDepositGSTAmount decimal(18,4) DEFAULT 0, PRIMARY KEY (DocumentNo))
+GO
+CREATE TABLE AcCSDDeposit (
+    DocumentNo nvarchar(50) NOT NULL, ItemNo decimal(18,4) DEFAULT 0, StockID nvarchar(100),
+    Qty decimal(18,4) DEFAULT 0, Cost decimal(18,4) DEFAULT 0, Price decimal(18,4) DEFAULT 0,
+    Discount decimal(18,4) DEFAULT 0, Notes nvarchar(100), Account nvarchar(100), Department nvarchar(100),
+    CreateBy nvarchar(100), CreateDate datetime DEFAULT '1900-01-01', EditBy nvarchar(100),
+    EditDate datetime DEFAULT '1900-01-01', Discount1 decimal(18,4) DEFAULT 0, Discount2 decimal(18,4) DEFAULT 0,
+    CalTax decimal(18,4) DEFAULT 0, Mechanic1 nvarchar(100), Commission1 decimal(18,4) DEFAULT 0,
+    Mechanic2 nvarchar(100), Commission2 decimal(18,4) DEFAULT 0, UOM nvarchar(100), BaseUom nvarchar(100),
+    Operator nvarchar(100), Conversion_Rate decimal(18,4) DEFAULT 0, UomQty decimal(18,4) DEFAULT 0,
+    MatchType nvarchar(100), MatchDocument nvarchar(100), Item decimal(18,4) DEFAULT 0, JobNo nvarchar(100),
+    FOC nvarchar(100), StkPoint1 decimal(18,4) DEFAULT 0, StkPoint2 decimal(18,4) DEFAULT 0,
+    StkPoint3 decimal(18,4) DEFAULT 0, StkPointMethod nvarchar(100), IsWeight nvarchar(100), MixID nvarchar(100),
+    BatchNo nvarchar(100), ExpiryDate datetime DEFAULT '1900-01-01', IsPwp nvarchar(100), IsFreeOne nvarchar(100),
+    MinPriceLogin nvarchar(100), PriceCommissionRate decimal(18,4) DEFAULT 0, TradeIn nvarchar(100),
+    RefNo nvarchar(100), Brand nvarchar(100), ItemCardComm decimal(18,4) DEFAULT 0,
+    OriginalCost decimal(18,4) DEFAULT 0, ISBN nvarchar(100), StkCurrency nvarchar(100),
+    StkRate decimal(18,4) DEFAULT 0, ForeignPrice decimal(18,4) DEFAULT 0, GWeight decimal(18,4) DEFAULT 0,
+    ItemAmount decimal(18,4) DEFAULT 0, ItemTotal decimal(18,4) DEFAULT 0, NegativeQtyLogin nvarchar(100),
+    RHeight decimal(18,4) DEFAULT 0, RWidth decimal(18,4) DEFAULT 0, RPrice decimal(18,4) DEFAULT 0,
+    RSquare nvarchar(100), StkPoint4 decimal(18,4) DEFAULT 0, StkPoints decimal(18,4) DEFAULT 0,
+    StkPointAmt decimal(18,4) DEFAULT 0, IsWeightItem nvarchar(100), IsVoid nvarchar(100), Package nvarchar(100),
+    PackageItemNo decimal(18,4) DEFAULT 0, DiscountLogin nvarchar(100), RecNo decimal(18,4),
+    FirstCost decimal(18,4) DEFAULT 0, RowNo decimal(18,4) DEFAULT 0, MinimumPrice decimal(18,4) DEFAULT 0,
+    PromoType nvarchar(100), SmCode nvarchar(100), IsMemDisc nvarchar(100), BonusRate decimal(18,4) DEFAULT 0,
+    fGSTAmt decimal(18,4) DEFAULT 0, sIsGSTCom nvarchar(100), ChgPriceLogin nvarchar(100),
+    MaxDiscPercD decimal(18,4) DEFAULT 0, SuperDiscount decimal(18,4) DEFAULT 0,
+    SuperDiscountPerc decimal(18,4) DEFAULT 0, fLocalGSTAmt decimal(18,4) DEFAULT 0, MaxDiscD decimal(18,4) DEFAULT 0,
+    GSTAccD nvarchar(100), GSTRateD decimal(18,4) DEFAULT 0, GSTDeptD nvarchar(100),
+    PriceInput decimal(18,4) DEFAULT 0, PriceWGST decimal(18,4) DEFAULT 0, PriceWOGST decimal(18,4) DEFAULT 0,
+    DiscWGST decimal(18,4) DEFAULT 0, DiscWOGST decimal(18,4) DEFAULT 0, ItemTotalWGST decimal(18,4) DEFAULT 0,
+    IsZeroPriceTradeIn nvarchar(100), IsSerialNoFrTradeIn nvarchar(100), sIsGSTItem nvarchar(100),
+    AcGstTaxCode nvarchar(100), IsGSTTaxExc nvarchar(100), PRIMARY KEY (DocumentNo, ItemNo))
+GO
+CREATE TABLE AcCSMPaymentDeposit (
+    DocumentNo nvarchar(50) NOT NULL, ItemNo decimal(18,4), AcPaymentCode nvarchar(100),
+    Amount decimal(18,4) DEFAULT 0, CardNo nvarchar(100), ApprovalCode nvarchar(100),
+    BankCharges decimal(18,4) DEFAULT 0, BankName nvarchar(100), CardName nvarchar(100), PaymentType nvarchar(100),
+    DepositNo nvarchar(100), DepositDate datetime DEFAULT '1900-01-01', DepositTime datetime DEFAULT '1900-01-01',
+    CreateBy nvarchar(100), PRIMARY KEY (DocumentNo, ItemNo))
+GO
+CREATE TABLE AcCSMDepositConfirm (DocumentNo nvarchar(50) NOT NULL PRIMARY KEY, RefNo nvarchar(50), CreateBy nvarchar(50), CreateDate datetime, EditBy nvarchar(50),
+    EditDate datetime, Stamp int)
+GO
+-- The payment codes of the company's unconfirmed deposits that AcGLPaymentMapping (Sales section) does not map.
+CREATE PROCEDURE pfSyncSQLDepositAcPaymentCodeCheck @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select Distinct p.AcPaymentCode From AcCSMPaymentDeposit p Join AcCSMDeposit d On d.DocumentNo = p.DocumentNo
+Where d.AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcCSMDepositConfirm c Where c.DocumentNo = d.DocumentNo)
+    And Not Exists (Select 1 From AcGLPaymentMapping m Where m.AcCompanyID = d.AcCompanyID And m.AcPaymentCode = p.AcPaymentCode)
+GO
+CREATE PROCEDURE pfSyncSQLPostDepositAcCsmDepositToConfirmSelect @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select d.DocumentNo From AcCSMDeposit d
+Where d.AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcCSMDepositConfirm c Where c.DocumentNo = d.DocumentNo) Order By d.DocumentNo
+GO
+CREATE PROCEDURE pfSyncSQLPostDepositAcCsmDepositAsDetailAutoSelect @DocumentNo nvarchar(50) AS
+Select * From AcCSMDeposit Where DocumentNo = @DocumentNo
+GO
+CREATE PROCEDURE pfSyncSQLPostDepositAcCsdDepositAsDetailSelect @DocumentNo nvarchar(50) AS
+Select * From AcCSDDeposit Where DocumentNo = @DocumentNo Order By ItemNo
+GO
+-- A payment's GLCode is its payment code's mapping.
+CREATE PROCEDURE pfSyncSQLPostDepositAcCsmPaymentDepositAsDetailSelect @DocumentNo nvarchar(50) AS
+Select p.*, m.GLCode From AcCSMPaymentDeposit p Join AcCSMDeposit d On d.DocumentNo = p.DocumentNo
+    Left Join AcGLPaymentMapping m On m.AcCompanyID = d.AcCompanyID And m.AcPaymentCode = p.AcPaymentCode
+Where p.DocumentNo = @DocumentNo Order By p.ItemNo
+GO
+CREATE PROCEDURE pfSyncSQLPostDepositAcCsmDepositConfirm @DocumentNo nvarchar(50), @RefNo nvarchar(50), @CreateBy nvarchar(50), @CreateDate datetime,
+    @EditBy nvarchar(50), @EditDate datetime, @Stamp int AS
+Insert Into AcCSMDepositConfirm Values (@DocumentNo, @RefNo, @CreateBy, @CreateDate, @EditBy, @EditDate, @Stamp)
 GO
 
 -- ==== POS User and Stock Image (sql90030SyncAcPersonal, sql90050SyncStockImage) ====

@@ -1,0 +1,93 @@
+''' <summary>The Deposit Sales panel, run by its button and one timer tick, against the stand-ins.</summary>
+<Collection("stand-ins")>
+Public Class DepositSalesTests
+
+    <Fact>
+    Public Sub UploadBringsTwoDepositsWithItemsAndPaymentsIntoPOSOnce()
+        StandIns.Login()
+        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CASH", "GLCode", "310-000")
+        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CARD", "GLCode", "320-000")
+        PutDeposit("DP-1", 100D, "DP-CASH")
+        PutDeposit("DP-2", 60D, "DP-CASH", "DP-CARD")
+        Dim posted As Integer = PostCalls()
+        Using panel As New sql90040SyncDepositSales
+            For run As Integer = 1 To 2
+                StandIns.Click(panel.btnUpload)
+                StandIns.Tick(panel)
+                Assert.Equal("", panel.ProcessLog.Text)
+                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+            Next
+        End Using
+        Dim heads As DataTable = Pos("Select * From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
+        Assert.Equal({"DP-1", "DP-2"}, heads.Rows.Cast(Of DataRow).Select(Function(r) r("DocumentNo")))
+        Assert.Equal({100D, 100D, "cake", #5/6/2024 10:30:00 AM#}, {"Amount", "Deposit", "DepositRemark", "CreateDate"}.Select(Function(c) heads.Rows(0)(c)))
+        Dim items As DataTable = Pos("Select * From AcCSDDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
+        Assert.Equal({"DP-1", "DP-CAKE", 2D, 50D, 1D}, {"DocumentNo", "StockID", "Qty", "Price", "RecNo"}.Select(Function(c) items.Rows(0)(c)))
+        Assert.Equal(2, items.Rows.Count)
+        Dim pays As DataTable = Pos("Select * From AcCSMPaymentDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo, ItemNo")
+        Assert.Equal({"DP-1 DP-CASH 310-000 100", "DP-2 DP-CASH 310-000 30", "DP-2 DP-CARD 320-000 30"},
+                     pays.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1} {2} {3:0.##}", r("DocumentNo"), r("AcPaymentCode"), r("GLCode"), r("Amount"))))
+        Dim confirmed As New SmartCommand("Select DocumentNo, RefNo, CreateBy From AcCSMDepositConfirm Where DocumentNo Like @Doc#s Order By DocumentNo")
+        confirmed.SetParameter("Doc", "DP-%")
+        Assert.Equal({"DP-1 DP-1 i-Center", "DP-2 DP-2 i-Center"},
+                     confirmed.ExecuteDataTable(New SmartAccErrMsgList).Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        Assert.Equal(posted + 2, PostCalls())
+        Dim status As New SmartCommand("Select SyncStatus From AcClientSocketSQLSyncAs Where AcClientSocketSQLID='SOCKET01' And AcClientSocketSQLSyncID='DepositSales'")
+        Assert.Equal("Success", status.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub AnUnmappedPaymentCodeStopsTheRunBeforeAnyDepositIsUploaded()
+        StandIns.Login()
+        PutDeposit("DQ-1", 50D, "DQ-NOMAP")
+        Try
+            Using panel As New sql90040SyncDepositSales
+                StandIns.Click(panel.btnUpload)
+                StandIns.Tick(panel)
+                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+                Assert.Contains("DQ-NOMAP", panel.ProcessLog.Text)
+            End Using
+            Assert.Equal(0, Pos("Select DocumentNo From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s", "DQ-%").Rows.Count)
+        Finally
+            For Each table As String In {"AcCSMPaymentDeposit", "AcCSDDeposit", "AcCSMDeposit", "AcCSMDepositConfirm"}
+                Dim cmd As New SmartCommand("Delete From " & table & " Where DocumentNo = @Doc#s")
+                cmd.SetParameter("Doc", "DQ-1")
+                StandIns.Run(cmd)
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>A deposit of company HQ in i-Center: one item of two units and one equal payment per payment code.</summary>
+    Private Shared Sub PutDeposit(ByVal doc As String, ByVal amount As Decimal, ByVal ParamArray codes() As String)
+        Put("AcCSMDeposit", "AcCompanyID", "HQ", "DocumentNo", doc, "CardID", "DP-CUST", "DocumentDate", #5/6/2024#, "Amount", amount, "Deposit", amount,
+            "DepositRemark", "cake", "CreateBy", "ADMIN", "CreateDate", #5/6/2024 10:30:00 AM#)
+        Put("AcCSDDeposit", "DocumentNo", doc, "ItemNo", 1, "StockID", "DP-CAKE", "Qty", 2, "Price", amount / 2)
+        For i As Integer = 0 To codes.Length - 1
+            Put("AcCSMPaymentDeposit", "DocumentNo", doc, "ItemNo", i + 1, "AcPaymentCode", codes(i), "Amount", amount / codes.Length,
+                "DepositDate", #5/6/2024#, "DepositTime", #5/6/2024 10:30:00 AM#)
+        Next
+    End Sub
+
+    ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
+    Private Shared Sub Put(ByVal table As String, ByVal ParamArray pairs() As Object)
+        Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
+        Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
+            String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
+        For i As Integer = 0 To names.Length - 1
+            cmd.SetParameter(names(i), pairs(2 * i + 1))
+        Next
+        StandIns.Run(cmd)
+    End Sub
+
+    Private Shared Function Pos(ByVal sql As String, Optional ByVal doc As String = "DP-%") As DataTable
+        Dim cmd As New SmartSQLClientCommand(sql)
+        cmd.SetParameter("Doc", doc)
+        Return cmd.ExecuteDataTable()
+    End Function
+
+    ''' <summary>The calls of PfPostICenterDepositUpload so far, which the POS stand-in records as rows (none before the first).</summary>
+    Private Shared Function PostCalls() As Integer
+        Return New SmartSQLClientCommand("Select CallTime From PfPostICenterDepositUpload").ExecuteDataTable(New SmartAccErrMsgList).Rows.Count
+    End Function
+
+End Class
