@@ -86,6 +86,25 @@ Public Class MemberPanelTests
         Assert.Equal("Ethnic Nine", PosRows("Select Description From AcRace Where Code = 'MBT-E9'").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub AFailedRunIsLoggedFailedAndKeepsItsSyncDate()
+        StandIns.Login()
+        Ic("Update AcClientSocketSQLSyncAs Set SyncDate = '2020-01-01' Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'Member'")
+        Ic("Insert Into AcSalesman (AcSalesmanID, AcSalesmanName, Active, EditDate) Values ('MBT-SX', 'No Commission', 'Y', @Now#t)", "Now", Now)
+        Dim panel As New cli90110SyncMember
+        Try
+            StandIns.Click(panel.btnSynchronize)
+            StandIns.Tick(panel)
+        Finally
+            Ic("Delete From AcSalesman Where AcSalesmanID = 'MBT-SX'")
+        End Try
+        Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+        Dim log As DataRow = IcRows("Select SyncStatus, SyncDate, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'Member'").Rows(0)
+        Assert.Equal("Failed", log("SyncStatus"))
+        Assert.Equal(New Date(2020, 1, 1), CDate(log("SyncDate")))
+        Assert.Contains("DBNull", CStr(log("SyncLog")))
+    End Sub
+
     ''' <summary>Clicks Synchronize on a new Member panel and lets the timer run it; the run must succeed.</summary>
     Private Shared Sub Synchronize()
         Dim panel As New cli90110SyncMember
