@@ -98,6 +98,13 @@ GO
 GO
 
 -- ==== Member panel (cli90110SyncMember) ====
+-- The point jobs (SyncMemberPoint, ReSyncMemberPoint) need these two with the columns below; to be merged with the
+-- Member panel's definitions.
+CREATE TABLE AcCustomer (AcCustomerID nvarchar(50) NOT NULL PRIMARY KEY, AcCompanyID nvarchar(50), MemberPointBalance decimal(18,4),
+    MemberPointAccumulated decimal(18,4), EditDate datetime)
+GO
+CREATE TABLE AcCustomerSQLPointCutOffDate (AcCompanyID nvarchar(50), CutOffDate datetime, EditDate datetime)
+GO
 
 GO
 
@@ -106,6 +113,47 @@ GO
 GO
 
 -- ==== Member Point Posting and ReSync Member Point (sql90020SyncMemberPoint, sql90060ReSyncMemberPoint) ====
+-- A company's member points, one row per customer and day, and the days already posted to a POS (per customer).
+CREATE TABLE AcMemberPoint (AcCompanyID nvarchar(50), AcCustomerID nvarchar(50), MemberNo nvarchar(50), DocumentDate datetime,
+    PointMethod nvarchar(20), PointCollect decimal(18,4))
+GO
+CREATE TABLE AcMemberPointConfirm (AcCustomerID nvarchar(50) NOT NULL, DocumentDate datetime NOT NULL, RefNo nvarchar(50), PRIMARY KEY (AcCustomerID, DocumentDate))
+GO
+-- Each customer's point balance in the POS before the cut-off date (ReSyncMemberPoint).
+CREATE TABLE AcCustomerSQLPointBalance (AcCompanyID nvarchar(50) NOT NULL, AcCustomerID nvarchar(50) NOT NULL, Point float, EditDate datetime,
+    PRIMARY KEY (AcCompanyID, AcCustomerID))
+GO
+CREATE PROCEDURE pfSyncSQLMemberPointSelectDateForPosting @AcClientSocketSQLID nvarchar(50) AS
+Select Distinct p.DocumentDate From AcMemberPoint p Join AcClientSocketSQL s On s.AcCompanyID = p.AcCompanyID
+Where s.AcClientSocketSQLID = @AcClientSocketSQLID And Not Exists (Select 1 From AcMemberPointConfirm c Where c.AcCustomerID = p.AcCustomerID And c.DocumentDate = p.DocumentDate)
+Order By p.DocumentDate
+GO
+CREATE PROCEDURE pfSyncSQLMemberPointSelectTransaction @TransactionDate datetime, @AcClientSocketSQLID nvarchar(50) AS
+Select p.AcCustomerID, p.MemberNo, p.PointMethod, p.PointCollect From AcMemberPoint p Join AcClientSocketSQL s On s.AcCompanyID = p.AcCompanyID
+Where s.AcClientSocketSQLID = @AcClientSocketSQLID And p.DocumentDate = @TransactionDate
+    And Not Exists (Select 1 From AcMemberPointConfirm c Where c.AcCustomerID = p.AcCustomerID And c.DocumentDate = p.DocumentDate)
+Order By p.AcCustomerID
+GO
+CREATE PROCEDURE pfSyncSQLAcMemberPointConfirmAddNewUpdateExists @AcCustomerID nvarchar(50), @DocumentDate datetime, @RefNo nvarchar(50) AS
+IF EXISTS (Select 1 From AcMemberPointConfirm Where AcCustomerID = @AcCustomerID And DocumentDate = @DocumentDate)
+    Update AcMemberPointConfirm Set RefNo = @RefNo Where AcCustomerID = @AcCustomerID And DocumentDate = @DocumentDate
+ELSE
+    Insert Into AcMemberPointConfirm (AcCustomerID, DocumentDate, RefNo) Values (@AcCustomerID, @DocumentDate, @RefNo)
+GO
+-- @Point comes as text: empty for a card with no points before the cut-off (NULL here).
+CREATE PROCEDURE pfSyncSQLAcCustomerSQLPointBalanceAddNewUpdateExists @AcCompanyID nvarchar(50), @AcCustomerID nvarchar(50), @Point float AS
+IF EXISTS (Select 1 From AcCustomerSQLPointBalance Where AcCompanyID = @AcCompanyID And AcCustomerID = @AcCustomerID)
+    Update AcCustomerSQLPointBalance Set Point = @Point, EditDate = GetDate() Where AcCompanyID = @AcCompanyID And AcCustomerID = @AcCustomerID
+ELSE
+    Insert Into AcCustomerSQLPointBalance (AcCompanyID, AcCustomerID, Point, EditDate) Values (@AcCompanyID, @AcCustomerID, @Point, GetDate())
+GO
+-- Sets the point balance of every customer (@IsAllCustomer = 'Y') or of one from its POS balance.
+CREATE PROCEDURE pfAcCustomerPointRecalculate @IsAllCustomer nvarchar(1), @AcCustomerID nvarchar(50) AS
+Update AcCustomer Set MemberPointBalance = (Select IsNull(b.Point, 0) From AcCustomerSQLPointBalance b Where b.AcCompanyID = AcCustomer.AcCompanyID And b.AcCustomerID = AcCustomer.AcCustomerID),
+    EditDate = GetDate()
+Where (@IsAllCustomer = 'Y' Or AcCustomerID = @AcCustomerID)
+    And Exists (Select 1 From AcCustomerSQLPointBalance b Where b.AcCompanyID = AcCustomer.AcCompanyID And b.AcCustomerID = AcCustomer.AcCustomerID)
+GO
 
 GO
 
