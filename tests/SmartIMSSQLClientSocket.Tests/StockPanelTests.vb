@@ -47,12 +47,13 @@ Public Class StockPanelTests
         Finally
             ICenter("Delete From AcClientSocketSQLCounter Where AcLocationID = 'STK-D'", Now)
         End Try
-        Dim stock As DataTable = ICenter("Select AcStockUOMID, StockDescription1, StockUOMRate, StockBarcode, AcCostingMethodID From AcStockCompany Where AcCompanyID = 'HQ' And AcStockID = 'STK-D1' Order By AcStockUOMID")
+        Dim stock As DataTable = ICenter("Select AcStockUOMID, StockDescription1, StockUOMRate, StockBarcode, AcCostingMethodID, StockNotes From AcStockCompany Where AcCompanyID = 'HQ' And AcStockID = 'STK-D1' Order By AcStockUOMID")
         Assert.Equal({"BOX", "UNIT"}, stock.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString))
         Assert.Equal("NA", stock.Rows(0)("StockDescription1"))
         Assert.Equal(12, Convert.ToDouble(stock.Rows(0)("StockUOMRate")))
         Assert.Equal("STK-D1-X", stock.Rows(0)("StockBarcode"))
         Assert.Equal("WEIGHTED AVERAGE", stock.Rows(1)("AcCostingMethodID"))
+        Assert.Equal("Notes", stock.Rows(1)("StockNotes"))
         Dim prices As DataTable = ICenter("Select AcLocationID, StockPosPrice From AcStockLocation Where AcStockID = 'STK-D1'")
         Assert.Equal("STK-D", prices.Rows.Cast(Of DataRow).Single()(0))
         Assert.Equal(0, ICenter("Select * From Acvw_SmartBizSQLAcStockCompany").Rows.Count + ICenter("Select * From Acvw_SmartBizSQLAcStockLocation").Rows.Count)
@@ -88,9 +89,9 @@ Public Class StockPanelTests
         Assert.True(IsDBNull(ICenter("Select SyncDate From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'StockBrand'").Rows(0)(0)))
     End Sub
 
-    ''' <summary>A stock item with one unit, UNIT, priced 12.5 and costed by average, edited at edited.</summary>
+    ''' <summary>A stock item with notes and one unit, UNIT, priced 12.5 and costed by average, created and edited at edited.</summary>
     Private Shared Sub AddStock(ByVal code As String, ByVal barcode As String, ByVal edited As Date)
-        Pos("Insert Into AcStk (Code, Description1, Cost, CostingMethod, Brand, Active, EditDate) Values ('" & code & "', 'Item " & code & "', 10, 'Average', 'STK-U', 'Y', @Edited#t)", edited)
+        Pos("Insert Into AcStk (Code, Description1, Cost, CostingMethod, Brand, Active, Notes, CreateDate, EditDate) Values ('" & code & "', 'Item " & code & "', 10, 'Average', 'STK-U', 'Y', 'Notes', @Edited#t, @Edited#t)", edited)
         Pos("Insert Into AcStkUOM (StockID, Uom, UomDescription, Conversion_Rate, Barcode, Price1) Values ('" & code & "', 'UNIT', 'Unit', 1, '" & barcode & "', 12.5)", edited)
     End Sub
 
