@@ -94,7 +94,8 @@ Where AcClientSocketSQLID = @AcClientSocketID And AcClientSocketSQLSyncID = @AcC
 GO
 
 -- ==== Stock Information panel (cli90070SyncStock) ====
-
+-- Also read by Sales Summary Posting (SyncCashSales.DoUploadJobNo: the job numbers of the company's locations).
+CREATE TABLE AcLocation (AcLocationID nvarchar(50) NOT NULL PRIMARY KEY, AcCompanyID nvarchar(50))
 GO
 
 -- ==== Member panel (cli90110SyncMember) ====
@@ -102,7 +103,279 @@ GO
 GO
 
 -- ==== Sales Summary Posting (sql90010SyncConfirmSales: SyncCashSales) ====
-
+-- Also read by Deposit Sales (sql90040SyncDepositSales: the payment-code check and the payment select): a company's
+-- GL account for each payment code ("GL Payment Mapping").
+CREATE TABLE AcGLPaymentMapping (AcCompanyID nvarchar(50) NOT NULL, AcPaymentCode nvarchar(50) NOT NULL, GLCode nvarchar(50),
+    PRIMARY KEY (AcCompanyID, AcPaymentCode))
+GO
+-- The job numbers of a location, which the client socket copies into its POS database's AcJob.
+CREATE TABLE AcLocationJobAs (AcLocationID nvarchar(50) NOT NULL, JobNo nvarchar(50) NOT NULL, CreateBy nvarchar(50), CreateDate datetime,
+    PRIMARY KEY (AcLocationID, JobNo))
+GO
+-- A company's cash sales, with their items and payments, in the columns of the POS upload (Counter is the location);
+-- dates and numbers the upload converts default to 1900-01-01 and 0. A sale is confirmed (posted by a client socket)
+-- once AcConfirmSalesCSMConfirm holds it, with the posted document's number as RefNo.
+CREATE TABLE AcConfirmSalesCSM (
+    AcCompanyID nvarchar(50), DocumentNo nvarchar(50) NOT NULL, CardID nvarchar(100),
+    DocumentDate datetime DEFAULT '1900-01-01 00:00:00.000', SalesPerson nvarchar(100), Area nvarchar(100),
+    ShipVia nvarchar(100), ShipAttention nvarchar(100), ShipAddress1 nvarchar(100), ShipAddress2 nvarchar(100),
+    ShipAddress3 nvarchar(100), ShipAddress4 nvarchar(100), ShipTel1 nvarchar(100), ShipTel2 nvarchar(100),
+    Amount decimal(18,4) DEFAULT 0, Discount decimal(18,4) DEFAULT 0, Tax decimal(18,4) DEFAULT 0,
+    Remark nvarchar(100), JobNo nvarchar(100), ControlAccount nvarchar(100), ControlDepartment nvarchar(100),
+    DiscountAccount nvarchar(100), DiscountDepartment nvarchar(100), TaxAccount nvarchar(100),
+    TaxDepartment nvarchar(100), TrxDate datetime DEFAULT '1900-01-01 00:00:00.000', CreateBy nvarchar(100),
+    CreateDate datetime DEFAULT '1900-01-01 00:00:00.000', EditBy nvarchar(100),
+    EditDate datetime DEFAULT '1900-01-01 00:00:00.000', Counter nvarchar(100), Mirror_Front nvarchar(100),
+    Mirror_Side1 nvarchar(100), Mirror_Side2 nvarchar(100), Mirror_Side3 nvarchar(100), Mirror_Back nvarchar(100),
+    Mirror_7Half nvarchar(100), Mirror_Other nvarchar(100), Install_Front_By nvarchar(100),
+    Install_Side1_By nvarchar(100), Install_Side2_By nvarchar(100), Install_Side3_By nvarchar(100),
+    Install_Back_By nvarchar(100), Install_7Half_By nvarchar(100), Install_Other_By nvarchar(100),
+    Mechanic nvarchar(100), NewMileage decimal(18,4) DEFAULT 0, LastMileage decimal(18,4) DEFAULT 0,
+    SalesOrder nvarchar(100), Package nvarchar(100), Card decimal(18,4) DEFAULT 0, CardAccount nvarchar(100),
+    BankCharges decimal(18,4) DEFAULT 0, BankChargesAcc nvarchar(100), Cash decimal(18,4) DEFAULT 0,
+    Other decimal(18,4) DEFAULT 0, OtherAccount nvarchar(100), DepositDate datetime DEFAULT '1900-01-01 00:00:00.000',
+    ReceiptNo nvarchar(100), Deposit decimal(18,4) DEFAULT 0, CashDepartment nvarchar(100), CashRemark nvarchar(100),
+    CardDepartment nvarchar(100), CardRemark nvarchar(100), OtherDepartment nvarchar(100), OtherRemark nvarchar(100),
+    BankChargesDept nvarchar(100), BankChargesRemark nvarchar(100), ServiceID nvarchar(100),
+    ServiceDesc nvarchar(100), TableNo nvarchar(100), POSCash decimal(18,4) DEFAULT 0, Terminal nvarchar(100),
+    Cashier nvarchar(100), TotalQty decimal(18,4) DEFAULT 0, IsHold nvarchar(100), Tax1 decimal(18,4) DEFAULT 0,
+    Tax1Account nvarchar(100), Tax1Department nvarchar(100), BankChargesType nvarchar(100), ReceiptType nvarchar(100),
+    AllowPoint nvarchar(100), Point1 decimal(18,4) DEFAULT 0, Point2 decimal(18,4) DEFAULT 0,
+    Point3 decimal(18,4) DEFAULT 0, PointMethod nvarchar(100),
+    CollectionDate datetime DEFAULT '1900-01-01 00:00:00.000', Points decimal(18,4) DEFAULT 0,
+    PointAmount decimal(18,4) DEFAULT 0, Currency nvarchar(100), ExchangeRate decimal(18,4) DEFAULT 0,
+    IsPOS nvarchar(100), ExcludeDiscount nvarchar(100), Void nvarchar(100), CreditTermLogin nvarchar(100),
+    ControlComm decimal(18,4) DEFAULT 0, CardComm decimal(18,4) DEFAULT 0, OtherComm decimal(18,4) DEFAULT 0,
+    Change decimal(18,4) DEFAULT 0, OtherBalAcc nvarchar(100), OtherBalDept nvarchar(100),
+    VatDate datetime DEFAULT '1900-01-01 00:00:00.000', VatTrxDate datetime DEFAULT '1900-01-01 00:00:00.000',
+    IsEnableVat nvarchar(100), IsVatInclude nvarchar(100), VatType nvarchar(100), VatRate decimal(18,4) DEFAULT 0,
+    ApprovalCode nvarchar(100), CardType nvarchar(100), SupervisorLogin nvarchar(100),
+    DocumentTime datetime DEFAULT '1900-01-01 00:00:00.000', CardNo nvarchar(100),
+    OtherBalance decimal(18,4) DEFAULT 0, Point4 decimal(18,4) DEFAULT 0, VoidLogin nvarchar(100),
+    DiscountLogin nvarchar(100), HandPhone nvarchar(100), VoucherAccount nvarchar(100),
+    VoucherDepartment nvarchar(100), Voucher decimal(18,4) DEFAULT 0, VoucherRemark nvarchar(100),
+    CouponAccount nvarchar(100), CouponDepartment nvarchar(100), Coupon decimal(18,4) DEFAULT 0,
+    CouponRemark nvarchar(100), IsMemDay nvarchar(100), IsMemBonus nvarchar(100), sAllowGST nvarchar(100),
+    fGSTAmt decimal(18,4) DEFAULT 0, fGSTRate decimal(18,4) DEFAULT 0, GSTAcc nvarchar(100), GSTDept nvarchar(100),
+    DeleteLogin nvarchar(100), fLocalGSTAmt decimal(18,4) DEFAULT 0, IsOnlineVOC nvarchar(100),
+    IsRoundCents nvarchar(100), RoundAmt decimal(18,4) DEFAULT 0, RoundDept nvarchar(100), RoundAcc nvarchar(100),
+    RefundReceiptNo nvarchar(100), IsGstReg nvarchar(100), IsGstPrice nvarchar(100), CentsAdj decimal(18,4) DEFAULT 0,
+    LocalCentsAdj decimal(18,4) DEFAULT 0, fGstAdj decimal(18,4) DEFAULT 0, fLocalGstAdj decimal(18,4) DEFAULT 0,
+    IsIntegrate nvarchar(100), DepositNo nvarchar(100), IsCheque nvarchar(100), IsExportCSV nvarchar(100),
+    fGSTAmtExc decimal(18,4) DEFAULT 0, fLocalGSTAmtExc decimal(18,4) DEFAULT 0, IsImpExp nvarchar(100),
+    IsCapGoods nvarchar(100), Tax1fGSTAmt decimal(18,4) DEFAULT 0, Tax1WGST decimal(18,4) DEFAULT 0,
+    Tax1WOGST decimal(18,4) DEFAULT 0, IsTax1CompoundTax nvarchar(100), Tax1AcGstTaxCode nvarchar(100),
+    PRIMARY KEY (DocumentNo))
+GO
+CREATE TABLE AcConfirmSalesCSD (
+    DocumentNo nvarchar(50) NOT NULL, ItemNo decimal(18,4) DEFAULT 0, StockID nvarchar(100),
+    Qty decimal(18,4) DEFAULT 0, Cost decimal(18,4) DEFAULT 0, Price decimal(18,4) DEFAULT 0,
+    Discount decimal(18,4) DEFAULT 0, Notes nvarchar(100), Account nvarchar(100), Department nvarchar(100),
+    CreateBy nvarchar(100), CreateDate datetime DEFAULT '1900-01-01 00:00:00.000', EditBy nvarchar(100),
+    EditDate datetime DEFAULT '1900-01-01 00:00:00.000', Discount1 decimal(18,4) DEFAULT 0,
+    Discount2 decimal(18,4) DEFAULT 0, CalTax decimal(18,4) DEFAULT 0, Mechanic1 nvarchar(100),
+    Commission1 decimal(18,4) DEFAULT 0, Mechanic2 nvarchar(100), Commission2 decimal(18,4) DEFAULT 0,
+    UOM nvarchar(100), BaseUom nvarchar(100), Operator nvarchar(100), Conversion_Rate decimal(18,4) DEFAULT 0,
+    UomQty decimal(18,4) DEFAULT 0, MatchType nvarchar(100), MatchDocument nvarchar(100),
+    Item decimal(18,4) DEFAULT 0, JobNo nvarchar(100), FOC nvarchar(100), StkPoint1 decimal(18,4) DEFAULT 0,
+    StkPoint2 decimal(18,4) DEFAULT 0, StkPoint3 decimal(18,4) DEFAULT 0, StkPointMethod nvarchar(100),
+    IsWeight nvarchar(100), MixID nvarchar(100), BatchNo nvarchar(100),
+    ExpiryDate datetime DEFAULT '1900-01-01 00:00:00.000', IsPwp nvarchar(100), IsFreeOne nvarchar(100),
+    MinPriceLogin nvarchar(100), PriceCommissionRate decimal(18,4) DEFAULT 0, TradeIn nvarchar(100),
+    RefNo nvarchar(100), Brand nvarchar(100), ItemCardComm decimal(18,4) DEFAULT 0,
+    OriginalCost decimal(18,4) DEFAULT 0, ISBN nvarchar(100), StkCurrency nvarchar(100),
+    StkRate decimal(18,4) DEFAULT 0, ForeignPrice decimal(18,4) DEFAULT 0, GWeight decimal(18,4) DEFAULT 0,
+    ItemAmount decimal(18,4) DEFAULT 0, ItemTotal decimal(18,4) DEFAULT 0, NegativeQtyLogin nvarchar(100),
+    RHeight decimal(18,4) DEFAULT 0, RWidth decimal(18,4) DEFAULT 0, RPrice decimal(18,4) DEFAULT 0,
+    RSquare nvarchar(100), StkPoint4 decimal(18,4) DEFAULT 0, StkPoints decimal(18,4) DEFAULT 0,
+    StkPointAmt decimal(18,4) DEFAULT 0, IsWeightItem nvarchar(100), IsVoid nvarchar(100), Package nvarchar(100),
+    PackageItemNo decimal(18,4) DEFAULT 0, DiscountLogin nvarchar(100), RecNo nvarchar(100),
+    FirstCost decimal(18,4) DEFAULT 0, RowNo decimal(18,4) DEFAULT 0, MinimumPrice decimal(18,4) DEFAULT 0,
+    PromoType nvarchar(100), SmCode nvarchar(100), IsMemDisc nvarchar(100), BonusRate decimal(18,4) DEFAULT 0,
+    fGSTAmt decimal(18,4) DEFAULT 0, sIsGSTCom nvarchar(100), ChgPriceLogin nvarchar(100),
+    MaxDiscPercD decimal(18,4) DEFAULT 0, SuperDiscount decimal(18,4) DEFAULT 0,
+    SuperDiscountPerc decimal(18,4) DEFAULT 0, fLocalGSTAmt decimal(18,4) DEFAULT 0, MaxDiscD decimal(18,4) DEFAULT 0,
+    GSTAccD nvarchar(100), GSTRateD decimal(18,4) DEFAULT 0, GSTDeptD nvarchar(100),
+    PriceInput decimal(18,4) DEFAULT 0, PriceWGST decimal(18,4) DEFAULT 0, PriceWOGST decimal(18,4) DEFAULT 0,
+    DiscWGST decimal(18,4) DEFAULT 0, DiscWOGST decimal(18,4) DEFAULT 0, ItemTotalWGST decimal(18,4) DEFAULT 0,
+    IsZeroPriceTradeIn nvarchar(100), IsSerialNoFrTradeIn nvarchar(100), sIsGSTItem nvarchar(100),
+    AcGstTaxCode nvarchar(100), IsGSTTaxExc nvarchar(100), PRIMARY KEY (DocumentNo, ItemNo))
+GO
+CREATE TABLE AcConfirmSalesCSMPayment (
+    DocumentNo nvarchar(50) NOT NULL, ItemNo decimal(18,4) DEFAULT 0, AcPaymentCode nvarchar(100),
+    Amount decimal(18,4) DEFAULT 0, CardNo nvarchar(100), ApprovalCode nvarchar(100),
+    BankCharges decimal(18,4) DEFAULT 0, BankName nvarchar(100), CardName nvarchar(100), PaymentType nvarchar(100),
+    PRIMARY KEY (DocumentNo, ItemNo))
+GO
+CREATE TABLE AcConfirmSalesCSMConfirm (DocumentNo nvarchar(50) NOT NULL PRIMARY KEY, RefNo nvarchar(50), CreateBy nvarchar(50),
+    CreateDate datetime, EditBy nvarchar(50), EditDate datetime, Stamp int)
+GO
+-- A day of a location's sales confirmed in i-Center for manual posting; IsSync is Y once a client socket posted it.
+CREATE TABLE AcConfirmSalesM (AcConfirmSalesMID nvarchar(50) NOT NULL PRIMARY KEY, AcCompanyID nvarchar(50), AcLocationID nvarchar(50),
+    TransactionDate datetime, IsSync nvarchar(1) DEFAULT 'N')
+GO
+-- Sales a POS left incomplete, to be checked in the POS database, and those already handed to it.
+CREATE TABLE AcCSMIncomplete (DocumentNo nvarchar(50) NOT NULL PRIMARY KEY, AcCompanyID nvarchar(50), RefDocNo nvarchar(50),
+    DocumentDate datetime, AcPersonalID nvarchar(50), AcSalesmanID nvarchar(50), AcCustomerID nvarchar(50), AcLocationID nvarchar(50),
+    AcTerminalID nvarchar(50))
+CREATE TABLE AcCSDIncomplete (DocumentNo nvarchar(50) NOT NULL, ItemNo int NOT NULL, AcStockID nvarchar(50), StockBarcode nvarchar(50),
+    ItemNotes nvarchar(100), AcStockUOMID nvarchar(20), ItemQuantity decimal(18,4), ItemPrice decimal(18,4),
+    ItemDiscountAmount decimal(18,4), ItemAmount decimal(18,4), ItemTotal decimal(18,4), PRIMARY KEY (DocumentNo, ItemNo))
+CREATE TABLE AcCSMIncompleteConfirm (DocumentNo nvarchar(50) NOT NULL PRIMARY KEY, RefNo nvarchar(50), CreateBy nvarchar(50),
+    CreateDate datetime, EditBy nvarchar(50), EditDate datetime, Stamp int)
+GO
+-- The payment codes of the company's unposted sales (manual: of the days confirmed and not yet posted) that
+-- AcGLPaymentMapping does not map.
+CREATE PROCEDURE pfSyncSQLSalesManualAcPaymentCodeCheck @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select Distinct p.AcPaymentCode From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
+    Join AcConfirmSalesM m On m.AcCompanyID = h.AcCompanyID And m.AcLocationID = h.Counter And m.TransactionDate = h.DocumentDate
+Where h.AcCompanyID = @AcCompanyID And IsNull(m.IsSync, 'N') <> 'Y' And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+    And Not Exists (Select 1 From AcGLPaymentMapping g Where g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode)
+GO
+CREATE PROCEDURE pfSyncSQLSalesAutoAcPaymentCodeCheck @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select Distinct p.AcPaymentCode From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
+Where h.AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+    And Not Exists (Select 1 From AcGLPaymentMapping g Where g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode)
+GO
+CREATE PROCEDURE pfSyncSQLAcConfirmSalesMSelect @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select AcConfirmSalesMID, TransactionDate, AcLocationID From AcConfirmSalesM
+Where AcCompanyID = @AcCompanyID And IsNull(IsSync, 'N') <> 'Y' Order By TransactionDate, AcLocationID
+GO
+-- Auto posting: the days and locations, or the sales, not yet confirmed.
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelectAsSummary @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select DocumentDate, Counter As AcLocationID From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Group By DocumentDate, Counter Order By DocumentDate, Counter
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelect @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
+Select DocumentNo From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+GO
+-- The unconfirmed sales of a day and location, which a summary posting confirms.
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelectAsSummaryEx @DocumentDate datetime, @AcLocationID nvarchar(50) AS
+Select DocumentNo From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+GO
+-- Summary posting: the unconfirmed sales of a day and location as one document, numbered after its first sale, with
+-- amounts added up, items added up per stock and unit, payments per payment code.
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmAsSummarySelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
+Select
+    Min(DocumentNo) As DocumentNo, Max(CardID) As CardID, DocumentDate, Max(SalesPerson) As SalesPerson,
+    Max(Area) As Area, Max(ShipVia) As ShipVia, Max(ShipAttention) As ShipAttention,
+    Max(ShipAddress1) As ShipAddress1, Max(ShipAddress2) As ShipAddress2, Max(ShipAddress3) As ShipAddress3,
+    Max(ShipAddress4) As ShipAddress4, Max(ShipTel1) As ShipTel1, Max(ShipTel2) As ShipTel2, Sum(Amount) As Amount,
+    Sum(Discount) As Discount, Sum(Tax) As Tax, Max(Remark) As Remark, Max(JobNo) As JobNo,
+    Max(ControlAccount) As ControlAccount, Max(ControlDepartment) As ControlDepartment,
+    Max(DiscountAccount) As DiscountAccount, Max(DiscountDepartment) As DiscountDepartment,
+    Max(TaxAccount) As TaxAccount, Max(TaxDepartment) As TaxDepartment, Max(TrxDate) As TrxDate,
+    Max(CreateBy) As CreateBy, Max(CreateDate) As CreateDate, Max(EditBy) As EditBy, Max(EditDate) As EditDate,
+    Counter, Max(Mirror_Front) As Mirror_Front, Max(Mirror_Side1) As Mirror_Side1, Max(Mirror_Side2) As Mirror_Side2,
+    Max(Mirror_Side3) As Mirror_Side3, Max(Mirror_Back) As Mirror_Back, Max(Mirror_7Half) As Mirror_7Half,
+    Max(Mirror_Other) As Mirror_Other, Max(Install_Front_By) As Install_Front_By,
+    Max(Install_Side1_By) As Install_Side1_By, Max(Install_Side2_By) As Install_Side2_By,
+    Max(Install_Side3_By) As Install_Side3_By, Max(Install_Back_By) As Install_Back_By,
+    Max(Install_7Half_By) As Install_7Half_By, Max(Install_Other_By) As Install_Other_By, Max(Mechanic) As Mechanic,
+    Max(NewMileage) As NewMileage, Max(LastMileage) As LastMileage, Max(SalesOrder) As SalesOrder,
+    Max(Package) As Package, Sum(Card) As Card, Max(CardAccount) As CardAccount, Sum(BankCharges) As BankCharges,
+    Max(BankChargesAcc) As BankChargesAcc, Sum(Cash) As Cash, Sum(Other) As Other, Max(OtherAccount) As OtherAccount,
+    Max(DepositDate) As DepositDate, Max(ReceiptNo) As ReceiptNo, Sum(Deposit) As Deposit,
+    Max(CashDepartment) As CashDepartment, Max(CashRemark) As CashRemark, Max(CardDepartment) As CardDepartment,
+    Max(CardRemark) As CardRemark, Max(OtherDepartment) As OtherDepartment, Max(OtherRemark) As OtherRemark,
+    Max(BankChargesDept) As BankChargesDept, Max(BankChargesRemark) As BankChargesRemark, Max(ServiceID) As ServiceID,
+    Max(ServiceDesc) As ServiceDesc, Max(TableNo) As TableNo, Sum(POSCash) As POSCash, Max(Terminal) As Terminal,
+    Max(Cashier) As Cashier, Sum(TotalQty) As TotalQty, Max(IsHold) As IsHold, Sum(Tax1) As Tax1,
+    Max(Tax1Account) As Tax1Account, Max(Tax1Department) As Tax1Department, Max(BankChargesType) As BankChargesType,
+    Max(ReceiptType) As ReceiptType, Max(AllowPoint) As AllowPoint, Sum(Point1) As Point1, Sum(Point2) As Point2,
+    Sum(Point3) As Point3, Max(PointMethod) As PointMethod, Max(CollectionDate) As CollectionDate,
+    Sum(Points) As Points, Sum(PointAmount) As PointAmount, Max(Currency) As Currency,
+    Max(ExchangeRate) As ExchangeRate, Max(IsPOS) As IsPOS, Max(ExcludeDiscount) As ExcludeDiscount,
+    Max(Void) As Void, Max(CreditTermLogin) As CreditTermLogin, Sum(ControlComm) As ControlComm,
+    Sum(CardComm) As CardComm, Sum(OtherComm) As OtherComm, Sum(Change) As Change, Max(OtherBalAcc) As OtherBalAcc,
+    Max(OtherBalDept) As OtherBalDept, Max(VatDate) As VatDate, Max(VatTrxDate) As VatTrxDate,
+    Max(IsEnableVat) As IsEnableVat, Max(IsVatInclude) As IsVatInclude, Max(VatType) As VatType,
+    Max(VatRate) As VatRate, Max(ApprovalCode) As ApprovalCode, Max(CardType) As CardType,
+    Max(SupervisorLogin) As SupervisorLogin, Max(DocumentTime) As DocumentTime, Max(CardNo) As CardNo,
+    Sum(OtherBalance) As OtherBalance, Sum(Point4) As Point4, Max(VoidLogin) As VoidLogin,
+    Max(DiscountLogin) As DiscountLogin, Max(HandPhone) As HandPhone, Max(VoucherAccount) As VoucherAccount,
+    Max(VoucherDepartment) As VoucherDepartment, Sum(Voucher) As Voucher, Max(VoucherRemark) As VoucherRemark,
+    Max(CouponAccount) As CouponAccount, Max(CouponDepartment) As CouponDepartment, Sum(Coupon) As Coupon,
+    Max(CouponRemark) As CouponRemark, Max(IsMemDay) As IsMemDay, Max(IsMemBonus) As IsMemBonus,
+    Max(sAllowGST) As sAllowGST, Sum(fGSTAmt) As fGSTAmt, Max(fGSTRate) As fGSTRate, Max(GSTAcc) As GSTAcc,
+    Max(GSTDept) As GSTDept, Max(DeleteLogin) As DeleteLogin, Sum(fLocalGSTAmt) As fLocalGSTAmt,
+    Max(IsOnlineVOC) As IsOnlineVOC, Max(IsRoundCents) As IsRoundCents, Sum(RoundAmt) As RoundAmt,
+    Max(RoundDept) As RoundDept, Max(RoundAcc) As RoundAcc, Max(RefundReceiptNo) As RefundReceiptNo,
+    Max(IsGstReg) As IsGstReg, Max(IsGstPrice) As IsGstPrice, Sum(CentsAdj) As CentsAdj,
+    Sum(LocalCentsAdj) As LocalCentsAdj, Sum(fGstAdj) As fGstAdj, Sum(fLocalGstAdj) As fLocalGstAdj,
+    Max(IsIntegrate) As IsIntegrate, Max(DepositNo) As DepositNo, Max(IsCheque) As IsCheque,
+    Max(IsExportCSV) As IsExportCSV, Sum(fGSTAmtExc) As fGSTAmtExc, Sum(fLocalGSTAmtExc) As fLocalGSTAmtExc,
+    Max(IsImpExp) As IsImpExp, Max(IsCapGoods) As IsCapGoods, Sum(Tax1fGSTAmt) As Tax1fGSTAmt,
+    Sum(Tax1WGST) As Tax1WGST, Sum(Tax1WOGST) As Tax1WOGST, Max(IsTax1CompoundTax) As IsTax1CompoundTax,
+    Max(Tax1AcGstTaxCode) As Tax1AcGstTaxCode
+From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Group By DocumentDate, Counter
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsdAsSummarySelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
+Select
+    Min(Min(h.DocumentNo)) Over () As DocumentNo, Row_Number() Over (Order By d.StockID, d.UOM) As ItemNo, d.StockID,
+    Sum(d.Qty) As Qty, Max(d.Cost) As Cost, Max(d.Price) As Price, Sum(d.Discount) As Discount, Max(d.Notes) As Notes,
+    Max(d.Account) As Account, Max(d.Department) As Department, Max(d.CreateBy) As CreateBy,
+    Max(d.CreateDate) As CreateDate, Max(d.EditBy) As EditBy, Max(d.EditDate) As EditDate,
+    Max(d.Discount1) As Discount1, Max(d.Discount2) As Discount2, Sum(d.CalTax) As CalTax,
+    Max(d.Mechanic1) As Mechanic1, Sum(d.Commission1) As Commission1, Max(d.Mechanic2) As Mechanic2,
+    Sum(d.Commission2) As Commission2, d.UOM, Max(d.BaseUom) As BaseUom, Max(d.Operator) As Operator,
+    Max(d.Conversion_Rate) As Conversion_Rate, Sum(d.UomQty) As UomQty, Max(d.MatchType) As MatchType,
+    Max(d.MatchDocument) As MatchDocument, Max(d.Item) As Item, Max(d.JobNo) As JobNo, Max(d.FOC) As FOC,
+    Sum(d.StkPoint1) As StkPoint1, Sum(d.StkPoint2) As StkPoint2, Sum(d.StkPoint3) As StkPoint3,
+    Max(d.StkPointMethod) As StkPointMethod, Max(d.IsWeight) As IsWeight, Max(d.MixID) As MixID,
+    Max(d.BatchNo) As BatchNo, Max(d.ExpiryDate) As ExpiryDate, Max(d.IsPwp) As IsPwp, Max(d.IsFreeOne) As IsFreeOne,
+    Max(d.MinPriceLogin) As MinPriceLogin, Max(d.PriceCommissionRate) As PriceCommissionRate,
+    Max(d.TradeIn) As TradeIn, Max(d.RefNo) As RefNo, Max(d.Brand) As Brand, Max(d.ItemCardComm) As ItemCardComm,
+    Max(d.OriginalCost) As OriginalCost, Max(d.ISBN) As ISBN, Max(d.StkCurrency) As StkCurrency,
+    Max(d.StkRate) As StkRate, Max(d.ForeignPrice) As ForeignPrice, Sum(d.GWeight) As GWeight,
+    Sum(d.ItemAmount) As ItemAmount, Sum(d.ItemTotal) As ItemTotal, Max(d.NegativeQtyLogin) As NegativeQtyLogin,
+    Max(d.RHeight) As RHeight, Max(d.RWidth) As RWidth, Max(d.RPrice) As RPrice, Max(d.RSquare) As RSquare,
+    Sum(d.StkPoint4) As StkPoint4, Sum(d.StkPoints) As StkPoints, Sum(d.StkPointAmt) As StkPointAmt,
+    Max(d.IsWeightItem) As IsWeightItem, Max(d.IsVoid) As IsVoid, Max(d.Package) As Package,
+    Max(d.PackageItemNo) As PackageItemNo, Max(d.DiscountLogin) As DiscountLogin, Null As RecNo,
+    Max(d.FirstCost) As FirstCost, Max(d.RowNo) As RowNo, Max(d.MinimumPrice) As MinimumPrice,
+    Max(d.PromoType) As PromoType, Max(d.SmCode) As SmCode, Max(d.IsMemDisc) As IsMemDisc,
+    Max(d.BonusRate) As BonusRate, Sum(d.fGSTAmt) As fGSTAmt, Max(d.sIsGSTCom) As sIsGSTCom,
+    Max(d.ChgPriceLogin) As ChgPriceLogin, Max(d.MaxDiscPercD) As MaxDiscPercD, Sum(d.SuperDiscount) As SuperDiscount,
+    Max(d.SuperDiscountPerc) As SuperDiscountPerc, Sum(d.fLocalGSTAmt) As fLocalGSTAmt, Max(d.MaxDiscD) As MaxDiscD,
+    Max(d.GSTAccD) As GSTAccD, Max(d.GSTRateD) As GSTRateD, Max(d.GSTDeptD) As GSTDeptD,
+    Max(d.PriceInput) As PriceInput, Max(d.PriceWGST) As PriceWGST, Max(d.PriceWOGST) As PriceWOGST,
+    Sum(d.DiscWGST) As DiscWGST, Sum(d.DiscWOGST) As DiscWOGST, Sum(d.ItemTotalWGST) As ItemTotalWGST,
+    Max(d.IsZeroPriceTradeIn) As IsZeroPriceTradeIn, Max(d.IsSerialNoFrTradeIn) As IsSerialNoFrTradeIn,
+    Max(d.sIsGSTItem) As sIsGSTItem, Max(d.AcGstTaxCode) As AcGstTaxCode, Max(d.IsGSTTaxExc) As IsGSTTaxExc
+From AcConfirmSalesCSD d Join AcConfirmSalesCSM h On h.DocumentNo = d.DocumentNo
+Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Group By d.StockID, d.UOM
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmPaymentAsSummarySelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
+Select Min(Min(h.DocumentNo)) Over () As DocumentNo, Row_Number() Over (Order By p.AcPaymentCode) As ItemNo, p.AcPaymentCode,
+    Sum(p.Amount) As Amount, Max(p.CardNo) As CardNo, Max(p.ApprovalCode) As ApprovalCode, Sum(p.BankCharges) As BankCharges,
+    Max(p.BankName) As BankName, Max(p.CardName) As CardName, Max(p.PaymentType) As PaymentType, g.GLCode
+From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
+    Left Join AcGLPaymentMapping g On g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode
+Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Group By p.AcPaymentCode, g.GLCode
+GO
+-- Detail posting: each unconfirmed sale of a day and location, or one sale, with its items and payments.
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmAsDetailSelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
+Select * From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmAsDetailAutoSelect @DocumentNo nvarchar(50) AS
+Select * From AcConfirmSalesCSM Where DocumentNo = @DocumentNo
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsdAsDetailSelect @DocumentNo nvarchar(50) AS
+Select * From AcConfirmSalesCSD Where DocumentNo = @DocumentNo Order By ItemNo
+GO
+-- A payment's GLCode is its payment code's mapping.
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmPaymentAsDetailSelect @DocumentNo nvarchar(50) AS
+Select p.*, g.GLCode From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
+    Left Join AcGLPaymentMapping g On g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode
+Where p.DocumentNo = @DocumentNo Order By p.ItemNo
+GO
+CREATE PROCEDURE pfSyncSQLPostSalesAcCsmConfirm @DocumentNo nvarchar(50), @RefNo nvarchar(50), @CreateBy nvarchar(50), @CreateDate datetime,
+    @EditBy nvarchar(50), @EditDate datetime, @Stamp int AS
+Insert Into AcConfirmSalesCSMConfirm Values (@DocumentNo, @RefNo, @CreateBy, @CreateDate, @EditBy, @EditDate, @Stamp)
 GO
 
 -- ==== Member Point Posting and ReSync Member Point (sql90020SyncMemberPoint, sql90060ReSyncMemberPoint) ====

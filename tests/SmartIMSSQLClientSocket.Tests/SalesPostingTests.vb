@@ -1,0 +1,162 @@
+''' <summary>The Sales Summary Posting panel, run by its button and one timer tick, against the stand-ins.</summary>
+<Collection("stand-ins")>
+Public Class SalesPostingTests
+
+    <Fact>
+    Public Sub ManualSummaryPostsADayAsOneDocumentConfirmsItsSalesAndPostsNothingTwice()
+        StandIns.Login()
+        Put("AcLocation", "AcLocationID", "CS-L1", "AcCompanyID", "HQ")
+        Put("AcLocationJobAs", "AcLocationID", "CS-L1", "JobNo", "CS-JOB1", "CreateBy", "ADMIN", "CreateDate", #3/1/2024#)
+        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-CASH", "GLCode", "300-000")
+        PutSale("CS-S0", #3/4/2024#, "CS-L1", 5D, "CS-CASH")
+        Put("AcConfirmSalesCSMConfirm", "DocumentNo", "CS-S0", "RefNo", "CS-S0")
+        PutSale("CS-S1", #3/4/2024#, "CS-L1", 10.5D, "CS-CASH")
+        PutSale("CS-S2", #3/4/2024#, "CS-L1", 20.25D, "CS-CASH")
+        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-DAY1", "AcCompanyID", "HQ", "AcLocationID", "CS-L1", "TransactionDate", #3/4/2024#)
+        Put("AcCSMIncomplete", "DocumentNo", "CS-I1", "AcCompanyID", "HQ", "DocumentDate", #3/4/2024#, "AcLocationID", "CS-L1", "AcPersonalID", "CS-CASHIER")
+        Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 1, "AcStockID", "CS-STK", "ItemQuantity", 1, "ItemTotal", 4)
+        Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 2, "AcStockID", "CS-STK2", "ItemQuantity", 3, "ItemTotal", 6)
+        Dim posted As Integer = PostCalls()
+        Using panel As New sql90010SyncConfirmSales
+            For run As Integer = 1 To 2
+                StandIns.Click(panel.btnUpload)
+                StandIns.Tick(panel)
+                Assert.Equal("", panel.ProcessLog.Text)
+                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+            Next
+        End Using
+        Assert.Equal({"CS-S1 30.75 CS-L1"}, Rows(Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where Counter = 'CS-L1'")))
+        Assert.Equal({"CS-S1 1 CS-STK 4 30.75"}, Rows(Pos("Select DocumentNo, ItemNo, StockID, Qty, ItemTotal From AcCSDiCenterUpload Where DocumentNo = 'CS-S1'")))
+        Assert.Equal({"CS-S1 1 CS-CASH 30.75 300-000"}, Rows(Pos("Select DocumentNo, ItemNo, AcPaymentCode, Amount, GLCode From AcCSMPaymentiCenterUpload Where DocumentNo = 'CS-S1'")))
+        Assert.Equal({"CS-S0 CS-S0", "CS-S1 CS-S1", "CS-S2 CS-S1"}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-S_' Order By DocumentNo")))
+        Assert.Equal({"Y"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-DAY1'")))
+        Assert.Equal({"CS-JOB1 CS-JOB1"}, Rows(Pos("Select Code, Description From AcJob Where Code = 'CS-JOB1'")))
+        Assert.Equal({"CS-I1 CS-CASHIER CS-L1"}, Rows(Pos("Select DocumentNo, CashierID, Counter From AcCSMCheck Where DocumentNo = 'CS-I1'")))
+        Assert.Equal({"1 CS-STK 1 4", "2 CS-STK2 3 6"}, Rows(Pos("Select RecNo, StockID, UomQty, ItemTotal From AcCSDCheck Where DocumentNo = 'CS-I1' Order By RecNo")))
+        Assert.Equal({"CS-I1"}, Rows(ICenter("Select RefNo From AcCSMIncompleteConfirm Where DocumentNo = 'CS-I1'")))
+        Assert.Equal(posted + 2, PostCalls())
+    End Sub
+
+    ''' <summary>HQ's posting action and method pick the routine: summary posts a day as one document, detail each sale.</summary>
+    <Theory>
+    <InlineData("MANUAL", "DETAIL", "CS-MD")>
+    <InlineData("AUTO", "SUMMARY", "CS-AS")>
+    <InlineData("AUTO", "DETAIL", "CS-AD")>
+    Public Sub TheCompanySettingPicksThePostingRoutine(ByVal action As String, ByVal method As String, ByVal location As String)
+        StandIns.Login()
+        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", location, "GLCode", "301-000")
+        PutSale(location & "1", #3/5/2024#, location, 7D, location)
+        PutSale(location & "2", #3/5/2024#, location, 8D, location)
+        If action = "MANUAL" Then Put("AcConfirmSalesM", "AcConfirmSalesMID", location, "AcCompanyID", "HQ", "AcLocationID", location, "TransactionDate", #3/5/2024#)
+        SetPosting(action, method)
+        Try
+            Using panel As New sql90010SyncConfirmSales
+                StandIns.Click(panel.btnUpload)
+                StandIns.Tick(panel)
+                Assert.Equal("", panel.ProcessLog.Text)
+            End Using
+        Finally
+            SetPosting("MANUAL", "SUMMARY")
+        End Try
+        Dim first As String = location & "1", second As String = location & "2"
+        Dim posted As String() = If(method = "SUMMARY", {first & " 15 " & location}, {first & " 7 " & location, second & " 8 " & location})
+        Assert.Equal(posted, Rows(Pos("Select h.DocumentNo, h.Amount, AcPaymentCode From AcCSMiCenterUpload h Join AcCSMPaymentiCenterUpload p On p.DocumentNo = h.DocumentNo Where Counter = '" & location & "' Order By h.DocumentNo")))
+        Assert.Equal({first & " " & first, second & " " & If(method = "SUMMARY", first, second)}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like '" & location & "%' Order By DocumentNo")))
+    End Sub
+
+    <Fact>
+    Public Sub AnUnmappedPaymentCodeFailsTheRunBeforeAnySaleIsPosted()
+        StandIns.Login()
+        PutSale("CS-U1", #3/6/2024#, "CS-U", 9D, "CS-NOMAP")
+        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-U", "AcCompanyID", "HQ", "AcLocationID", "CS-U", "TransactionDate", #3/6/2024#)
+        Try
+            Using panel As New sql90010SyncConfirmSales
+                StandIns.Click(panel.btnUpload)
+                StandIns.Tick(panel)
+                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+                Assert.Contains("not set in GL Payment Mapping:" & Environment.NewLine & "CS-NOMAP", panel.ProcessLog.Text)
+            End Using
+            Assert.Empty(Rows(Pos("Select DocumentNo From AcCSMiCenterUpload Where Counter = 'CS-U'")))
+            Dim log As String() = Rows(ICenter("Select SyncStatus, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'ConfirmSales'"))
+            Assert.StartsWith("Failed ", log(0))
+            Assert.Contains("CS-NOMAP", log(0))
+        Finally
+            For Each table As String In {"AcConfirmSalesCSM", "AcConfirmSalesCSD", "AcConfirmSalesCSMPayment", "AcConfirmSalesM"}
+                StandIns.Run(New SmartCommand("Delete From " & table & " Where " & If(table = "AcConfirmSalesM", "AcConfirmSalesMID = 'CS-U'", "DocumentNo = 'CS-U1'")))
+            Next
+        End Try
+    End Sub
+
+    ''' <summary>A day whose upload fails in POS is rolled back whole, left unconfirmed in i-Center, and posted by a later run.</summary>
+    <Fact>
+    Public Sub AFailedUploadConfirmsNothingAndIsPostedByALaterRun()
+        StandIns.Login()
+        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-R", "GLCode", "302-000")
+        PutSale("CS-R1", #3/7/2024#, "CS-R", 5D, "CS-R")
+        PutSale("CS-R2", #3/7/2024#, "CS-R", 6D, "CS-R")
+        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-R", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/7/2024#)
+        Pos("Insert Into AcCSMiCenterUpload (DocumentNo, Counter) Values ('CS-R1', 'CS-OLD')")
+        Using panel As New sql90010SyncConfirmSales
+            StandIns.Click(panel.btnUpload)
+            StandIns.Tick(panel)
+            Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+            Assert.Contains("AcCSMiCenterUpload", panel.ProcessLog.Text)
+            Assert.Empty(Rows(Pos("Select DocumentNo From AcCSMPaymentiCenterUpload Where DocumentNo = 'CS-R1'")))
+            Assert.Empty(Rows(ICenter("Select DocumentNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-R_'")))
+            Assert.Equal({"N"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-R'")))
+            Pos("Delete From AcCSMiCenterUpload Where DocumentNo = 'CS-R1'")
+            StandIns.Click(panel.btnUpload)
+            StandIns.Tick(panel)
+            Assert.Equal("", panel.ProcessLog.Text)
+        End Using
+        Assert.Equal({"CS-R1 11 CS-R"}, Rows(Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where DocumentNo = 'CS-R1'")))
+        Assert.Equal({"CS-R1 CS-R1", "CS-R2 CS-R1"}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-R_' Order By DocumentNo")))
+        Assert.Equal({"Y"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-R'")))
+    End Sub
+
+    ''' <summary>A cash sale of company HQ in i-Center: one line of two units of CS-STK and one payment of the amount.</summary>
+    Private Shared Sub PutSale(ByVal doc As String, ByVal day As Date, ByVal location As String, ByVal amount As Decimal, ByVal code As String)
+        Put("AcConfirmSalesCSM", "AcCompanyID", "HQ", "DocumentNo", doc, "DocumentDate", day, "Counter", location, "Amount", amount, "Cash", amount)
+        Put("AcConfirmSalesCSD", "DocumentNo", doc, "ItemNo", 1, "StockID", "CS-STK", "UOM", "PCS", "Qty", 2, "Price", amount / 2, "ItemTotal", amount)
+        Put("AcConfirmSalesCSMPayment", "DocumentNo", doc, "ItemNo", 1, "AcPaymentCode", code, "Amount", amount)
+    End Sub
+
+    Private Shared Sub SetPosting(ByVal action As String, ByVal method As String)
+        Dim cmd As New SmartCommand("Update AcCompanySystemSetting Set SmartSQLPostingAction = @Action#s, SmartSQLPostingMethod = @Method#s Where AcCompanyID = 'HQ'")
+        cmd.SetParameter("Action", action)
+        cmd.SetParameter("Method", method)
+        StandIns.Run(cmd)
+    End Sub
+
+    ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
+    Private Shared Sub Put(ByVal table As String, ByVal ParamArray pairs() As Object)
+        Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
+        Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
+            String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
+        For i As Integer = 0 To names.Length - 1
+            cmd.SetParameter(names(i), pairs(2 * i + 1))
+        Next
+        StandIns.Run(cmd)
+    End Sub
+
+    Private Shared Function Pos(ByVal sql As String) As DataTable
+        Return New SmartSQLClientCommand(sql).ExecuteDataTable()
+    End Function
+
+    Private Shared Function ICenter(ByVal sql As String) As DataTable
+        Dim errs As New SmartAccErrMsgList
+        ICenter = New SmartCommand(sql).ExecuteDataTable(errs)
+        Assert.Equal("", errs.Text)
+    End Function
+
+    ''' <summary>Each row as its values joined by spaces, numbers without trailing zeros.</summary>
+    Private Shared Function Rows(ByVal dt As DataTable) As String()
+        Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) String.Format("{0:0.####}", v)))).ToArray()
+    End Function
+
+    ''' <summary>The calls of PfPostICenterSalesUpload so far, which the POS stand-in records as rows (none before the first).</summary>
+    Private Shared Function PostCalls() As Integer
+        Return New SmartSQLClientCommand("Select CallTime From PfPostICenterSalesUpload").ExecuteDataTable(New SmartAccErrMsgList).Rows.Count
+    End Function
+
+End Class
