@@ -25,15 +25,15 @@ Public Class SalesPostingTests
                 Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
             Next
         End Using
-        Assert.Equal({"CS-S1 30.75 CS-L1"}, Rows(Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where Counter = 'CS-L1'")))
-        Assert.Equal({"CS-S1 1 CS-STK 4 30.75"}, Rows(Pos("Select DocumentNo, ItemNo, StockID, Qty, ItemTotal From AcCSDiCenterUpload Where DocumentNo = 'CS-S1'")))
-        Assert.Equal({"CS-S1 1 CS-CASH 30.75 300-000"}, Rows(Pos("Select DocumentNo, ItemNo, AcPaymentCode, Amount, GLCode From AcCSMPaymentiCenterUpload Where DocumentNo = 'CS-S1'")))
-        Assert.Equal({"CS-S0 CS-S0", "CS-S1 CS-S1", "CS-S2 CS-S1"}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-S_' Order By DocumentNo")))
-        Assert.Equal({"Y"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-DAY1'")))
-        Assert.Equal({"CS-JOB1 CS-JOB1"}, Rows(Pos("Select Code, Description From AcJob Where Code = 'CS-JOB1'")))
-        Assert.Equal({"CS-I1 CS-CASHIER CS-L1"}, Rows(Pos("Select DocumentNo, CashierID, Counter From AcCSMCheck Where DocumentNo = 'CS-I1'")))
-        Assert.Equal({"1 CS-STK 1 4", "2 CS-STK2 3 6"}, Rows(Pos("Select RecNo, StockID, UomQty, ItemTotal From AcCSDCheck Where DocumentNo = 'CS-I1' Order By RecNo")))
-        Assert.Equal({"CS-I1"}, Rows(ICenter("Select RefNo From AcCSMIncompleteConfirm Where DocumentNo = 'CS-I1'")))
+        Assert.Equal({"CS-S1 30.75 CS-L1"}, Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where Counter = @V0#s", "CS-L1"))
+        Assert.Equal({"CS-S1 1 CS-STK 4 30.75"}, Pos("Select DocumentNo, ItemNo, StockID, Qty, ItemTotal From AcCSDiCenterUpload Where DocumentNo = @V0#s", "CS-S1"))
+        Assert.Equal({"CS-S1 1 CS-CASH 30.75 300-000"}, Pos("Select DocumentNo, ItemNo, AcPaymentCode, Amount, GLCode From AcCSMPaymentiCenterUpload Where DocumentNo = @V0#s", "CS-S1"))
+        Assert.Equal({"CS-S0 CS-S0", "CS-S1 CS-S1", "CS-S2 CS-S1"}, ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like @V0#s Order By DocumentNo", "CS-S_"))
+        Assert.Equal({"Y"}, ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = @V0#s", "CS-DAY1"))
+        Assert.Equal({"CS-JOB1 CS-JOB1"}, Pos("Select Code, Description From AcJob Where Code = @V0#s", "CS-JOB1"))
+        Assert.Equal({"CS-I1 CS-CASHIER CS-L1"}, Pos("Select DocumentNo, CashierID, Counter From AcCSMCheck Where DocumentNo = @V0#s", "CS-I1"))
+        Assert.Equal({"1 CS-STK 1 4", "2 CS-STK2 3 6"}, Pos("Select RecNo, StockID, UomQty, ItemTotal From AcCSDCheck Where DocumentNo = @V0#s Order By RecNo", "CS-I1"))
+        Assert.Equal({"CS-I1"}, ICenter("Select RefNo From AcCSMIncompleteConfirm Where DocumentNo = @V0#s", "CS-I1"))
         Assert.Equal(posted + 2, PostCalls())
     End Sub
 
@@ -60,8 +60,8 @@ Public Class SalesPostingTests
         End Try
         Dim first As String = location & "1", second As String = location & "2"
         Dim posted As String() = If(method = "SUMMARY", {first & " 15 " & location}, {first & " 7 " & location, second & " 8 " & location})
-        Assert.Equal(posted, Rows(Pos("Select h.DocumentNo, h.Amount, AcPaymentCode From AcCSMiCenterUpload h Join AcCSMPaymentiCenterUpload p On p.DocumentNo = h.DocumentNo Where Counter = '" & location & "' Order By h.DocumentNo")))
-        Assert.Equal({first & " " & first, second & " " & If(method = "SUMMARY", first, second)}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like '" & location & "%' Order By DocumentNo")))
+        Assert.Equal(posted, Pos("Select h.DocumentNo, h.Amount, AcPaymentCode From AcCSMiCenterUpload h Join AcCSMPaymentiCenterUpload p On p.DocumentNo = h.DocumentNo Where Counter = @V0#s Order By h.DocumentNo", location))
+        Assert.Equal({first & " " & first, second & " " & If(method = "SUMMARY", first, second)}, ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like @V0#s Order By DocumentNo", location & "_"))
     End Sub
 
     <Fact>
@@ -76,13 +76,13 @@ Public Class SalesPostingTests
                 Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
                 Assert.Contains("not set in GL Payment Mapping:" & Environment.NewLine & "CS-NOMAP", panel.ProcessLog.Text)
             End Using
-            Assert.Empty(Rows(Pos("Select DocumentNo From AcCSMiCenterUpload Where Counter = 'CS-U'")))
-            Dim log As String() = Rows(ICenter("Select SyncStatus, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'ConfirmSales'"))
+            Assert.Empty(Pos("Select DocumentNo From AcCSMiCenterUpload Where Counter = @V0#s", "CS-U"))
+            Dim log As String() = ICenter("Select SyncStatus, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = @V0#s And AcClientSocketSQLSyncID = @V1#s", "SOCKET01", "ConfirmSales")
             Assert.StartsWith("Failed ", log(0))
             Assert.Contains("CS-NOMAP", log(0))
         Finally
-            For Each table As String In {"AcConfirmSalesCSM", "AcConfirmSalesCSD", "AcConfirmSalesCSMPayment", "AcConfirmSalesM"}
-                StandIns.Run(New SmartCommand("Delete From " & table & " Where " & If(table = "AcConfirmSalesM", "AcConfirmSalesMID = 'CS-U'", "DocumentNo = 'CS-U1'")))
+            For Each table As String In {"AcConfirmSalesCSM Where DocumentNo", "AcConfirmSalesCSD Where DocumentNo", "AcConfirmSalesCSMPayment Where DocumentNo", "AcConfirmSalesM Where AcConfirmSalesMID"}
+                StandIns.Run(Bind(New SmartCommand("Delete From " & table & " Like @V0#s"), "CS-U%"))
             Next
         End Try
     End Sub
@@ -95,23 +95,24 @@ Public Class SalesPostingTests
         PutSale("CS-R1", #3/7/2024#, "CS-R", 5D, "CS-R")
         PutSale("CS-R2", #3/7/2024#, "CS-R", 6D, "CS-R")
         Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-R", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/7/2024#)
-        Pos("Insert Into AcCSMiCenterUpload (DocumentNo, Counter) Values ('CS-R1', 'CS-OLD')")
+        Pos("Insert Into AcCSMPaymentiCenterUpload (DocumentNo, ItemNo, AcPaymentCode) Values (@V0#s, 1, @V1#s)", "CS-R1", "CS-OLD")
         Using panel As New sql90010SyncConfirmSales
             StandIns.Click(panel.btnUpload)
             StandIns.Tick(panel)
             Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
-            Assert.Contains("AcCSMiCenterUpload", panel.ProcessLog.Text)
-            Assert.Empty(Rows(Pos("Select DocumentNo From AcCSMPaymentiCenterUpload Where DocumentNo = 'CS-R1'")))
-            Assert.Empty(Rows(ICenter("Select DocumentNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-R_'")))
-            Assert.Equal({"N"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-R'")))
-            Pos("Delete From AcCSMiCenterUpload Where DocumentNo = 'CS-R1'")
+            Assert.Contains("AcCSMPaymentiCenterUpload", panel.ProcessLog.Text)
+            Assert.Empty(Pos("Select DocumentNo From AcCSMiCenterUpload Where DocumentNo = @V0#s", "CS-R1"))
+            Assert.Empty(Pos("Select DocumentNo From AcCSDiCenterUpload Where DocumentNo = @V0#s", "CS-R1"))
+            Assert.Empty(ICenter("Select DocumentNo From AcConfirmSalesCSMConfirm Where DocumentNo Like @V0#s", "CS-R_"))
+            Assert.Equal({"N"}, ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = @V0#s", "CS-R"))
+            Pos("Delete From AcCSMPaymentiCenterUpload Where DocumentNo = @V0#s", "CS-R1")
             StandIns.Click(panel.btnUpload)
             StandIns.Tick(panel)
             Assert.Equal("", panel.ProcessLog.Text)
         End Using
-        Assert.Equal({"CS-R1 11 CS-R"}, Rows(Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where DocumentNo = 'CS-R1'")))
-        Assert.Equal({"CS-R1 CS-R1", "CS-R2 CS-R1"}, Rows(ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like 'CS-R_' Order By DocumentNo")))
-        Assert.Equal({"Y"}, Rows(ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = 'CS-R'")))
+        Assert.Equal({"CS-R1 11 CS-R 11"}, Pos("Select h.DocumentNo, h.Amount, AcPaymentCode, p.Amount From AcCSMiCenterUpload h Join AcCSMPaymentiCenterUpload p On p.DocumentNo = h.DocumentNo Where h.DocumentNo = @V0#s", "CS-R1"))
+        Assert.Equal({"CS-R1 CS-R1", "CS-R2 CS-R1"}, ICenter("Select DocumentNo, RefNo From AcConfirmSalesCSMConfirm Where DocumentNo Like @V0#s Order By DocumentNo", "CS-R_"))
+        Assert.Equal({"Y"}, ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = @V0#s", "CS-R"))
     End Sub
 
     ''' <summary>A cash sale of company HQ in i-Center: one line of two units of CS-STK and one payment of the amount.</summary>
@@ -122,10 +123,7 @@ Public Class SalesPostingTests
     End Sub
 
     Private Shared Sub SetPosting(ByVal action As String, ByVal method As String)
-        Dim cmd As New SmartCommand("Update AcCompanySystemSetting Set SmartSQLPostingAction = @Action#s, SmartSQLPostingMethod = @Method#s Where AcCompanyID = 'HQ'")
-        cmd.SetParameter("Action", action)
-        cmd.SetParameter("Method", method)
-        StandIns.Run(cmd)
+        StandIns.Run(Bind(New SmartCommand("Update AcCompanySystemSetting Set SmartSQLPostingAction = @V0#s, SmartSQLPostingMethod = @V1#s Where AcCompanyID = @V2#s"), action, method, "HQ"))
     End Sub
 
     ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
@@ -139,17 +137,25 @@ Public Class SalesPostingTests
         StandIns.Run(cmd)
     End Sub
 
-    Private Shared Function Pos(ByVal sql As String) As DataTable
-        Return New SmartSQLClientCommand(sql).ExecuteDataTable()
+    ''' <summary>cmd with the values as its parameters @V0, @V1, ...</summary>
+    Private Shared Function Bind(Of T As SmartCommand)(ByVal cmd As T, ByVal ParamArray values() As String) As T
+        For i As Integer = 0 To values.Length - 1
+            cmd.SetParameter("V" & i, values(i))
+        Next
+        Return cmd
     End Function
 
-    Private Shared Function ICenter(ByVal sql As String) As DataTable
+    ''' <summary>The rows of sql run on POS with values bound, each as its values joined by spaces (numbers without trailing zeros).</summary>
+    Private Shared Function Pos(ByVal sql As String, ByVal ParamArray values() As String) As String()
+        Return Rows(Bind(New SmartSQLClientCommand(sql), values).ExecuteDataTable())
+    End Function
+
+    Private Shared Function ICenter(ByVal sql As String, ByVal ParamArray values() As String) As String()
         Dim errs As New SmartAccErrMsgList
-        ICenter = New SmartCommand(sql).ExecuteDataTable(errs)
+        ICenter = Rows(Bind(New SmartCommand(sql), values).ExecuteDataTable(errs))
         Assert.Equal("", errs.Text)
     End Function
 
-    ''' <summary>Each row as its values joined by spaces, numbers without trailing zeros.</summary>
     Private Shared Function Rows(ByVal dt As DataTable) As String()
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) String.Format("{0:0.####}", v)))).ToArray()
     End Function
