@@ -229,12 +229,14 @@ GO
 CREATE PROCEDURE pfSyncSQLSalesManualAcPaymentCodeCheck @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
 Select Distinct p.AcPaymentCode From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
     Join AcConfirmSalesM m On m.AcCompanyID = h.AcCompanyID And m.AcLocationID = h.Counter And m.TransactionDate = h.DocumentDate
-Where h.AcCompanyID = @AcCompanyID And IsNull(m.IsSync, 'N') <> 'Y' And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Where h.AcCompanyID = @AcCompanyID And IsNull(m.IsSync, 'N') <> 'Y'
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
     And Not Exists (Select 1 From AcGLPaymentMapping g Where g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode)
 GO
 CREATE PROCEDURE pfSyncSQLSalesAutoAcPaymentCodeCheck @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
 Select Distinct p.AcPaymentCode From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
-Where h.AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Where h.AcCompanyID = @AcCompanyID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
     And Not Exists (Select 1 From AcGLPaymentMapping g Where g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode)
 GO
 CREATE PROCEDURE pfSyncSQLAcConfirmSalesMSelect @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
@@ -243,15 +245,18 @@ Where AcCompanyID = @AcCompanyID And IsNull(IsSync, 'N') <> 'Y' Order By Transac
 GO
 -- Auto posting: the days and locations, or the sales, not yet confirmed.
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelectAsSummary @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
-Select DocumentDate, Counter As AcLocationID From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Select DocumentDate, Counter As AcLocationID From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
 Group By DocumentDate, Counter Order By DocumentDate, Counter
 GO
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelect @AcCompanyID nvarchar(50), @AcClientSocketSQLID nvarchar(50) AS
-Select DocumentNo From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+Select DocumentNo From AcConfirmSalesCSM h Where AcCompanyID = @AcCompanyID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
 GO
 -- The unconfirmed sales of a day and location, which a summary posting confirms.
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmToConfirmSelectAsSummaryEx @DocumentDate datetime, @AcLocationID nvarchar(50) AS
-Select DocumentNo From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+Select DocumentNo From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
 GO
 -- Summary posting: the unconfirmed sales of a day and location as one document, numbered after its first sale, with
 -- amounts added up, items added up per stock and unit, payments per payment code.
@@ -308,7 +313,8 @@ Select
     Max(IsImpExp) As IsImpExp, Max(IsCapGoods) As IsCapGoods, Sum(Tax1fGSTAmt) As Tax1fGSTAmt,
     Sum(Tax1WGST) As Tax1WGST, Sum(Tax1WOGST) As Tax1WOGST, Max(IsTax1CompoundTax) As IsTax1CompoundTax,
     Max(Tax1AcGstTaxCode) As Tax1AcGstTaxCode
-From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
 Group By DocumentDate, Counter
 GO
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsdAsSummarySelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
@@ -345,7 +351,8 @@ Select
     Max(d.IsZeroPriceTradeIn) As IsZeroPriceTradeIn, Max(d.IsSerialNoFrTradeIn) As IsSerialNoFrTradeIn,
     Max(d.sIsGSTItem) As sIsGSTItem, Max(d.AcGstTaxCode) As AcGstTaxCode, Max(d.IsGSTTaxExc) As IsGSTTaxExc
 From AcConfirmSalesCSD d Join AcConfirmSalesCSM h On h.DocumentNo = d.DocumentNo
-Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
 Group By d.StockID, d.UOM
 GO
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmPaymentAsSummarySelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
@@ -354,12 +361,14 @@ Select Min(Min(h.DocumentNo)) Over () As DocumentNo, Row_Number() Over (Order By
     Max(p.BankName) As BankName, Max(p.CardName) As CardName, Max(p.PaymentType) As PaymentType, g.GLCode
 From AcConfirmSalesCSMPayment p Join AcConfirmSalesCSM h On h.DocumentNo = p.DocumentNo
     Left Join AcGLPaymentMapping g On g.AcCompanyID = h.AcCompanyID And g.AcPaymentCode = p.AcPaymentCode
-Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
+Where h.DocumentDate = @DocumentDate And h.Counter = @AcLocationID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo)
 Group By p.AcPaymentCode, g.GLCode
 GO
 -- Detail posting: each unconfirmed sale of a day and location, or one sale, with its items and payments.
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmAsDetailSelect @DocumentDate datetime, @AcLocationID nvarchar(50) AS
-Select * From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
+Select * From AcConfirmSalesCSM h Where DocumentDate = @DocumentDate And Counter = @AcLocationID
+    And Not Exists (Select 1 From AcConfirmSalesCSMConfirm c Where c.DocumentNo = h.DocumentNo) Order By DocumentNo
 GO
 CREATE PROCEDURE pfSyncSQLPostSalesAcCsmAsDetailAutoSelect @DocumentNo nvarchar(50) AS
 Select * From AcConfirmSalesCSM Where DocumentNo = @DocumentNo
