@@ -5,8 +5,8 @@ Public Class DepositSalesTests
     <Fact>
     Public Sub UploadBringsTwoDepositsWithItemsAndPaymentsIntoPOSOnce()
         StandIns.Login()
-        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CASH", "GLCode", "310-000")
-        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CARD", "GLCode", "320-000")
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CASH", "GLCode", "310-000")
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CARD", "GLCode", "320-000")
         PutDeposit("DP-1", 100D, "DP-CASH")
         PutDeposit("DP-2", 60D, "DP-CASH", "DP-CARD")
         Dim posted As Integer = PostCalls()
@@ -59,24 +59,13 @@ Public Class DepositSalesTests
 
     ''' <summary>A deposit of company HQ in i-Center: one item of two units and one equal payment per payment code.</summary>
     Private Shared Sub PutDeposit(ByVal doc As String, ByVal amount As Decimal, ByVal ParamArray codes() As String)
-        Put("AcCSMDeposit", "AcCompanyID", "HQ", "DocumentNo", doc, "CardID", "DP-CUST", "DocumentDate", #5/6/2024#, "Amount", amount, "Deposit", amount,
+        StandIns.Put("AcCSMDeposit", "AcCompanyID", "HQ", "DocumentNo", doc, "CardID", "DP-CUST", "DocumentDate", #5/6/2024#, "Amount", amount, "Deposit", amount,
             "DepositRemark", "cake", "CreateBy", "ADMIN", "CreateDate", #5/6/2024 10:30:00 AM#)
-        Put("AcCSDDeposit", "DocumentNo", doc, "ItemNo", 1, "StockID", "DP-CAKE", "Qty", 2, "Price", amount / 2)
+        StandIns.Put("AcCSDDeposit", "DocumentNo", doc, "ItemNo", 1, "StockID", "DP-CAKE", "Qty", 2, "Price", amount / 2)
         For i As Integer = 0 To codes.Length - 1
-            Put("AcCSMPaymentDeposit", "DocumentNo", doc, "ItemNo", i + 1, "AcPaymentCode", codes(i), "Amount", amount / codes.Length,
+            StandIns.Put("AcCSMPaymentDeposit", "DocumentNo", doc, "ItemNo", i + 1, "AcPaymentCode", codes(i), "Amount", amount / codes.Length,
                 "DepositDate", #5/6/2024#, "DepositTime", #5/6/2024 10:30:00 AM#)
         Next
-    End Sub
-
-    ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
-    Private Shared Sub Put(ByVal table As String, ByVal ParamArray pairs() As Object)
-        Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
-        Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
-            String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
-        For i As Integer = 0 To names.Length - 1
-            cmd.SetParameter(names(i), pairs(2 * i + 1))
-        Next
-        StandIns.Run(cmd)
     End Sub
 
     Private Shared Function Pos(ByVal sql As String, Optional ByVal doc As String = "DP-%") As DataTable

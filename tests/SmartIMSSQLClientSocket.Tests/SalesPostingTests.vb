@@ -5,17 +5,17 @@ Public Class SalesPostingTests
     <Fact>
     Public Sub ManualSummaryPostsADayAsOneDocumentConfirmsItsSalesAndPostsNothingTwice()
         StandIns.Login()
-        Put("AcLocation", "AcLocationID", "CS-L1", "AcCompanyID", "HQ")
-        Put("AcLocationJobAs", "AcLocationID", "CS-L1", "JobNo", "CS-JOB1", "CreateBy", "ADMIN", "CreateDate", #3/1/2024#)
-        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-CASH", "GLCode", "300-000")
+        StandIns.Put("AcLocation", "AcLocationID", "CS-L1", "AcCompanyID", "HQ")
+        StandIns.Put("AcLocationJobAs", "AcLocationID", "CS-L1", "JobNo", "CS-JOB1", "CreateBy", "ADMIN", "CreateDate", #3/1/2024#)
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-CASH", "GLCode", "300-000")
         PutSale("CS-S0", #3/4/2024#, "CS-L1", 5D, "CS-CASH")
-        Put("AcConfirmSalesCSMConfirm", "DocumentNo", "CS-S0", "RefNo", "CS-S0")
+        StandIns.Put("AcConfirmSalesCSMConfirm", "DocumentNo", "CS-S0", "RefNo", "CS-S0")
         PutSale("CS-S1", #3/4/2024#, "CS-L1", 10.5D, "CS-CASH")
         PutSale("CS-S2", #3/4/2024#, "CS-L1", 20.25D, "CS-CASH")
-        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-DAY1", "AcCompanyID", "HQ", "AcLocationID", "CS-L1", "TransactionDate", #3/4/2024#)
-        Put("AcCSMIncomplete", "DocumentNo", "CS-I1", "AcCompanyID", "HQ", "DocumentDate", #3/4/2024#, "AcLocationID", "CS-L1", "AcPersonalID", "CS-CASHIER")
-        Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 1, "AcStockID", "CS-STK", "ItemQuantity", 1, "ItemTotal", 4)
-        Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 2, "AcStockID", "CS-STK2", "ItemQuantity", 3, "ItemTotal", 6)
+        StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-DAY1", "AcCompanyID", "HQ", "AcLocationID", "CS-L1", "TransactionDate", #3/4/2024#)
+        StandIns.Put("AcCSMIncomplete", "DocumentNo", "CS-I1", "AcCompanyID", "HQ", "DocumentDate", #3/4/2024#, "AcLocationID", "CS-L1", "AcPersonalID", "CS-CASHIER")
+        StandIns.Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 1, "AcStockID", "CS-STK", "ItemQuantity", 1, "ItemTotal", 4)
+        StandIns.Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 2, "AcStockID", "CS-STK2", "ItemQuantity", 3, "ItemTotal", 6)
         Dim posted As Integer = PostCalls()
         Using panel As New sql90010SyncConfirmSales
             For run As Integer = 1 To 2
@@ -44,10 +44,10 @@ Public Class SalesPostingTests
     <InlineData("AUTO", "DETAIL", "CS-AD")>
     Public Sub TheCompanySettingPicksThePostingRoutine(ByVal action As String, ByVal method As String, ByVal location As String)
         StandIns.Login()
-        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", location, "GLCode", "301-000")
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", location, "GLCode", "301-000")
         PutSale(location & "1", #3/5/2024#, location, 7D, location)
         PutSale(location & "2", #3/5/2024#, location, 8D, location)
-        If action = "MANUAL" Then Put("AcConfirmSalesM", "AcConfirmSalesMID", location, "AcCompanyID", "HQ", "AcLocationID", location, "TransactionDate", #3/5/2024#)
+        If action = "MANUAL" Then StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", location, "AcCompanyID", "HQ", "AcLocationID", location, "TransactionDate", #3/5/2024#)
         SetPosting(action, method)
         Try
             Using panel As New sql90010SyncConfirmSales
@@ -68,7 +68,7 @@ Public Class SalesPostingTests
     Public Sub AnUnmappedPaymentCodeFailsTheRunBeforeAnySaleIsPosted()
         StandIns.Login()
         PutSale("CS-U1", #3/6/2024#, "CS-U", 9D, "CS-NOMAP")
-        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-U", "AcCompanyID", "HQ", "AcLocationID", "CS-U", "TransactionDate", #3/6/2024#)
+        StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-U", "AcCompanyID", "HQ", "AcLocationID", "CS-U", "TransactionDate", #3/6/2024#)
         Try
             Using panel As New sql90010SyncConfirmSales
                 StandIns.Click(panel.btnUpload)
@@ -91,10 +91,10 @@ Public Class SalesPostingTests
     <Fact>
     Public Sub AFailedUploadConfirmsNothingAndIsPostedByALaterRun()
         StandIns.Login()
-        Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-R", "GLCode", "302-000")
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "CS-R", "GLCode", "302-000")
         PutSale("CS-R1", #3/7/2024#, "CS-R", 5D, "CS-R")
         PutSale("CS-R2", #3/7/2024#, "CS-R", 6D, "CS-R")
-        Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-R", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/7/2024#)
+        StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-R", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/7/2024#)
         Pos("Insert Into AcCSMPaymentiCenterUpload (DocumentNo, ItemNo, AcPaymentCode) Values (@V0#s, 1, @V1#s)", "CS-R1", "CS-OLD")
         Using panel As New sql90010SyncConfirmSales
             StandIns.Click(panel.btnUpload)
@@ -117,24 +117,13 @@ Public Class SalesPostingTests
 
     ''' <summary>A cash sale of company HQ in i-Center: one line of two units of CS-STK and one payment of the amount.</summary>
     Private Shared Sub PutSale(ByVal doc As String, ByVal day As Date, ByVal location As String, ByVal amount As Decimal, ByVal code As String)
-        Put("AcConfirmSalesCSM", "AcCompanyID", "HQ", "DocumentNo", doc, "DocumentDate", day, "Counter", location, "Amount", amount, "Cash", amount)
-        Put("AcConfirmSalesCSD", "DocumentNo", doc, "ItemNo", 1, "StockID", "CS-STK", "UOM", "PCS", "Qty", 2, "Price", amount / 2, "ItemTotal", amount)
-        Put("AcConfirmSalesCSMPayment", "DocumentNo", doc, "ItemNo", 1, "AcPaymentCode", code, "Amount", amount)
+        StandIns.Put("AcConfirmSalesCSM", "AcCompanyID", "HQ", "DocumentNo", doc, "DocumentDate", day, "Counter", location, "Amount", amount, "Cash", amount)
+        StandIns.Put("AcConfirmSalesCSD", "DocumentNo", doc, "ItemNo", 1, "StockID", "CS-STK", "UOM", "PCS", "Qty", 2, "Price", amount / 2, "ItemTotal", amount)
+        StandIns.Put("AcConfirmSalesCSMPayment", "DocumentNo", doc, "ItemNo", 1, "AcPaymentCode", code, "Amount", amount)
     End Sub
 
     Private Shared Sub SetPosting(ByVal action As String, ByVal method As String)
         StandIns.Run(Bind(New SmartCommand("Update AcCompanySystemSetting Set SmartSQLPostingAction = @V0#s, SmartSQLPostingMethod = @V1#s Where AcCompanyID = @V2#s"), action, method, "HQ"))
-    End Sub
-
-    ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
-    Private Shared Sub Put(ByVal table As String, ByVal ParamArray pairs() As Object)
-        Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
-        Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
-            String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
-        For i As Integer = 0 To names.Length - 1
-            cmd.SetParameter(names(i), pairs(2 * i + 1))
-        Next
-        StandIns.Run(cmd)
     End Sub
 
     ''' <summary>cmd with the values as its parameters @V0, @V1, ...</summary>

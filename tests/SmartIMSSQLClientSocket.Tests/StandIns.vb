@@ -40,6 +40,17 @@ Public Class StandIns
         GetType(SmartSyncControlBase).GetMethod("tmrMain_Tick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(panel, {panel, EventArgs.Empty})
     End Sub
 
+    ''' <summary>Inserts a row into an i-Center table from name, value pairs, each value as a parameter.</summary>
+    Public Shared Sub Put(ByVal table As String, ByVal ParamArray pairs() As Object)
+        Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
+        Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
+            String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
+        For i As Integer = 0 To names.Length - 1
+            cmd.SetParameter(names(i), pairs(2 * i + 1))
+        Next
+        Run(cmd)
+    End Sub
+
     Public Shared Sub Run(ByVal cmd As SmartCommand)
         Dim errs As New SmartAccErrMsgList
         cmd.ExecuteNonQueryCommand(errs)
