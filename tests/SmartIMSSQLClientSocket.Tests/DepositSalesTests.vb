@@ -12,10 +12,7 @@ Public Class DepositSalesTests
         Dim posted As Integer = PostCalls()
         Using panel As New sql90040SyncDepositSales
             For run As Integer = 1 To 2
-                StandIns.Click(panel.btnUpload)
-                StandIns.Tick(panel)
-                Assert.Equal("", panel.ProcessLog.Text)
-                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+                StandIns.RunOk(panel, panel.btnUpload)
             Next
         End Using
         Dim heads As DataTable = Pos("Select * From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")

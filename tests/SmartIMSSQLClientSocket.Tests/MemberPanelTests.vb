@@ -108,10 +108,7 @@ Public Class MemberPanelTests
     ''' <summary>Clicks Synchronize on a new Member panel and lets the timer run it; the run must succeed.</summary>
     Private Shared Sub Synchronize()
         Dim panel As New cli90110SyncMember
-        StandIns.Click(panel.btnSynchronize)
-        StandIns.Tick(panel)
-        Assert.Equal("", panel.ProcessLog.Text)
-        Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+        StandIns.RunOk(panel, panel.btnSynchronize)
     End Sub
 
     ''' <summary>The named fields of a row joined by |, numbers without trailing zeros.</summary>

@@ -12,14 +12,14 @@ Public Class MemberPointTests
         points.SetParameter("D2", New Date(2031, 3, 2))
         StandIns.Run(points)
         Using panel As New sql90020SyncMemberPoint
-            RunNow(panel, panel.btnUpload)
+            StandIns.RunOk(panel, panel.btnUpload)
             Assert.Equal("20310301,3.0000,5.0000,-2.0000;20310302,3.0000,3.0000,0.0000", Pos("Select DocumentNo, TotalPoint, TotalPlusPoint, TotalMinusPoint From AcPointAdjM Where DocumentNo Like '203103%' Order By DocumentNo"))
             Assert.Equal("MP-A,8.0000,8.0000;MP-B,-2.0000,0.0000", Pos("Select Code, PointBal1, PointBal2 From AcCard Where Code In ('MP-A', 'MP-B') Order By Code"))
             Assert.Equal("3", IC("Select Count(*) From AcMemberPointConfirm Where AcCustomerID Like 'MP-%' And RefNo Like '203103%'"))
             points = New SmartCommand("Insert Into AcMemberPoint (AcCompanyID, AcCustomerID, MemberNo, DocumentDate, PointMethod, PointCollect) Values ('HQ', 'MP-C', 'M-C', @D1#d, 'P1', 4)")
             points.SetParameter("D1", New Date(2031, 3, 1))
             StandIns.Run(points)
-            RunNow(panel, panel.btnUpload)
+            StandIns.RunOk(panel, panel.btnUpload)
         End Using
         Assert.Equal("20310301,1,MP-A,5.0000;20310301,2,MP-B,-2.0000;20310301,3,MP-C,4.0000;20310302,1,MP-A,3.0000", Pos("Select DocumentNo, ItemNo, CardID, Point From AcPointAdjD Where DocumentNo Like '203103%' Order By DocumentNo, ItemNo"))
         Assert.Equal("4", Pos("Select Count(*) From AcPointHistory Where DocumentNo Like '203103%'"))
@@ -35,7 +35,7 @@ Public Class MemberPointTests
         StandIns.Run(New SmartCommand("Insert Into AcCustomerSQLPointCutOffDate (AcCompanyID, CutOffDate, EditDate) Values ('HQ', '2031-06-01 00:00:00.000', GetDate())"))
         Try
             Using panel As New sql90060ReSyncMemberPoint
-                RunNow(panel, panel.btnUpdate)
+                StandIns.RunOk(panel, panel.btnUpdate)
             End Using
         Finally
             StandIns.Run(New SmartCommand("Delete From AcCustomerSQLPointCutOffDate Where CutOffDate = '2031-06-01 00:00:00.000'"))
@@ -50,16 +50,9 @@ Public Class MemberPointTests
         Pos("Insert Into AcCard (Code, Type, IsMember, PointBal1, PointBal2) Values ('RD-1', 'C', 'Y', 12.5, 30), ('RD-2', 'C', 'Y', NULL, NULL)")
         StandIns.Run(New SmartCommand("Insert Into AcCustomer (AcCustomerID, MemberPointBalance, MemberPointAccumulated, EditDate) Values ('RD-1', 1, 1, '2020-01-01 00:00:00.000'), ('RD-2', 0, 0, '2020-01-01 00:00:00.000')"))
         Using panel As New sql90060ReSyncMemberPoint
-            RunNow(panel, panel.btnUpdate)
+            StandIns.RunOk(panel, panel.btnUpdate)
         End Using
         Assert.Equal("RD-1,12.5000,30.0000,N;RD-2,0.0000,0.0000,Y", IC("Select AcCustomerID, MemberPointBalance, MemberPointAccumulated, Case When EditDate = '2020-01-01 00:00:00.000' Then 'Y' Else 'N' End From AcCustomer Where AcCustomerID In ('RD-1', 'RD-2') Order By AcCustomerID"))
-    End Sub
-
-    ''' <summary>Clicks the panel's button, lets its timer run the process once, and fails unless the run succeeded.</summary>
-    Private Shared Sub RunNow(ByVal panel As SmartSyncControlBase, ByVal button As Control)
-        StandIns.Click(button)
-        StandIns.Tick(panel)
-        Assert.True(panel.ProcessStatus = SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessLog.Text)
     End Sub
 
     Private Shared Function Pos(ByVal sql As String) As String

@@ -19,10 +19,7 @@ Public Class SalesPostingTests
         Dim posted As Integer = PostCalls()
         Using panel As New sql90010SyncConfirmSales
             For run As Integer = 1 To 2
-                StandIns.Click(panel.btnUpload)
-                StandIns.Tick(panel)
-                Assert.Equal("", panel.ProcessLog.Text)
-                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+                StandIns.RunOk(panel, panel.btnUpload)
             Next
         End Using
         Assert.Equal({"CS-S1 30.75 CS-L1"}, Pos("Select DocumentNo, Amount, Counter From AcCSMiCenterUpload Where Counter = @V0#s", "CS-L1"))

@@ -51,6 +51,14 @@ Public Class StandIns
         Run(cmd)
     End Sub
 
+    ''' <summary>Clicks a panel's button and lets its timer run the process once; the run must succeed.</summary>
+    Public Shared Sub RunOk(ByVal panel As SmartSyncControlBase, ByVal button As Control)
+        Click(button)
+        Tick(panel)
+        Assert.Equal("", panel.ProcessLog.Text)
+        Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+    End Sub
+
     Public Shared Sub Run(ByVal cmd As SmartCommand)
         Dim errs As New SmartAccErrMsgList
         cmd.ExecuteNonQueryCommand(errs)

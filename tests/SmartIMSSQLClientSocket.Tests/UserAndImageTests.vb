@@ -11,10 +11,7 @@ Public Class UserAndImageTests
         PutUser("UI-U2", "Ben", "pw2", "N", 0, "N", Nothing)
         Using panel As New sql90030SyncAcPersonal
             For run As Integer = 1 To 2
-                StandIns.Click(panel.btnUpload)
-                StandIns.Tick(panel)
-                Assert.Equal("", panel.ProcessLog.Text)
-                Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+                StandIns.RunOk(panel, panel.btnUpload)
             Next
         End Using
         Dim pick As New SmartSQLClientCommand("Select * From AcPersonal Where Code Like @Codes#s Order By Code")
@@ -65,10 +62,7 @@ Public Class UserAndImageTests
             Using panel As New sql90050SyncStockImage
                 For run As Integer = 1 To 3
                     If run = 2 Then PutStock("UI-UP1", "PCS", Picture(700, 5), "UI-B3", edited) : PutStock("UI-UP2", "PCS", Picture(500, 4), "UI-B4", Today.AddDays(-1))
-                    StandIns.Click(panel.btnUpdate)
-                    StandIns.Tick(panel)
-                    Assert.Equal("", panel.ProcessLog.Text)
-                    Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
+                    StandIns.RunOk(panel, panel.btnUpdate)
                     If run = 1 Then Assert.Equal(Picture(9000, 3), CType(StockImages("UI-UP%").Rows(0)("ImageDisplay"), Byte()))
                 Next
             End Using
