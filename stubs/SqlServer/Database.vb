@@ -1,4 +1,5 @@
 ' Stands in for Microsoft SQL Server: one database (the login's Initial Catalog) is one SQLite file, DATA/<NAME>.db.
+' A database opens only where its file or its schema file exists (and master); any other name is refused at login (4060).
 '
 ' Schema files: <NAME>.sql beside SqlServer.exe (POS.sql, ICENTER.sql), read when the running stand-in first opens the database.
 ' The text is split into chunks at lines that hold only GO.
@@ -54,10 +55,11 @@ Public Class Database
 
     Sub New(name As String)
         Dim file = Path.Combine(Program.DataDir, name.ToUpperInvariant() & ".db"), isNew = Not IO.File.Exists(file)
-        Conn = New SqliteConnection("Data Source=" & file)
-        Conn.Open()
         Dim schema = Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.sql").FirstOrDefault(
             Function(f) String.Equals(Path.GetFileNameWithoutExtension(f), name, StringComparison.OrdinalIgnoreCase))
+        If isNew AndAlso schema Is Nothing AndAlso Not name.Equals("master", StringComparison.OrdinalIgnoreCase) Then Throw New Exception("The login failed.")
+        Conn = New SqliteConnection("Data Source=" & file)
+        Conn.Open()
         If schema Is Nothing Then Return
         Try
             If isNew Then Begin()

@@ -1,5 +1,10 @@
 <Collection("stand-ins")>
 Public Class SqlServerTests
+    Private ReadOnly standIns As StandIns
+
+    Public Sub New(ByVal standIns As StandIns)
+        Me.standIns = standIns
+    End Sub
 
     <Fact>
     Public Sub CheckConnectionIsOpenTellsARunningServerFromAClosedPort()
@@ -12,6 +17,15 @@ Public Class SqlServerTests
             SmartClientEmbeddedDB.Instance.SaveProperty(New Dictionary(Of String, String) From {{"POSDatabaseConnectionString", StandIns.PosConnectionString}})
             SmartSQLClient.ReInitInstance()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub ALoginToADatabaseThatDoesNotExistIsRefusedAndMakesNoFile()
+        Dim refused As SqlClient.SqlException = Assert.Throws(Of SqlClient.SqlException)(
+            Sub() Call New SqlClient.SqlConnection(StandIns.PosConnectionString.Replace("Initial Catalog=POS", "Initial Catalog=NOSUCHDB")).Open())
+        Assert.Equal(4060, refused.Number)
+        Assert.Contains("Cannot open database ""NOSUCHDB"" requested by the login", refused.Message)
+        Assert.Empty(IO.Directory.GetFiles(standIns.DataFolder, "NOSUCHDB*"))
     End Sub
 
     <Fact>
