@@ -1,10 +1,5 @@
 <Collection("stand-ins")>
 Public Class SqlServerTests
-    Private ReadOnly standIns As StandIns
-
-    Public Sub New(ByVal standIns As StandIns)
-        Me.standIns = standIns
-    End Sub
 
     <Fact>
     Public Sub CheckConnectionIsOpenTellsARunningServerFromAClosedPort()
@@ -25,7 +20,7 @@ Public Class SqlServerTests
             Sub() Call New SqlClient.SqlConnection(StandIns.PosConnectionString.Replace("Initial Catalog=POS", "Initial Catalog=NOSUCHDB")).Open())
         Assert.Equal(4060, refused.Number)
         Assert.Contains("Cannot open database ""NOSUCHDB"" requested by the login", refused.Message)
-        Assert.Empty(IO.Directory.GetFiles(standIns.DataFolder, "NOSUCHDB*"))
+        Assert.Empty(IO.Directory.GetFiles(StandIns.DataFolder, "NOSUCHDB*"))
     End Sub
 
     <Fact>

@@ -11,8 +11,9 @@ Public Class StandIns
     Public Shared ReadOnly ICenterPort As Integer = FreePort()
     Public Shared ReadOnly PosConnectionString As String = String.Format("Data Source=127.0.0.1,{0};Initial Catalog=POS;User ID=sa;Password=sa;Connect Timeout=5", SqlPort)
 
+    Public Shared ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "smartims-tests-" & Guid.NewGuid.ToString("N"))
+
     Private ReadOnly FProcesses As New List(Of Process)
-    Public ReadOnly DataFolder As String = Path.Combine(Path.GetTempPath(), "smartims-tests-" & Guid.NewGuid.ToString("N"))
 
     Public Sub New()
         Start("SqlServer.exe", SqlPort & " """ & DataFolder & """", "listening")
