@@ -9,7 +9,7 @@ Public Class DepositSalesTests
         StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DP-CARD", "GLCode", "320-000")
         PutDeposit("DP-1", 100D, "DP-CASH")
         PutDeposit("DP-2", 60D, "DP-CASH", "DP-CARD")
-        Dim posted As Integer = PostCalls()
+        Dim posted As Integer = StandIns.Calls("PfPostICenterDepositUpload")
         Using panel As New sql90040SyncDepositSales
             For run As Integer = 1 To 2
                 StandIns.RunOk(panel, panel.btnUpload)
@@ -28,9 +28,8 @@ Public Class DepositSalesTests
         confirmed.SetParameter("Doc", "DP-%")
         Assert.Equal({"DP-1 DP-1 i-Center", "DP-2 DP-2 i-Center"},
                      confirmed.ExecuteDataTable(New SmartAccErrMsgList).Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
-        Assert.Equal(posted + 2, PostCalls())
-        Dim status As New SmartCommand("Select SyncStatus From AcClientSocketSQLSyncAs Where AcClientSocketSQLID='SOCKET01' And AcClientSocketSQLSyncID='DepositSales'")
-        Assert.Equal("Success", status.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)(0))
+        Assert.Equal(posted + 2, StandIns.Calls("PfPostICenterDepositUpload"))
+        Assert.Equal("Success", StandIns.SyncStatus("DepositSales"))
     End Sub
 
     <Fact>
@@ -66,14 +65,7 @@ Public Class DepositSalesTests
     End Sub
 
     Private Shared Function Pos(ByVal sql As String, Optional ByVal doc As String = "DP-%") As DataTable
-        Dim cmd As New SmartSQLClientCommand(sql)
-        cmd.SetParameter("Doc", doc)
-        Return cmd.ExecuteDataTable()
-    End Function
-
-    ''' <summary>The calls of PfPostICenterDepositUpload so far, which the POS stand-in records as rows (none before the first).</summary>
-    Private Shared Function PostCalls() As Integer
-        Return New SmartSQLClientCommand("Select CallTime From PfPostICenterDepositUpload").ExecuteDataTable(New SmartAccErrMsgList).Rows.Count
+        Return StandIns.PosRows(sql, "Doc", doc)
     End Function
 
 End Class

@@ -56,14 +56,11 @@ Public Class MemberPointTests
     End Sub
 
     Private Shared Function Pos(ByVal sql As String) As String
-        Return Flat(New SmartSQLClientCommand(sql).ExecuteDataTable())
+        Return Flat(StandIns.PosRows(sql))
     End Function
 
     Private Shared Function IC(ByVal sql As String) As String
-        Dim errs As New SmartAccErrMsgList
-        Dim dt As DataTable = New SmartCommand(sql).ExecuteDataTable(errs)
-        Assert.Empty(errs)
-        Return Flat(dt)
+        Return Flat(StandIns.IcRows(sql))
     End Function
 
     ''' <summary>The rows as text: values joined by commas, rows by semicolons.</summary>

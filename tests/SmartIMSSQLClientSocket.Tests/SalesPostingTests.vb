@@ -16,7 +16,7 @@ Public Class SalesPostingTests
         StandIns.Put("AcCSMIncomplete", "DocumentNo", "CS-I1", "AcCompanyID", "HQ", "DocumentDate", #3/4/2024#, "AcLocationID", "CS-L1", "AcPersonalID", "CS-CASHIER")
         StandIns.Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 1, "AcStockID", "CS-STK", "ItemQuantity", 1, "ItemTotal", 4)
         StandIns.Put("AcCSDIncomplete", "DocumentNo", "CS-I1", "ItemNo", 2, "AcStockID", "CS-STK2", "ItemQuantity", 3, "ItemTotal", 6)
-        Dim posted As Integer = PostCalls()
+        Dim posted As Integer = StandIns.Calls("PfPostICenterSalesUpload")
         Using panel As New sql90010SyncConfirmSales
             For run As Integer = 1 To 2
                 StandIns.RunOk(panel, panel.btnUpload)
@@ -31,7 +31,7 @@ Public Class SalesPostingTests
         Assert.Equal({"CS-I1 CS-CASHIER CS-L1"}, Pos("Select DocumentNo, CashierID, Counter From AcCSMCheck Where DocumentNo = @V0#s", "CS-I1"))
         Assert.Equal({"1 CS-STK 1 4", "2 CS-STK2 3 6"}, Pos("Select RecNo, StockID, UomQty, ItemTotal From AcCSDCheck Where DocumentNo = @V0#s Order By RecNo", "CS-I1"))
         Assert.Equal({"CS-I1"}, ICenter("Select RefNo From AcCSMIncompleteConfirm Where DocumentNo = @V0#s", "CS-I1"))
-        Assert.Equal(posted + 2, PostCalls())
+        Assert.Equal(posted + 2, StandIns.Calls("PfPostICenterSalesUpload"))
     End Sub
 
     ''' <summary>HQ's posting action and method pick the routine: summary posts a day as one document, detail each sale.</summary>
@@ -79,7 +79,7 @@ Public Class SalesPostingTests
             Assert.Contains("CS-NOMAP", log(0))
         Finally
             For Each table As String In {"AcConfirmSalesCSM Where DocumentNo", "AcConfirmSalesCSD Where DocumentNo", "AcConfirmSalesCSMPayment Where DocumentNo", "AcConfirmSalesM Where AcConfirmSalesMID"}
-                StandIns.Run(Bind(New SmartCommand("Delete From " & table & " Like @V0#s"), "CS-U%"))
+                StandIns.Ic("Delete From " & table & " Like @V0#s", V("CS-U%"))
             Next
         End Try
     End Sub
@@ -120,35 +120,25 @@ Public Class SalesPostingTests
     End Sub
 
     Private Shared Sub SetPosting(ByVal action As String, ByVal method As String)
-        StandIns.Run(Bind(New SmartCommand("Update AcCompanySystemSetting Set SmartSQLPostingAction = @V0#s, SmartSQLPostingMethod = @V1#s Where AcCompanyID = @V2#s"), action, method, "HQ"))
+        StandIns.Ic("Update AcCompanySystemSetting Set SmartSQLPostingAction = @V0#s, SmartSQLPostingMethod = @V1#s Where AcCompanyID = @V2#s", V(action, method, "HQ"))
     End Sub
 
-    ''' <summary>cmd with the values as its parameters @V0, @V1, ...</summary>
-    Private Shared Function Bind(Of T As SmartCommand)(ByVal cmd As T, ByVal ParamArray values() As String) As T
-        For i As Integer = 0 To values.Length - 1
-            cmd.SetParameter("V" & i, values(i))
-        Next
-        Return cmd
+    ''' <summary>The values as the name, value pairs of the parameters @V0, @V1, ...</summary>
+    Private Shared Function V(ByVal ParamArray values() As String) As Object()
+        Return values.SelectMany(Function(value, i) New Object() {"V" & i, value}).ToArray()
     End Function
 
     ''' <summary>The rows of sql run on POS with values bound, each as its values joined by spaces (numbers without trailing zeros).</summary>
     Private Shared Function Pos(ByVal sql As String, ByVal ParamArray values() As String) As String()
-        Return Rows(Bind(New SmartSQLClientCommand(sql), values).ExecuteDataTable())
+        Return Rows(StandIns.PosRows(sql, V(values)))
     End Function
 
     Private Shared Function ICenter(ByVal sql As String, ByVal ParamArray values() As String) As String()
-        Dim errs As New SmartAccErrMsgList
-        ICenter = Rows(Bind(New SmartCommand(sql), values).ExecuteDataTable(errs))
-        Assert.Equal("", errs.Text)
+        Return Rows(StandIns.IcRows(sql, V(values)))
     End Function
 
     Private Shared Function Rows(ByVal dt As DataTable) As String()
         Return dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) String.Format("{0:0.####}", v)))).ToArray()
-    End Function
-
-    ''' <summary>The calls of PfPostICenterSalesUpload so far, which the POS stand-in records as rows (none before the first).</summary>
-    Private Shared Function PostCalls() As Integer
-        Return New SmartSQLClientCommand("Select CallTime From PfPostICenterSalesUpload").ExecuteDataTable(New SmartAccErrMsgList).Rows.Count
     End Function
 
 End Class

@@ -28,7 +28,6 @@ Public Class StandIns
         Run(New SmartCommand("Insert Into AcClientSocketSQL (AcClientSocketSQLID, AcCompanyID) Values ('SOCKET01', 'HQ')"))
     End Sub
 
-    ''' <summary>Runs cmd and fails the test on an error.</summary>
     Public Shared Function FreePort() As Integer
         Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         listener.Start()
@@ -46,11 +45,46 @@ Public Class StandIns
         Dim names As String() = Enumerable.Range(0, pairs.Length \ 2).Select(Function(i) CStr(pairs(2 * i))).ToArray()
         Dim cmd As New SmartCommand("Insert Into " & table & " (" & String.Join(", ", names) & ") Values (" &
             String.Join(", ", names.Select(Function(n, i) "@" & n & If(TypeOf pairs(2 * i + 1) Is String, "#s", If(TypeOf pairs(2 * i + 1) Is Date, "#t", "#n")))) & ")")
-        For i As Integer = 0 To names.Length - 1
-            cmd.SetParameter(names(i), pairs(2 * i + 1))
-        Next
-        Run(cmd)
+        Run(WithValues(cmd, pairs))
     End Sub
+
+    ''' <summary>cmd with the name, value pairs as its parameters.</summary>
+    Public Shared Function WithValues(Of T As SmartCommand)(ByVal cmd As T, ByVal pairs() As Object) As T
+        For i As Integer = 0 To pairs.Length - 1 Step 2
+            cmd.SetParameter(CStr(pairs(i)), pairs(i + 1))
+        Next
+        Return cmd
+    End Function
+
+    ''' <summary>Runs sql on POS with the name, value pairs as parameters; fails the test on an error.</summary>
+    Public Shared Sub Pos(ByVal sql As String, ByVal ParamArray pairs() As Object)
+        Run(WithValues(New SmartSQLClientCommand(sql), pairs))
+    End Sub
+
+    Public Shared Function PosRows(ByVal sql As String, ByVal ParamArray pairs() As Object) As DataTable
+        Return WithValues(New SmartSQLClientCommand(sql), pairs).ExecuteDataTable()
+    End Function
+
+    ''' <summary>Runs sql on i-Center with the name, value pairs as parameters; fails the test on an error.</summary>
+    Public Shared Sub Ic(ByVal sql As String, ByVal ParamArray pairs() As Object)
+        Run(WithValues(New SmartCommand(sql), pairs))
+    End Sub
+
+    Public Shared Function IcRows(ByVal sql As String, ByVal ParamArray pairs() As Object) As DataTable
+        Dim errs As New SmartAccErrMsgList
+        IcRows = WithValues(New SmartCommand(sql), pairs).ExecuteDataTable(errs)
+        Assert.Equal("", errs.Text)
+    End Function
+
+    ''' <summary>The calls of a procedure so far, which the POS stand-in records as rows (none before the first).</summary>
+    Public Shared Function Calls(ByVal procedure As String) As Integer
+        Return New SmartSQLClientCommand("Select CallTime From " & procedure).ExecuteDataTable(New SmartAccErrMsgList).Rows.Count
+    End Function
+
+    ''' <summary>The SyncStatus that i-Center holds for a panel of SOCKET01.</summary>
+    Public Shared Function SyncStatus(ByVal syncID As String) As String
+        Return IcRows("Select SyncStatus From AcClientSocketSQLSyncAs Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s", "ID", "SOCKET01", "SyncID", syncID).Rows(0)("SyncStatus").ToString
+    End Function
 
     ''' <summary>Clicks a panel's button and lets its timer run the process once; the run must succeed.</summary>
     Public Shared Sub RunOk(ByVal panel As SmartSyncControlBase, ByVal button As Control)
@@ -60,6 +94,7 @@ Public Class StandIns
         Assert.Equal(SmartSyncControl.ProcessStatusEnum.Success, panel.ProcessStatus)
     End Sub
 
+    ''' <summary>Runs cmd and fails the test on an error.</summary>
     Public Shared Sub Run(ByVal cmd As SmartCommand)
         Dim errs As New SmartAccErrMsgList
         cmd.ExecuteNonQueryCommand(errs)

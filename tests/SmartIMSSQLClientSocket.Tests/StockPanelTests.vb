@@ -103,19 +103,11 @@ Public Class StockPanelTests
     End Function
 
     Private Shared Sub Pos(ByVal sql As String, ByVal edited As Date)
-        Dim errs As New SmartAccErrMsgList
-        Dim cmd As New SmartSQLClientCommand(sql)
-        cmd.SetParameter("Edited", edited)
-        cmd.ExecuteNonQueryCommand(errs)
-        Assert.Empty(errs)
+        StandIns.Pos(sql, "Edited", edited)
     End Sub
 
     Private Shared Function ICenter(ByVal sql As String, Optional ByVal day As Date = Nothing) As DataTable
-        Dim errs As New SmartAccErrMsgList
-        Dim cmd As New SmartCommand(sql)
-        cmd.SetParameter("Day", day)
-        ICenter = cmd.ExecuteDataTable(errs)
-        Assert.Empty(errs)
+        Return StandIns.IcRows(sql, "Day", day)
     End Function
 
 End Class

@@ -14,15 +14,13 @@ Public Class UserAndImageTests
                 StandIns.RunOk(panel, panel.btnUpload)
             Next
         End Using
-        Dim pick As New SmartSQLClientCommand("Select * From AcPersonal Where Code Like @Codes#s Order By Code")
-        pick.SetParameter("Codes", "UI-U%")
-        Dim users As DataTable = pick.ExecuteDataTable()
+        Dim users As DataTable = StandIns.PosRows("Select * From AcPersonal Where Code Like @Codes#s Order By Code", "Codes", "UI-U%")
         Assert.Equal(2, users.Rows.Count)
         Assert.Equal({"Ann", "pw1", "pw1", "Y", "Y", "N"}, {"Name", "Password", "FNBPassword", "IsSupervisor", "Active", "IsChgPrice"}.Select(Function(c) users.Rows(0)(c)))
         Assert.Equal(12.5, CDbl(users.Rows(0)("MaxDiscPercD")))
         Assert.Equal(#3/2/2024 10:00:00 AM#, CDate(users.Rows(0)("EditDate")))
         Assert.Equal({"Ben", "N", DBNull.Value}, {"Name", "Active", "EditDate"}.Select(Function(c) users.Rows(1)(c)))
-        Assert.Equal("Success", SyncStatus("POSUser"))
+        Assert.Equal("Success", StandIns.SyncStatus("POSUser"))
     End Sub
 
     <Fact>
@@ -52,10 +50,7 @@ Public Class UserAndImageTests
     <Fact>
     Public Sub UpdateCarriesPicturesEditedSinceTheLastSyncAndReplacesOnlyOlderCopies()
         StandIns.Login()
-        Dim neverSynced As New SmartCommand("Update AcClientSocketSQLSyncAs Set SyncDate=Null Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s")
-        neverSynced.SetParameter("ID", "SOCKET01")
-        neverSynced.SetParameter("SyncID", "StockImage")
-        StandIns.Run(neverSynced)
+        StandIns.Ic("Update AcClientSocketSQLSyncAs Set SyncDate=Null Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s", "ID", "SOCKET01", "SyncID", "StockImage")
         Dim edited As Date = Today.AddHours(Now.Hour).AddMinutes(Now.Minute)
         Try
             PutStock("UI-UP1", "PCS", Picture(9000, 3), "UI-B3", #6/1/2019#)
@@ -71,7 +66,7 @@ Public Class UserAndImageTests
             Assert.Equal({"UI-UP1", "1"}, {"AcStockID", "Stamp"}.Select(Function(c) images.Rows(0)(c).ToString))
             Assert.Equal(Picture(700, 5), CType(images.Rows(0)("ImageDisplay"), Byte()))
             Assert.Equal(edited, CDate(images.Rows(0)("EditDate")))
-            Assert.Equal("Success", SyncStatus("StockImage"))
+            Assert.Equal("Success", StandIns.SyncStatus("StockImage"))
         Finally
             DeleteStock("UI-UP%")
         End Try
@@ -80,13 +75,8 @@ Public Class UserAndImageTests
     ''' <summary>A user of company HQ in i-Center, created by ADMIN and, when editDate is set, edited by ADMIN.</summary>
     Private Shared Sub PutUser(ByVal code As String, ByVal name As String, ByVal password As String, ByVal supervisor As String,
                                ByVal maxDisc As Double, ByVal active As String, ByVal editDate As Object)
-        Dim cmd As New SmartCommand("Insert Into AcPersonal (AcCompanyID, Code, Name, Password, IsSupervisor, MaxDiscPercD, Active, CreateBy, CreateDate, EditBy, EditDate) " &
-            "Values (@Company#s, @Code#s, @Name#s, @Password#s, @IsSupervisor#s, @MaxDiscPercD#n, @Active#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t)")
-        For Each p In New Dictionary(Of String, Object) From {{"Company", "HQ"}, {"Code", code}, {"Name", name}, {"Password", password}, {"IsSupervisor", supervisor},
-                {"MaxDiscPercD", maxDisc}, {"Active", active}, {"CreateBy", "ADMIN"}, {"CreateDate", #3/1/2024 9:30:00 AM#}, {"EditBy", If(editDate Is Nothing, Nothing, "ADMIN")}, {"EditDate", editDate}}
-            cmd.SetParameter(p.Key, p.Value)
-        Next
-        StandIns.Run(cmd)
+        StandIns.Put("AcPersonal", "AcCompanyID", "HQ", "Code", code, "Name", name, "Password", password, "IsSupervisor", supervisor, "MaxDiscPercD", maxDisc,
+            "Active", active, "CreateBy", "ADMIN", "CreateDate", #3/1/2024 9:30:00 AM#, "EditBy", If(editDate Is Nothing, Nothing, "ADMIN"), "EditDate", editDate)
     End Sub
 
     ''' <summary>A stock row in POS with its picture (replacing the row with that code), created and edited by UI at editDate.</summary>
@@ -115,16 +105,7 @@ Public Class UserAndImageTests
     End Function
 
     Private Shared Function StockImages(ByVal codes As String) As DataTable
-        Dim cmd As New SmartCommand("Select * From AcStockPOSImage Where AcStockID Like @Codes#s")
-        cmd.SetParameter("Codes", codes)
-        Return cmd.ExecuteDataTable(New SmartAccErrMsgList)
-    End Function
-
-    Private Shared Function SyncStatus(ByVal syncID As String) As String
-        Dim cmd As New SmartCommand("Select SyncStatus From AcClientSocketSQLSyncAs Where AcClientSocketSQLID=@ID#s And AcClientSocketSQLSyncID=@SyncID#s")
-        cmd.SetParameter("ID", "SOCKET01")
-        cmd.SetParameter("SyncID", syncID)
-        Return cmd.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)("SyncStatus").ToString
+        Return StandIns.IcRows("Select * From AcStockPOSImage Where AcStockID Like @Codes#s", "Codes", codes)
     End Function
 
 End Class
