@@ -78,6 +78,9 @@ Public Class SmartWaitProgress
             ' Pumps this thread's messages so the form repaints; without it the form freezes.
             Application.DoEvents()
         End While
+
+        frm.Close()
+        frm.Dispose()
     End Sub
 #End Region
 
