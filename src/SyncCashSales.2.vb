@@ -58,6 +58,7 @@ Partial Public Class SyncCashSales
             ' This lets the form repaint and process messages between days, because the whole loop
             ' runs on the UI thread.
             Application.DoEvents()
+            Dim intErrStart As Integer = eRscMaster.Count
 
             Dim cmdCSMSummary As SmartCommand
             Dim cmdCSDSummary As SmartCommand
@@ -467,11 +468,14 @@ Partial Public Class SyncCashSales
                     Using (sqlCmd)
                         .CommandText = StrBdr.ToString
                         .CommandTimeout = 60000
-                        ' The returned list replaces the one passed in rather than being appended
-                        ' to, and because the parameter is ByRef the caller gets this list back.
+                        ' The batch runs only when this day's reads recorded no error, and its
+                        ' errors are added to eRscMaster, after the earlier days' errors.
                         ' CommandTimeout is in seconds, so 60000 allows the batch about 16.7 hours
                         ' (60000 / 3600) before ADO.NET gives up.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(sqlCmd)
+                        If eRscMaster.Count = intErrStart Then
+                            Dim eRscSQL As SmartAccLibrary.SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(sqlCmd)
+                            If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
+                        End If
                     End Using
                 End With
             Catch ex As Exception
@@ -483,7 +487,7 @@ Partial Public Class SyncCashSales
             Dim bConfirmInserted As Boolean = False
             Try
                 ' Confirmations are attempted only when the batch reported no errors.
-                If eRscMaster.Count = 0 Then
+                If eRscMaster.Count = intErrStart Then
                     Dim oCmd1 As SmartSQLClientCommand = _
                         New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
                     oCmd1.SetParameter("DocumentNo", strDocNo)
@@ -510,7 +514,7 @@ Partial Public Class SyncCashSales
             ' The day is flagged IsSync='Y' only when nothing failed and the uploaded header was
             ' found. Otherwise AcConfirmSalesM keeps the day pending, so a later run selects it
             ' again.
-            If eRscMaster.Count = 0 And bConfirmInserted = True Then
+            If eRscMaster.Count = intErrStart And bConfirmInserted = True Then
                 cmdUpdateProcess = New SmartCommand("")
                 cmdUpdateProcess.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
                 ' The flag is set on the single AcConfirmSalesM row this iteration came from.
