@@ -53,6 +53,7 @@ Partial Public Class SyncCashSales
             pbarMaster.Position += 1
             ' Lets the form repaint the progress bar while this loop holds the UI thread.
             Application.DoEvents()
+            Dim intErrStart As Integer = eRscMaster.Count
 
             Dim stpSQL As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmAsDetailSelect @DocumentDate#d, @AcLocationID#s")
             ' Convert.ToDateTime and Convert.ToDecimal throw on DBNull, and nothing while the
@@ -439,11 +440,13 @@ Partial Public Class SyncCashSales
                     ' 3600) for the whole batch script.
                     objCommand.CommandTimeout = 60000
 
-                    ' The returned list is assigned to eRscMaster itself, which is why the
-                    ' parameter is ByRef. The list is not cleared between batches, so unless this
-                    ' call throws, the checks at 395 and 412 read this batch's upload result
-                    ' rather than anything gathered earlier in the loop.
-                    eRscMaster = SmartSQLClient.Instance().ExecuteNonQuery(objCommand)
+                    ' The script is sent only when this batch's reads recorded no error, and its
+                    ' errors are added to eRscMaster, after the earlier batches' errors. Either
+                    ' kind stops the confirm and the IsSync update for this batch.
+                    If eRscMaster.Count = intErrStart Then
+                        Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance().ExecuteNonQuery(objCommand)
+                        If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
+                    End If
                 End Using
             Catch ex As Exception
                 ' ex.ToString adds the exception type, message and stack trace to the error list.
@@ -457,7 +460,7 @@ Partial Public Class SyncCashSales
 
             Try
                 ' The lookup and confirm run only when the upload reported no error.
-                If eRscMaster.Count = 0 Then
+                If eRscMaster.Count = intErrStart Then
                     ' Only the last document of the batch is looked up; the others share its
                     ' transaction in the upload script.
                     Dim std2 As New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
@@ -486,7 +489,7 @@ Partial Public Class SyncCashSales
             ' The batch is marked synced only when no error is recorded and the confirmation was
             ' attempted. IsConfirm is set before the confirm runs, so a failure in that run is
             ' caught here through eRscMaster.Count instead. Otherwise IsSync is left unchanged.
-            If eRscMaster.Count = 0 And IsConfirm = True Then
+            If eRscMaster.Count = intErrStart And IsConfirm = True Then
                 Dim stpUpdateMaster As New SmartCommand("")
                 ' Only the IsSync flag changes; the batch row is otherwise left as it was.
                 stpUpdateMaster.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
