@@ -81,6 +81,7 @@ Partial Public Class SyncCashSales : Inherits SmartSync
             ' statements, which run separately and only after the post is seen to have landed.
             Dim strCommand As New Text.StringBuilder
             Dim strConfirm As New Text.StringBuilder
+            Dim intErrStart As Integer = eRscMaster.Count
 
             Dim dtCSMsum As DataTable = cmdCSM.ExecuteDataTable(eRscMaster)
             If dtCSMsum.Rows.Count > 0 Then
@@ -456,11 +457,13 @@ Partial Public Class SyncCashSales : Inherits SmartSync
                     ' 3600) before the batch is abandoned.
                     cmdPost.CommandTimeout = 60000
 
-                    ' The returned list replaces eRscMaster, and because the parameter is ByRef
-                    ' the caller sees the replacement too. Errors added earlier in this group,
-                    ' such as from the select calls, stay in the list only if this call returns
-                    ' them. The Count check below sees only what this call returned.
-                    eRscMaster = SmartSQLClient.Instance().ExecuteNonQuery(cmdPost)
+                    ' The batch is posted only when this group's selects recorded no error. Its
+                    ' errors are added to eRscMaster, so errors from earlier groups and from the
+                    ' select calls stay in the list for the caller.
+                    If eRscMaster.Count = intErrStart Then
+                        Dim eRscPost As SmartAccErrMsgList = SmartSQLClient.Instance().ExecuteNonQuery(cmdPost)
+                        If eRscPost.Count > 0 Then eRscMaster.Add(eRscPost.Text)
+                    End If
                 End Using
             Catch ex As Exception
                 ' ex.ToString includes the exception type and stack trace, so the stored message
@@ -469,9 +472,9 @@ Partial Public Class SyncCashSales : Inherits SmartSync
             End Try
 
             Try
-                ' Any error in the list skips the confirm for this group, whether it came from the
-                ' post or from the catch above. Posting of later groups goes on regardless.
-                If eRscMaster.Count = 0 Then
+                ' Any error added for this group skips the confirm for this group, whether it came
+                ' from the post or from the catch above. Posting of later groups goes on regardless.
+                If eRscMaster.Count = intErrStart Then
                     Dim oCmdCheckExist As SmartSQLClientCommand = _
                             New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
                     ' strDocNo holds the DocumentNo of the last header row in the loop above. Only
