@@ -10,7 +10,7 @@ Partial Public Class SyncCashSales
 
     ''' <summary>
     ''' Posts every pending cash sale, but only after every payment code has a GL mapping. Errors go
-    ''' into eRscMaster, which is ByRef and may be replaced below, and pbarMaster counts sales. An
+    ''' into eRscMaster, which is ByRef and is added to below, and pbarMaster counts sales. An
     ''' upload or confirm failure for one sale is recorded and the loop moves to the next sale. A
     ''' conversion error is not caught.
     ''' </summary>
@@ -52,6 +52,7 @@ Partial Public Class SyncCashSales
                 ' Lets the form repaint the progress bar during this synchronous loop. It also
                 ' dispatches other queued UI events, which then run between sales.
                 Application.DoEvents()
+                Dim intErrStart As Integer = eRscMaster.Count
                 ' Re-reads the header rows for this sale by DocumentNo. Every header row returned
                 ' goes into the same upload batch.
                 Dim SmartSQLClientConfirmOrderCMD As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmAsDetailAutoSelect @DocumentNo#s")
@@ -441,10 +442,12 @@ Partial Public Class SyncCashSales
                         ' CommandTimeout is in seconds. 60000 s is 1000 minutes, about 16.7 hours,
                         ' and the loop does not advance while the batch is waiting.
                         oComm.CommandTimeout = 60000
-                        ' eRscMaster is ByRef, so this assignment replaces the caller's list with
-                        ' the one ExecuteNonQuery returns. The Count check below tests that
-                        ' returned list.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(oComm)
+                        ' The batch runs only when this sale's reads recorded no error. Errors
+                        ' from ExecuteNonQuery are added to the caller's list.
+                        If eRscMaster.Count = intErrStart Then
+                            Dim eRscUpload As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(oComm)
+                            If eRscUpload.Count > 0 Then eRscMaster.Add(eRscUpload.Text)
+                        End If
                     End Using
                 Catch ex As Exception
                     ' ex.ToString includes the stack trace. Adding the error here also makes the
@@ -453,9 +456,9 @@ Partial Public Class SyncCashSales
                 End Try
 
                 Try
-                    ' Any error from the upload, including one added by the Catch above, skips
-                    ' confirmation for this sale.
-                    If eRscMaster.Count = 0 Then
+                    ' Any error recorded for this sale, including one added by the Catch above,
+                    ' skips confirmation for this sale.
+                    If eRscMaster.Count = intErrStart Then
                         ' Checks that the header actually reached AcCSMiCenterUpload on the
                         ' SmartSQLClient side before the sale is marked confirmed. A batch that
                         ' reported no error but inserted no header leaves the sale unconfirmed.
