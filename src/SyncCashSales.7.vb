@@ -563,8 +563,8 @@ Public Class SyncCashSales
                 strSQL.AppendLine("COMMIT")
             End If
 
-            ' A failure here is only logged, and the routine carries on: the confirm script and
-            ' the IsSync update below still run for this batch.
+            ' A failure here is logged, and the confirm script and the IsSync update below are
+            ' then skipped for this batch.
             Try
                 Using objSQLCmd As New SqlClient.SqlCommand With {.CommandType = CommandType.Text}
                     With objSQLCmd
@@ -581,6 +581,7 @@ Public Class SyncCashSales
                 End Using
             Catch ex As Exception
                 eRscMaster.Add("Unable to insert record to SmartSQL." & vbCrLf & ex.ToString)
+                Continue For
             End Try
 
             'Call posting - AcCsmConfirm
@@ -597,8 +598,8 @@ Public Class SyncCashSales
 
             'Update SONO
             objCmd = New SmartCommand("")
-            ' The batch row is flagged IsSync='Y' after both scripts have been attempted, whatever
-            ' messages they added. This happens once per master row, and AcConfirmSalesMID is
+            ' The batch row is flagged IsSync='Y' once the insert has run without an exception and
+            ' the confirm script has been attempted. This happens once per master row, and AcConfirmSalesMID is
             ' passed as text.
             objCmd.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
             objCmd.SetParameter("AcConfirmSalesMID", drMaster.Item("AcConfirmSalesMID").ToString)
@@ -998,7 +999,7 @@ Public Class SyncCashSales
             End If
 
             ' A failed insert is recorded in eRscMaster and not rethrown. The confirmations and
-            ' the IsSync flag for this batch are still sent afterwards.
+            ' the IsSync flag for this batch are then skipped.
             Try
                 Using objSQLCmd As New SqlClient.SqlCommand With {.CommandType = CommandType.Text}
                     With objSQLCmd
@@ -1013,6 +1014,7 @@ Public Class SyncCashSales
                 End Using
             Catch ex As Exception
                 eRscMaster.Add("Unable to insert record to SmartSQL." & vbCrLf & ex.ToString)
+                Continue For
             End Try
 
             'Call posting - AcCsmConfirm
@@ -1028,8 +1030,8 @@ Public Class SyncCashSales
 
             'Update SONO
             objCmd = New SmartCommand("")
-            ' The batch is flagged once its insert and confirm scripts have been attempted. The
-            ' catches above only log, so a failed insert does not stop this update.
+            ' The batch is flagged once its insert has run and its confirm script has been
+            ' attempted. A failed insert skips this update; a failed confirm is only logged.
             objCmd.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
             objCmd.SetParameter("AcConfirmSalesMID", drMaster.Item("AcConfirmSalesMID").ToString)
             objCmd.ExecuteNonQueryCommand(eRscMaster)
@@ -1441,7 +1443,7 @@ Public Class SyncCashSales
                 strSQL.AppendLine("COMMIT")
             End If
 
-            ' A failed insert is logged only. The confirm script below still runs for this row.
+            ' A failed insert is logged, and the confirm script below is skipped for this row.
             Try
                 Using objSQLCmd As New SqlClient.SqlCommand With {.CommandType = CommandType.Text}
                     With objSQLCmd
@@ -1455,6 +1457,7 @@ Public Class SyncCashSales
                 End Using
             Catch ex As Exception
                 eRscMaster.Add("Unable to insert record to SmartSQL." & vbCrLf & ex.ToString)
+                Continue For
             End Try
 
             'Call posting - AcCsmConfirm
@@ -1849,8 +1852,8 @@ Public Class SyncCashSales
                 strSQL.AppendLine("COMMIT")
             End If
 
-            ' A failed insert is logged and processing goes on to the confirm script and the next
-            ' document.
+            ' A failed insert is logged, the confirm script is skipped, and processing goes on to
+            ' the next document.
             Try
                 Using objSQLCmd As New SqlClient.SqlCommand With {.CommandType = CommandType.Text}
                     With objSQLCmd
@@ -1863,6 +1866,7 @@ Public Class SyncCashSales
                 End Using
             Catch ex As Exception
                 eRscMaster.Add("Unable to insert record to SmartSQL." & vbCrLf & ex.ToString)
+                Continue For
             End Try
 
             'Call posting - AcCsmConfirm
