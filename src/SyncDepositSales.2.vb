@@ -72,9 +72,9 @@ Public Class SyncDepositSales
                     ' CommandTimeout is in seconds. 60000 seconds is about 16.7 hours, so a
                     ' stalled procedure holds the UI thread for that long.
                     .CommandTimeout = 60000
-                    ' The returned list replaces eRscMaster, including any errors that
+                    ' Errors in the returned list are added to eRscMaster, after any that
                     ' DoAutoPostingInDetail put into it.
-                    eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(cmdM)
+                    Call Me.AppendErrors(eRscMaster, SmartSQLClient.Instance.ExecuteNonQuery(cmdM))
                 End With
 
             End Using
@@ -95,7 +95,7 @@ Public Class SyncDepositSales
     ''' <summary>
     ''' For each waiting document, this builds one script of header, item and payment inserts
     ''' and sends it to the server. It then confirms the document locally if the send raised no
-    ''' exception.
+    ''' exception and returned no error.
     ''' </summary>
     Private Sub DoAutoPostingInDetail(ByVal pbarMaster As ProgressBarControl, ByRef eRscMaster As SmartAccErrMsgList)
         ' This lists the documents waiting to be confirmed for this company and client socket.
@@ -504,10 +504,11 @@ Public Class SyncDepositSales
                         ' The same 60000-second timeout applies: about 16.7 hours per document
                         ' batch.
                         .CommandTimeout = 60000
-                        ' Only an exception sets IsUploadFail. Errors that come back in the
-                        ' returned list do not stop the confirmation below, and the returned
-                        ' list replaces whatever eRscMaster held before.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(cmdM)
+                        ' An exception or an error in the returned list sets IsUploadFail.
+                        ' Returned errors are added to whatever eRscMaster held before.
+                        If Me.AppendErrors(eRscMaster, SmartSQLClient.Instance.ExecuteNonQuery(cmdM)) Then
+                            IsUploadFail = True
+                        End If
                     End With
                 End Using
             Catch ex As Exception
@@ -534,6 +535,21 @@ Public Class SyncDepositSales
 
         Next
     End Sub
+
+    ''' <summary>
+    ''' Adds the entries of eRscNew to eRscMaster and returns True if eRscNew held any entry.
+    ''' </summary>
+    Private Function AppendErrors(ByRef eRscMaster As SmartAccErrMsgList, ByVal eRscNew As SmartAccErrMsgList) As Boolean
+        Dim hasErrors As Boolean = False
+        If eRscNew Is Nothing Then Return False
+        For Each errMsg As Object In eRscNew
+            hasErrors = True
+            If eRscMaster Is Nothing Then Exit For
+            eRscMaster.Add(errMsg.ToString)
+        Next
+        If eRscMaster Is Nothing Then eRscMaster = eRscNew
+        Return hasErrors
+    End Function
 #End Region
 
 End Class
