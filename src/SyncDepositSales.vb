@@ -126,6 +126,7 @@ Partial Public Class SyncDepositSales
             ' Pumps the message queue between documents so the progress bar repaints. Queued UI
             ' events also run at this point, in the middle of the loop.
             Application.DoEvents()
+            Dim intErrStart As Integer = eRscMaster.Count
 
             Dim SMOQLSyncTrans As New SmartCommand("Exec pfSyncSQLPostDepositAcCsmDepositAsDetailAutoSelect @DocumentNo#s")
             SMOQLSyncTrans.SetParameter("DocumentNo", drSMSOQLTrans("DocumentNo").ToString)
@@ -526,9 +527,10 @@ Partial Public Class SyncDepositSales
                 sb_InsertMaster.AppendLine("COMMIT")
             End If
 
-            ' Only an exception sets this flag. Errors that ExecuteNonQuery reports through its
-            ' returned list do not set it, so they do not stop the confirm step below.
-            Dim bHaveError As Boolean = False
+            ' This flag is set by an error recorded while this document was read, by an exception
+            ' or by errors that ExecuteNonQuery reports through its returned list. A read error
+            ' stops the insert, and any of them stops the confirm step below.
+            Dim bHaveError As Boolean = eRscMaster.Count > intErrStart
 
             Try
                 Using Cmd As New SqlClient.SqlCommand With {.CommandType = CommandType.Text}
@@ -537,7 +539,13 @@ Partial Public Class SyncDepositSales
                         ' CommandTimeout is in seconds. 60000 seconds is about 16.7 hours, which
                         ' leaves room for a large document script.
                         .CommandTimeout = 60000
-                        eRscMaster = SmartSQLClient.Instance().ExecuteNonQuery(Cmd)
+                        If Not bHaveError Then
+                            Dim myErr As SmartAccErrMsgList = SmartSQLClient.Instance().ExecuteNonQuery(Cmd)
+                            If myErr.Count > 0 Then
+                                bHaveError = True
+                                eRscMaster.Add(myErr.Text)
+                            End If
+                        End If
                     End With
                 End Using
             Catch ex As Exception
@@ -547,7 +555,7 @@ Partial Public Class SyncDepositSales
             End Try
 
 
-            ' The confirm step runs only when the insert did not throw. A failure on one document
+            ' The confirm step runs only when the insert did not fail. A failure on one document
             ' is recorded and the loop moves on to the next document.
             If Not bHaveError Then
                 Try
