@@ -224,7 +224,7 @@ Public Class SyncMember
                     .SetParameter("Cfg", row.Item("AcCustomerID").ToString)
                     .SetParameter("IsVehicle", "N")
                     .SetParameter("Currency", strCurrencyCode)
-                    .SetParameter("GstCode", row.Item("AcCustomerID").ToString)
+                    .SetParameter("GstCode", row.Item("GSTRegisterNumber").ToString)
                     .SetParameter("DOB", row.Item("DateOfBirth").ToString)
                     .SetParameter("IsMember", "Y")
                     .SetParameter("Gender", row.Item("Gender").ToString)
