@@ -59,6 +59,9 @@ Partial Public Class sql00000
                         Exit Sub
                     End If
                     CheckSQLCounter()
+                    If txtTest01_iCenterConnection.SelectedIndex = 1 Then
+                        Exit Sub
+                    End If
                     ' Runs only while the download/upload screen is closed, so repeated timer
                     ' ticks do not reopen it or repeat the server checks.
                     If sql40040DownloadUpload.IsFormOpened = False Then
@@ -71,6 +74,12 @@ Partial Public Class sql00000
                         Dim smartACError As New SmartAccErrMsgList
                         cmd.SetParameter("AcClientSocketSQLID", txtAcClientSocketID.Text)
                         dtbResult = cmd.ExecuteDataTable(smartACError)
+                        If smartACError.Count > 0 Then
+                            txtTest01_iCenterConnection.SelectedIndex = 1
+                            lblConnectStatus.Text = "Failed to connect to server. Please retry."
+                            lblConnectStatus.Visible = True
+                            Exit Sub
+                        End If
                         If dtbResult.Rows.Count < 1 Then
                             lblConnectStatus.Text = "Unable to retrieve Client Socket detail in the server. Please re-register Client Socket."
                             lblConnectStatus.Visible = True
@@ -119,6 +128,7 @@ Partial Public Class sql00000
             End If
         Catch ex As Exception
             txtTest01_iCenterConnection.SelectedIndex = 1
+            lblConnectStatus.Visible = True
             SmartConnectionLib.ResetInstance(String.Format("{2}://{0}:{1}/bin",
                                              SmartClientEmbeddedDB.Instance().AcServerIPHost,
                                              SmartClientEmbeddedDB.Instance().AcServerPort, SmartClientEmbeddedDB.Instance().AcServerProtocol), STR_SmartIMSService)
