@@ -194,6 +194,7 @@ Public Class sql40040DownloadUpload
                     SmartClientEmbeddedDB.Instance.RefreshProperty()
                     sql00000.RefreshConnectionDashBoard()
                 Catch ex As Exception
+                    MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
                 Finally
                     ds.Dispose()
