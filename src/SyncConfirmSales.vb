@@ -81,7 +81,8 @@ Public Class SyncConfirmSales
 
                             ' Each line is sent as its own server call, so a failure can leave
                             ' some lines uploaded; the deletes below remove them.
-                            eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(MSsqlcmdPOS)
+                            Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(MSsqlcmdPOS)
+                            If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
                         End With
                     End Using
                 Next
@@ -113,7 +114,8 @@ Public Class SyncConfirmSales
                             .Parameters.Add("@EditDate", SqlDbType.DateTime).Value = drTemp("EditDate")
                             .Parameters.Add("@UOM", SqlDbType.NVarChar).Value = drTemp("UOM")
 
-                            eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(MSsqlcmdPOS)
+                            Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(MSsqlcmdPOS)
+                            If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
                         End With
                     End Using
                 Next
