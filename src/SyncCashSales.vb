@@ -146,9 +146,11 @@ Partial Public Class SyncCashSales
                 iCmd.SetParameter("AcTerminalID", dr.Item("AcTerminalID").ToString)
                 Sql.AppendLine(iCmd.GenerateScript(iCmd.SQL))
 
+                ' A failed line read goes into Err, so the document is not confirmed below.
+                Dim Err As New SmartAccErrMsgList
                 Dim iDtlCmd As New SmartCommand("Select * From AcCSDIncomplete Where DocumentNo=@DocumentNo#s")
                 iDtlCmd.SetParameter("DocumentNo", dr.Item("DocumentNo").ToString)
-                Dim dtDtl As DataTable = iDtlCmd.ExecuteDataTable(eRscMaster)
+                Dim dtDtl As DataTable = iDtlCmd.ExecuteDataTable(Err)
                 For Each drDtl As DataRow In dtDtl.Rows
                     Dim iiCmd As New SmartCommand("Insert Into AcCSDCheck(DocumentNo,RecNo,StockID,Barcode,Notes,UOM,UomQty,Price,Discount,ItemAmount,ItemTotal)" & _
                                                   "Values (@DocumentNo#s,@ItemNo#s,@AcStockID#s,@StockBarcode#s,@ItemNotes#s,@AcStockUOMID#s,@ItemQuantity#s,@ItemPrice#s,@ItemDiscountAmount#s,@ItemAmount#s,@ItemTotal#s)")
@@ -167,7 +169,6 @@ Partial Public Class SyncCashSales
                 Next
                 Sql.AppendLine("COMMIT")
                 If Not Sql.ToString = String.Empty Then
-                    Dim Err As New SmartAccErrMsgList
                     Dim ssCmd As New SmartSQLClientCommand(Sql.ToString)
                     ssCmd.ExecuteNonQueryCommand(Err)
                     ' The confirm row is written only when the batch reported no errors. This
