@@ -84,7 +84,7 @@ Public Class SalesPostingTests
         End Try
     End Sub
 
-    ''' <summary>A day whose upload fails in POS is rolled back whole, left unconfirmed in i-Center, and posted by a later run.</summary>
+    ''' <summary>A day whose upload fails in POS is rolled back whole, left unconfirmed in i-Center, keeps the run failed after a later day posts, and is posted by a later run.</summary>
     <Fact>
     Public Sub AFailedUploadConfirmsNothingAndIsPostedByALaterRun()
         StandIns.Login()
@@ -92,6 +92,8 @@ Public Class SalesPostingTests
         PutSale("CS-R1", #3/7/2024#, "CS-R", 5D, "CS-R")
         PutSale("CS-R2", #3/7/2024#, "CS-R", 6D, "CS-R")
         StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-R", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/7/2024#)
+        PutSale("CS-Q1", #3/8/2024#, "CS-R", 4D, "CS-R")
+        StandIns.Put("AcConfirmSalesM", "AcConfirmSalesMID", "CS-Q", "AcCompanyID", "HQ", "AcLocationID", "CS-R", "TransactionDate", #3/8/2024#)
         Pos("Insert Into AcCSMPaymentiCenterUpload (DocumentNo, ItemNo, AcPaymentCode) Values (@V0#s, 1, @V1#s)", "CS-R1", "CS-OLD")
         Using panel As New sql90010SyncConfirmSales
             StandIns.Click(panel.btnUpload)
@@ -102,6 +104,7 @@ Public Class SalesPostingTests
             Assert.Empty(Pos("Select DocumentNo From AcCSDiCenterUpload Where DocumentNo = @V0#s", "CS-R1"))
             Assert.Empty(ICenter("Select DocumentNo From AcConfirmSalesCSMConfirm Where DocumentNo Like @V0#s", "CS-R_"))
             Assert.Equal({"N"}, ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = @V0#s", "CS-R"))
+            Assert.Equal({"Y"}, ICenter("Select IsSync From AcConfirmSalesM Where AcConfirmSalesMID = @V0#s", "CS-Q"))
             Pos("Delete From AcCSMPaymentiCenterUpload Where DocumentNo = @V0#s", "CS-R1")
             StandIns.Click(panel.btnUpload)
             StandIns.Tick(panel)
