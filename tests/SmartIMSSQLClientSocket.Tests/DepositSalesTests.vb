@@ -53,6 +53,25 @@ Public Class DepositSalesTests
         End Try
     End Sub
 
+    ''' <summary>A deposit whose upload fails in POS is left unconfirmed in i-Center and uploaded by a later run.</summary>
+    <Fact>
+    Public Sub AFailedUploadLeavesTheDepositUnconfirmedForALaterRun()
+        StandIns.Login()
+        StandIns.Put("AcGLPaymentMapping", "AcCompanyID", "HQ", "AcPaymentCode", "DR-CASH", "GLCode", "330-000")
+        PutDeposit("DR-1", 40D, "DR-CASH")
+        StandIns.Pos("Insert Into AcCSMPaymentDepositiCenterUpload (DocumentNo, ItemNo, AcPaymentCode) Values ('DR-1', 1, 'DR-OLD')")
+        Using panel As New sql90040SyncDepositSales
+            StandIns.Click(panel.btnUpload)
+            StandIns.Tick(panel)
+            Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+            Assert.Empty(StandIns.IcRows("Select DocumentNo From AcCSMDepositConfirm Where DocumentNo = 'DR-1'").Rows)
+            StandIns.Pos("Delete From AcCSMPaymentDepositiCenterUpload Where DocumentNo = 'DR-1'")
+            StandIns.RunOk(panel, panel.btnUpload)
+        End Using
+        Assert.Equal({"DR-1 40"}, Pos("Select DocumentNo, Amount From AcCSMDepositiCenterUpload Where DocumentNo = @Doc#s", "DR-1").Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1:0.##}", r(0), r(1))))
+        Assert.Single(StandIns.IcRows("Select DocumentNo From AcCSMDepositConfirm Where DocumentNo = 'DR-1'").Rows)
+    End Sub
+
     ''' <summary>A deposit of company HQ in i-Center: one item of two units and one equal payment per payment code.</summary>
     Private Shared Sub PutDeposit(ByVal doc As String, ByVal amount As Decimal, ByVal ParamArray codes() As String)
         StandIns.Put("AcCSMDeposit", "AcCompanyID", "HQ", "DocumentNo", doc, "CardID", "DP-CUST", "DocumentDate", #5/6/2024#, "Amount", amount, "Deposit", amount,
