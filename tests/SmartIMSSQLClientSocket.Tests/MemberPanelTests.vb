@@ -75,14 +75,14 @@ Public Class MemberPanelTests
     End Sub
 
     <Fact>
-    Public Sub AListedCardCustomerRewritesItsPosCardAndBringsItsEthnicCode()
+    Public Sub AListedCardCustomerRewritesItsPosCardWithItsGSTNumberAndBringsItsEthnicCode()
         StandIns.Login()
         StandIns.Pos("Insert Into AcCard (Code, Name, IsMember, EditDate) Values ('MBT-K1', 'Old Name', 'Y', @Then#t)", "Then", Now.AddDays(-200))
         StandIns.Ic("Insert Into AcMemberEthnic (AcMemberEthnicID, AcMemberEthnicDesc) Values ('MBT-E9', 'Ethnic Nine')")
-        StandIns.Ic("Insert Into AcCustomer (AcCustomerID, AcCustomerName, IsMember, AcMemberEthnicID, EditDate) Values ('MBT-K1', 'New Name', 'Y', 'MBT-E9', @Now#t)", "Now", Now)
+        StandIns.Ic("Insert Into AcCustomer (AcCustomerID, AcCustomerName, IsMember, AcMemberEthnicID, GSTRegisterNumber, EditDate) Values ('MBT-K1', 'New Name', 'Y', 'MBT-E9', 'GST-K1', @Now#t)", "Now", Now)
         StandIns.Ic("Insert Into AcINCardCustomer (CardNumber, LastSyncDate) Values ('MBT-K1', @Now#t)", "Now", Now)
         Synchronize()
-        Assert.Equal("New Name|MBT-E9", Fields(StandIns.PosRows("Select * From AcCard Where Code = 'MBT-K1'").Rows(0), "Name", "Race"))
+        Assert.Equal("New Name|MBT-E9|GST-K1", Fields(StandIns.PosRows("Select * From AcCard Where Code = 'MBT-K1'").Rows(0), "Name", "Race", "GstCode"))
         Assert.Equal("Ethnic Nine", StandIns.PosRows("Select Description From AcRace Where Code = 'MBT-E9'").Rows(0)(0))
     End Sub
 
