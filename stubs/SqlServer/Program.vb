@@ -36,7 +36,7 @@ End Module
 ''' <summary>One client connection.</summary>
 Class Session
     ReadOnly Client As TcpClient, Net As NetworkStream
-    Dim PacketSize As Integer = 4096, Db As Database, BulkTable As String, C As New Ctx()
+    Dim PacketSize As Integer = 4096, Db As Database, BulkTable As String, Context As New Ctx()
 
     Sub New(client As TcpClient)
         Me.Client = client : Net = client.GetStream()
@@ -48,7 +48,7 @@ Class Session
             Do
                 Dim msg = ReadMessage(type, status)
                 If msg Is Nothing Then Exit Do
-                If (status And 8) <> 0 Then C.NoCount = False ' RESETCONNECTION: a pooled connection is reused
+                If (status And 8) <> 0 Then Context.NoCount = False ' RESETCONNECTION: a pooled connection is reused
                 Dim w As New TdsWriter(), r As New TdsReader(msg)
                 Select Case type
                     Case &H12 ' PRELOGIN: VERSION, ENCRYPTION 02 (not supported), INSTOPT, THREADID (empty), MARS 00
@@ -114,7 +114,7 @@ Class Session
         If m.Success Then BulkMeta(Sql.Unquote(m.Groups(1).Value), w) : Return
         m = Regex.Match(text, "^\s*insert bulk (\S+)", RegexOptions.IgnoreCase)
         If m.Success Then BulkTable = Sql.Unquote(m.Groups(1).Value) : w.Done(&HFD, 0, 0) : Return
-        Reply(w, False, Sub() Db.Run(text, Database.NewVars(), C))
+        Reply(w, False, Sub() Db.Run(text, Database.NewVars(), Context))
     End Sub
 
     Sub Rpc(r As TdsReader, w As TdsWriter)
@@ -130,11 +130,11 @@ Class Session
         If name = "#10" OrElse name.EndsWith("sp_executesql", StringComparison.OrdinalIgnoreCase) Then
             Dim vars = Database.NewVars()
             For Each a In args.Skip(2) : vars(a.Key.TrimStart("@"c)) = a.Value : Next
-            Reply(w, True, Sub() Db.Run(CStr(args(0).Value), vars, C))
+            Reply(w, True, Sub() Db.Run(CStr(args(0).Value), vars, Context))
         ElseIf name.StartsWith("#") Then
             Reply(w, True, Sub() Throw New NotSupportedException("RPC procedure id " & name.Substring(1) & " is not supported."))
         Else
-            Reply(w, True, Sub() Db.CallProc(name, args, C))
+            Reply(w, True, Sub() Db.CallProc(name, args, Context))
         End If
     End Sub
 
@@ -142,7 +142,7 @@ Class Session
     ''' stopped it. A transaction still open at the end is rolled back.</summary>
     Sub Reply(w As TdsWriter, inProc As Boolean, work As Action)
         Dim failed As Exception = Nothing, tok As Byte = If(inProc, &HFF, &HFD)
-        C.Out.Clear()
+        Context.Out.Clear()
         SyncLock Db
             Try
                 work()
@@ -152,12 +152,12 @@ Class Session
                 Db.Rollback()
             End Try
         End SyncLock
-        For Each o In C.Out
+        For Each o In Context.Out
             Dim rs = TryCast(o, ResultSet)
             If rs IsNot Nothing Then
                 w.Result(rs) : w.Done(tok, &H11, rs.Rows.Count)
             Else
-                w.Done(tok, If(C.NoCount OrElse CLng(o) < 0, 1, &H11), Math.Max(0L, CLng(o)))
+                w.Done(tok, If(Context.NoCount OrElse CLng(o) < 0, 1, &H11), Math.Max(0L, CLng(o)))
             End If
         Next
         If failed IsNot Nothing Then w.ErrorTok(50000, 16, Database.Message(failed))
@@ -171,16 +171,16 @@ Class Session
             cols = Db.TableColumns(table)
         End SyncLock
         If cols.Count = 0 Then w.ErrorTok(208, 16, "Invalid object name '" & table & "'.") : w.Done(&HFD, 2, 0) : Return
-        Dim one As New ResultSet(), coll As New ResultSet()
-        one.Cols.Add(New Col With {.Name = "", .Type = New ColType(ColType.INTN, 4)}) : one.Rows.Add({CObj(0L)})
-        w.Result(one) : w.Done(&HFD, &H11, 1)
+        Dim tranCount As New ResultSet(), coll As New ResultSet()
+        tranCount.Cols.Add(New Col With {.Name = "", .Type = New ColType(ColType.INTN, 4)}) : tranCount.Rows.Add({CObj(0L)})
+        w.Result(tranCount) : w.Done(&HFD, &H11, 1)
         w.ColMeta(cols) : w.Done(&HFD, &H11, 0) : w.Done(&HFD, 1, 0)
         For Each x In {"colid", "name", "tds_collation", "collation_name"}
-            coll.Cols.Add(New Col With {.Name = x, .Type = New ColType(If(x = "colid", ColType.INTN, If(x = "tds_collation", ColType.VARBIN, ColType.NVARCHAR)), If(x = "colid", 4, 128))})
+            coll.Cols.Add(New Col With {.Name = x, .Type = New ColType(If(x = "colid", ColType.INTN, If(x = "tds_collation", ColType.BIGVARBIN, ColType.NVARCHAR)), If(x = "colid", 4, 128))})
         Next
         For i = 0 To cols.Count - 1
-            Dim str = cols(i).Type.Tds = ColType.NVARCHAR
-            coll.Rows.Add({CLng(i + 1), cols(i).Name, If(str, TdsWriter.Collation, DBNull.Value), If(str, "SQL_Latin1_General_CP1_CI_AS", DBNull.Value)})
+            Dim isText = cols(i).Type.Tds = ColType.NVARCHAR
+            coll.Rows.Add({CLng(i + 1), cols(i).Name, If(isText, TdsWriter.Collation, DBNull.Value), If(isText, "SQL_Latin1_General_CP1_CI_AS", DBNull.Value)})
         Next
         w.Result(coll) : w.Done(&HFF, &H11, cols.Count) : w.ReturnStatus(0) : w.Done(&HFE, 1, 0) : w.Done(&HFD, 0, 0)
     End Sub

@@ -1,5 +1,5 @@
 ' Stands in for Microsoft SQL Server: turns the T-SQL the program sends into SQLite statements.
-' Each rewrite below is there for a statement the program sends (shared/reference/database.md §7):
+' Each rewrite below is there for a statement the program sends:
 '   N'..'                      -> '..'                        (literals rendered by SmartCommand)
 '   'yyyy-MM-ddTHH:mm:ss.fff'  -> 'yyyy-MM-dd HH:mm:ss.fff'   (the form dates are stored in, so they compare as text)
 '   WITH (NOLOCK)              -> dropped                     (AcDefAcc, AcClientSocketSQLSyncAs)
@@ -20,7 +20,7 @@ Public Module Sql
     ReadOnly Starters As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
         "SELECT", "INSERT", "UPDATE", "DELETE", "EXEC", "EXECUTE", "SET", "BEGIN", "COMMIT", "ROLLBACK", "IF", "ELSE", "CREATE", "DROP", "ALTER"}
     ReadOnly IsoDate As New Regex("^'(\d{4}-\d\d-\d\d)T(\d\d:\d\d:\d\d(\.\d+)?)'$")
-    Const Now = "strftime('%Y-%m-%d %H:%M:%f','now','localtime'"
+    Const LocalNowPrefix = "strftime('%Y-%m-%d %H:%M:%f','now','localtime'"
     Const NewId = "(SELECT substr(h,1,8)||'-'||substr(h,9,4)||'-'||substr(h,13,4)||'-'||substr(h,17,4)||'-'||substr(h,21) FROM (SELECT hex(randomblob(16)) AS h))"
 
     ''' <summary>Words, numbers, '..' literals (N prefix dropped), [..] names and operators; comments are skipped.</summary>
@@ -75,7 +75,7 @@ Public Module Sql
             ElseIf u = "GETDATE" AndAlso nx = "(" Then
                 Dim days = ""
                 If i + 4 < t.Count AndAlso t(i + 3) = "-" AndAlso Char.IsDigit(t(i + 4)(0)) Then days = ",'-" & t(i + 4) & " days'" : t.RemoveRange(i + 3, 2)
-                t.RemoveRange(i, 3) : t.Insert(i, Now & days & ")")
+                t.RemoveRange(i, 3) : t.Insert(i, LocalNowPrefix & days & ")")
             ElseIf u = "DATEADD" AndAlso nx = "(" Then
                 Dim e = i + 1, depth = 0
                 Do

@@ -8,8 +8,8 @@ Imports System.Text
 ''' <summary>A column or parameter type as TDS describes it. Size is bytes for numbers, characters for NVARCHAR,
 ''' bytes for VARBINARY, -1 for (max).</summary>
 Public Class ColType
-    Public Const INTN = &H26, BITN = &H68, FLTN = &H6D, DECN = &H6A, MONEYN = &H6E, DATETIMN = &H6F, GUIDN = &H24,
-                 NVARCHAR = &HE7, VARBIN = &HA5
+    Public Const INTN = &H26, BITN = &H68, FLTN = &H6D, DECIMALN = &H6A, MONEYN = &H6E, DATETIMN = &H6F, GUIDN = &H24,
+                 NVARCHAR = &HE7, BIGVARBIN = &HA5
     Public Const DateFmt = "yyyy-MM-dd HH:mm:ss.fff"
     Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
     Public Tds, Size, Prec, Scale As Integer, Ansi As Boolean
@@ -33,11 +33,11 @@ Public Class ColType
             Case "tinyint" : Return New ColType(INTN, 1)
             Case "bit" : Return New ColType(BITN, 1)
             Case "float", "real" : Return New ColType(FLTN, 8)
-            Case "decimal", "numeric" : Return New ColType(DECN, 0, If(a1 = "", 18, CInt(a1)), If(a1 = "", 4, If(a2 = "", 0, CInt(a2))))
+            Case "decimal", "numeric" : Return New ColType(DECIMALN, 0, If(a1 = "", 18, CInt(a1)), If(a1 = "", 4, If(a2 = "", 0, CInt(a2))))
             Case "money", "smallmoney" : Return New ColType(MONEYN, 8)
             Case "datetime", "smalldatetime", "date", "datetime2" : Return New ColType(DATETIMN, 8)
             Case "uniqueidentifier" : Return New ColType(GUIDN, 16)
-            Case "binary", "varbinary", "image" : Return New ColType(VARBIN, If(a1 = "" OrElse a1 = "max", -1, CInt(a1)))
+            Case "binary", "varbinary", "image" : Return New ColType(BIGVARBIN, If(a1 = "" OrElse a1 = "max", -1, CInt(a1)))
             Case Else : Return New ColType(NVARCHAR, If(a1 = "max" OrElse p(0).EndsWith("text"), -1, If(a1 = "", 4000, CInt(a1))))
         End Select
     End Function
@@ -51,7 +51,7 @@ Public Class ColType
             Return New ColType(INTN, If(v.All(Function(x) CLng(x) >= Integer.MinValue AndAlso CLng(x) <= Integer.MaxValue), 4, 8))
         End If
         If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Long OrElse TypeOf x Is Double) Then Return New ColType(FLTN, 8)
-        If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Byte()) Then Return New ColType(VARBIN, -1)
+        If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is Byte()) Then Return New ColType(BIGVARBIN, -1)
         If v.Count > 0 AndAlso v.All(Function(x) TypeOf x Is String AndAlso StoredDate.IsMatch(x)) Then Return New ColType(DATETIMN, 8)
         Return New ColType(NVARCHAR, -1)
     End Function
@@ -73,10 +73,10 @@ Public Class ColType
                 Case INTN : Return Convert.ToInt64(v, Inv)
                 Case BITN : Return If(TypeOf v Is String, v = "1" OrElse v.ToString().ToLower() = "true", Convert.ToDouble(v) <> 0)
                 Case FLTN : Return Convert.ToDouble(v, Inv)
-                Case DECN, MONEYN : Return Convert.ToDecimal(v, Inv)
+                Case DECIMALN, MONEYN : Return Convert.ToDecimal(v, Inv)
                 Case DATETIMN : Return If(TypeOf v Is String, ParseDate(v), Convert.ToDateTime(v))
                 Case GUIDN : Return If(TypeOf v Is Byte(), New Guid(CType(v, Byte())), Guid.Parse(v.ToString()))
-                Case VARBIN : Return If(TypeOf v Is Byte(), v, Encoding.UTF8.GetBytes(Convert.ToString(v, Inv)))
+                Case BIGVARBIN : Return If(TypeOf v Is Byte(), v, Encoding.UTF8.GetBytes(Convert.ToString(v, Inv)))
                 Case Else : Return If(TypeOf v Is Byte(), Encoding.UTF8.GetString(v), Convert.ToString(v, Inv))
             End Select
         Catch
@@ -158,8 +158,8 @@ Public Class TdsWriter
             I32(0) : U16(1) : B(CByte(c.Type.Tds))
             Select Case c.Type.Tds
                 Case ColType.NVARCHAR : U16(If(c.Type.Size < 0 OrElse c.Type.Size > 4000, &HFFFF, c.Type.Size * 2)) : B(Collation)
-                Case ColType.VARBIN : U16(If(c.Type.Size < 0 OrElse c.Type.Size > 8000, &HFFFF, c.Type.Size))
-                Case ColType.DECN : B(ColType.DecLen, CByte(c.Type.Prec), CByte(c.Type.Scale))
+                Case ColType.BIGVARBIN : U16(If(c.Type.Size < 0 OrElse c.Type.Size > 8000, &HFFFF, c.Type.Size))
+                Case ColType.DECIMALN : B(ColType.DecLen, CByte(c.Type.Prec), CByte(c.Type.Scale))
                 Case Else : B(CByte(c.Type.Size))
             End Select
             BVar(c.Name)
@@ -173,9 +173,9 @@ Public Class TdsWriter
             Dim c = rs.Cols(i), k = i
             If c.Type Is Nothing Then c.Type = ColType.FromValues(rs.Rows.Select(Function(r) r(k)))
             For Each r In rs.Rows : r(i) = c.Type.Conv(r(i)) : Next
-            If c.Type.Tds = ColType.NVARCHAR OrElse c.Type.Tds = ColType.VARBIN Then
+            If c.Type.Tds = ColType.NVARCHAR OrElse c.Type.Tds = ColType.BIGVARBIN Then
                 Dim longest = rs.Rows.Select(Function(r) If(TypeOf r(k) Is String, CStr(r(k)).Length * 2, If(TypeOf r(k) Is Byte(), CType(r(k), Byte()).Length, 0))).DefaultIfEmpty(0).Max()
-                c.Type.Size = If(longest > 8000, -1, If(c.Type.Tds = ColType.VARBIN, 8000, 4000))
+                c.Type.Size = If(longest > 8000, -1, If(c.Type.Tds = ColType.BIGVARBIN, 8000, 4000))
             End If
         Next
         ColMeta(rs.Cols)
@@ -187,8 +187,8 @@ Public Class TdsWriter
 
     Sub Value(t As ColType, v As Object)
         Dim isNull = TypeOf v Is DBNull
-        If t.Tds = ColType.NVARCHAR OrElse t.Tds = ColType.VARBIN Then
-            Dim d As Byte() = If(isNull, Nothing, If(t.Tds = ColType.VARBIN, CType(v, Byte()), Encoding.Unicode.GetBytes(CStr(v))))
+        If t.Tds = ColType.NVARCHAR OrElse t.Tds = ColType.BIGVARBIN Then
+            Dim d As Byte() = If(isNull, Nothing, If(t.Tds = ColType.BIGVARBIN, CType(v, Byte()), Encoding.Unicode.GetBytes(CStr(v))))
             If t.Size >= 0 Then
                 U16(If(isNull, &HFFFF, d.Length))
                 If Not isNull Then B(d)
@@ -213,7 +213,7 @@ Public Class TdsWriter
                 Dim d = CDate(v)
                 B(8) : I32((d.Date - #1/1/1900#).Days) : I32(CInt(Math.Min(25919999, Math.Round(d.TimeOfDay.TotalMilliseconds * 0.3))))
             Case ColType.GUIDN : B(16) : B(CType(v, Guid).ToByteArray())
-            Case ColType.DECN
+            Case ColType.DECIMALN
                 Dim d = CDec(v), n = ColType.DecLen, mag(n - 2) As Byte
                 Dim raw = New BigInteger(Decimal.Round(Math.Abs(d) * CDec(Math.Pow(10, t.Scale)))).ToByteArray()
                 Array.Copy(raw, mag, Math.Min(raw.Length, mag.Length))
@@ -269,10 +269,10 @@ Public Class TdsReader
             Case &H34 : c.Size = 2
             Case &H38, &H3B, &H7A, &H3A : c.Size = 4
             Case &H7F, &H3E, &H3C, &H3D : c.Size = 8
-            Case &H26, &H68, &H6D, &H6E, &H6F, &H24 : c.Size = U8()
-            Case &H6A, &H6C : c.Size = U8() : c.Prec = U8() : c.Scale = U8()
-            Case &HE7, &HEF, &HA7, &HAF : c.Size = U16() : P += 5 : c.Ansi = t = &HA7 OrElse t = &HAF
-            Case &HA5, &HAD : c.Size = U16()
+            Case ColType.INTN, ColType.BITN, ColType.FLTN, ColType.MONEYN, ColType.DATETIMN, ColType.GUIDN : c.Size = U8()
+            Case ColType.DECIMALN, &H6C : c.Size = U8() : c.Prec = U8() : c.Scale = U8()
+            Case ColType.NVARCHAR, &HEF, &HA7, &HAF : c.Size = U16() : P += 5 : c.Ansi = t = &HA7 OrElse t = &HAF
+            Case ColType.BIGVARBIN, &HAD : c.Size = U16()
             Case &H22, &H23, &H63
                 c.Size = -2 : I32()
                 If t <> &H22 Then P += 5 : c.Ansi = t = &H23
@@ -284,7 +284,7 @@ Public Class TdsReader
     ''' <summary>A value as SQLite binds it: Long, Double, String (dates formatted), Byte() or DBNull.</summary>
     Public Function Value(c As ColType) As Object
         Dim t = c.Tds, n As Integer
-        If {&HE7, &HEF, &HA7, &HAF, &HA5, &HAD, &H22, &H23, &H63}.Contains(t) Then
+        If {ColType.NVARCHAR, &HEF, &HA7, &HAF, ColType.BIGVARBIN, &HAD, &H22, &H23, &H63}.Contains(t) Then
             Dim buf As Byte() = Nothing
             If c.Size = -2 Then
                 n = I32()
@@ -296,25 +296,25 @@ Public Class TdsReader
                 If n <> &HFFFF Then buf = Bytes(n)
             End If
             If buf Is Nothing Then Return DBNull.Value
-            If t = &HA5 OrElse t = &HAD OrElse t = &H22 Then Return buf
+            If t = ColType.BIGVARBIN OrElse t = &HAD OrElse t = &H22 Then Return buf
             Return If(c.Ansi, New String(buf.Select(Function(x) ChrW(x)).ToArray()), Encoding.Unicode.GetString(buf))
         End If
         n = If(Fixed.Contains(t), c.Size, U8())
         If n = 0 Then Return DBNull.Value
         Dim s = P : P += n
         Select Case t
-            Case &H26, &H30, &H34, &H38, &H7F, &H32, &H68
+            Case ColType.INTN, &H30, &H34, &H38, &H7F, &H32, ColType.BITN
                 Return If(n = 1, CLng(D(s)), If(n = 2, CLng(BitConverter.ToInt16(D, s)), If(n = 4, CLng(BitConverter.ToInt32(D, s)), BitConverter.ToInt64(D, s))))
-            Case &H3B, &H3E, &H6D : Return If(n = 4, CDbl(BitConverter.ToSingle(D, s)), BitConverter.ToDouble(D, s))
+            Case &H3B, &H3E, ColType.FLTN : Return If(n = 4, CDbl(BitConverter.ToSingle(D, s)), BitConverter.ToDouble(D, s))
             Case &H7A : Return BitConverter.ToInt32(D, s) / 10000.0
-            Case &H3C, &H6E
+            Case &H3C, ColType.MONEYN
                 If n = 4 Then Return BitConverter.ToInt32(D, s) / 10000.0
                 Return ((CLng(BitConverter.ToInt32(D, s)) << 32) Or BitConverter.ToUInt32(D, s + 4)) / 10000.0
-            Case &H3A, &H3D, &H6F
+            Case &H3A, &H3D, ColType.DATETIMN
                 Dim dt = If(n = 4, #1/1/1900#.AddDays(BitConverter.ToUInt16(D, s)).AddMinutes(BitConverter.ToUInt16(D, s + 2)),
                            #1/1/1900#.AddDays(BitConverter.ToInt32(D, s)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(D, s + 4) / 0.3)))
                 Return dt.ToString(ColType.DateFmt, CultureInfo.InvariantCulture)
-            Case &H24
+            Case ColType.GUIDN
                 Dim g(15) As Byte : Array.Copy(D, s, g, 0, 16) : Return New Guid(g).ToString().ToUpperInvariant()
             Case Else ' DECIMALN / NUMERICN: sign byte, then the magnitude
                 Dim m(n - 1) As Byte : Array.Copy(D, s + 1, m, 0, n - 1)
