@@ -15,13 +15,13 @@ Public Class DepositSalesTests
                 StandIns.RunOk(panel, panel.btnUpload)
             Next
         End Using
-        Dim heads As DataTable = Pos("Select * From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
+        Dim heads As DataTable = PosRows("Select * From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
         Assert.Equal({"DP-1", "DP-2"}, heads.Rows.Cast(Of DataRow).Select(Function(r) r("DocumentNo")))
         Assert.Equal({100D, 100D, "cake", #5/6/2024 10:30:00 AM#}, {"Amount", "Deposit", "DepositRemark", "CreateDate"}.Select(Function(c) heads.Rows(0)(c)))
-        Dim items As DataTable = Pos("Select * From AcCSDDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
+        Dim items As DataTable = PosRows("Select * From AcCSDDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo")
         Assert.Equal({"DP-1", "DP-CAKE", 2D, 50D, 1D}, {"DocumentNo", "StockID", "Qty", "Price", "RecNo"}.Select(Function(c) items.Rows(0)(c)))
         Assert.Equal(2, items.Rows.Count)
-        Dim pays As DataTable = Pos("Select * From AcCSMPaymentDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo, ItemNo")
+        Dim pays As DataTable = PosRows("Select * From AcCSMPaymentDepositiCenterUpload Where DocumentNo Like @Doc#s Order By DocumentNo, ItemNo")
         Assert.Equal({"DP-1 DP-CASH 310-000 100", "DP-2 DP-CASH 310-000 30", "DP-2 DP-CARD 320-000 30"},
                      pays.Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1} {2} {3:0.##}", r("DocumentNo"), r("AcPaymentCode"), r("GLCode"), r("Amount"))))
         Dim confirmed As New SmartCommand("Select DocumentNo, RefNo, CreateBy From AcCSMDepositConfirm Where DocumentNo Like @Doc#s Order By DocumentNo")
@@ -43,7 +43,7 @@ Public Class DepositSalesTests
                 Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
                 Assert.Contains("DQ-NOMAP", panel.ProcessLog.Text)
             End Using
-            Assert.Equal(0, Pos("Select DocumentNo From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s", "DQ-%").Rows.Count)
+            Assert.Equal(0, PosRows("Select DocumentNo From AcCSMDepositiCenterUpload Where DocumentNo Like @Doc#s", "DQ-%").Rows.Count)
         Finally
             For Each table As String In {"AcCSMPaymentDeposit", "AcCSDDeposit", "AcCSMDeposit", "AcCSMDepositConfirm"}
                 Dim cmd As New SmartCommand("Delete From " & table & " Where DocumentNo = @Doc#s")
@@ -68,7 +68,7 @@ Public Class DepositSalesTests
             StandIns.Pos("Delete From AcCSMPaymentDepositiCenterUpload Where DocumentNo = 'DR-1'")
             StandIns.RunOk(panel, panel.btnUpload)
         End Using
-        Assert.Equal({"DR-1 40"}, Pos("Select DocumentNo, Amount From AcCSMDepositiCenterUpload Where DocumentNo = @Doc#s", "DR-1").Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1:0.##}", r(0), r(1))))
+        Assert.Equal({"DR-1 40"}, PosRows("Select DocumentNo, Amount From AcCSMDepositiCenterUpload Where DocumentNo = @Doc#s", "DR-1").Rows.Cast(Of DataRow).Select(Function(r) String.Format("{0} {1:0.##}", r(0), r(1))))
         Assert.Single(StandIns.IcRows("Select DocumentNo From AcCSMDepositConfirm Where DocumentNo = 'DR-1'").Rows)
     End Sub
 
@@ -83,7 +83,7 @@ Public Class DepositSalesTests
         Next
     End Sub
 
-    Private Shared Function Pos(ByVal sql As String, Optional ByVal doc As String = "DP-%") As DataTable
+    Private Shared Function PosRows(ByVal sql As String, Optional ByVal doc As String = "DP-%") As DataTable
         Return StandIns.PosRows(sql, "Doc", doc)
     End Function
 

@@ -16,10 +16,10 @@ Public Class MemberPanelTests
 
         Synchronize()
 
-        For Each k In {"AcMemberEthnic/MBT-AcRace", "AcCusGroup/MBT-AcCardGroup", "AcMemberIncome/MBT-AcIncome", "AcMemberInterest/MBT-AcInterestType",
+        For Each tableAndCode In {"AcMemberEthnic/MBT-AcRace", "AcCusGroup/MBT-AcCardGroup", "AcMemberIncome/MBT-AcIncome", "AcMemberInterest/MBT-AcInterestType",
                        "AcMemberOccupation/MBT-AcOccupation", "AcArea/MBT-AcArea"}
-            Dim p As String() = k.Split("/"c)
-            Assert.Equal(1, StandIns.IcRows("Select 1 From " & p(0) & " Where " & p(0) & "ID = @K#s", "K", p(1)).Rows.Count)
+            Dim parts As String() = tableAndCode.Split("/"c)
+            Assert.Equal(1, StandIns.IcRows("Select 1 From " & parts(0) & " Where " & parts(0) & "ID = @K#s", "K", parts(1)).Rows.Count)
         Next
         Assert.Equal("30", Fields(StandIns.IcRows("Select TermDays From AcTerm Where AcTermID = 'MBT-TERM'").Rows(0), "TermDays"))
         Assert.Equal("Y|AMOUNT|2|10", Fields(StandIns.IcRows("Select * From AcMemberSetting").Rows(0), "PointCollectionEnabled", "PointMethod", "PointRate", "PointAmount"))
