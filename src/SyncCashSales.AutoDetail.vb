@@ -16,18 +16,18 @@ Partial Public Class SyncCashSales
     ''' </summary>
     Private Sub DoAutoPostingInDetail(ByVal pbarMaster As ProgressBarControl, ByRef eRscMaster As SmartAccErrMsgList)
         Dim SmartHQServerSQLCMD As SmartCommand
-        Dim dtMasterLocal As DataTable
+        Dim dtUnmappedPaymentCodes As DataTable
         Dim sConditionGLPaymentCodeCheck As New SmartCommand("EXEC pfSyncSQLSalesAutoAcPaymentCodeCheck @AcCompanyID#s,@AcClientSocketSQLID#s")
         sConditionGLPaymentCodeCheck.SetParameter("AcCompanyID", GetCompanyID)
         sConditionGLPaymentCodeCheck.SetParameter("AcClientSocketSQLID", AcClientSocketID)
-        dtMasterLocal = sConditionGLPaymentCodeCheck.ExecuteDataTable(eRscMaster)
+        dtUnmappedPaymentCodes = sConditionGLPaymentCodeCheck.ExecuteDataTable(eRscMaster)
         ' An error from the mapping check leaves this branch empty. Nothing is posted, and the
         ' errors stay in eRscMaster for the caller.
         If eRscMaster.Count > 0 Then
-        ElseIf dtMasterLocal.Rows.Count > 0 Then
+        ElseIf dtUnmappedPaymentCodes.Rows.Count > 0 Then
             Dim sbError As New System.Text.StringBuilder
             sbError.AppendLine("The following payment code is not set in GL Payment Mapping:")
-            For Each drRow As DataRow In dtMasterLocal.Rows
+            For Each drRow As DataRow In dtUnmappedPaymentCodes.Rows
                 ' The first column of each row is the code, listed one per line under the heading.
                 sbError.AppendLine(drRow(0).ToString)
             Next
@@ -55,18 +55,18 @@ Partial Public Class SyncCashSales
                 Dim intErrStart As Integer = eRscMaster.Count
                 ' Re-reads the header rows for this sale by DocumentNo. Every header row returned
                 ' goes into the same upload batch.
-                Dim SmartSQLClientConfirmOrderCMD As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmAsDetailAutoSelect @DocumentNo#s")
-                SmartSQLClientConfirmOrderCMD.SetParameter("DocumentNo", drMaster("DocumentNo").ToString)
+                Dim cmdSaleHeaderSelect As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmAsDetailAutoSelect @DocumentNo#s")
+                cmdSaleHeaderSelect.SetParameter("DocumentNo", drMaster("DocumentNo").ToString)
                 ' Each sale gets two batches. The upload goes through SmartSQLClient as one
                 ' transaction. The confirm goes through SmartCommand afterwards, and only if the
                 ' upload is verified.
                 Dim sbBatchUploadiCenter As New System.Text.StringBuilder
                 Dim sbBatchConfirmUploadiCenter As New System.Text.StringBuilder
-                Dim dtConfirmOrderLocal As DataTable
-                dtConfirmOrderLocal = SmartSQLClientConfirmOrderCMD.ExecuteDataTable(eRscMaster)
+                Dim dtSaleHeaders As DataTable
+                dtSaleHeaders = cmdSaleHeaderSelect.ExecuteDataTable(eRscMaster)
                 ' The transaction wrapper is written only when the sale has header rows. With
                 ' none, the batch text stays empty.
-                If dtConfirmOrderLocal.Rows.Count > 0 Then
+                If dtSaleHeaders.Rows.Count > 0 Then
                     ' SET NOCOUNT ON suppresses the row-count message for each statement in this
                     ' long batch.
                     sbBatchUploadiCenter.AppendLine("SET NOCOUNT ON")
@@ -80,9 +80,9 @@ Partial Public Class SyncCashSales
 
                 ' Holds the DocumentNo of the last header row processed, for the existence check
                 ' after the upload. It stays empty when no header rows come back.
-                Dim sDocunmetNo As String = String.Empty
-                For Each dr As DataRow In dtConfirmOrderLocal.Rows
-                    sDocunmetNo = dr("DocumentNo").ToString
+                Dim sDocumentNo As String = String.Empty
+                For Each dr As DataRow In dtSaleHeaders.Rows
+                    sDocumentNo = dr("DocumentNo").ToString
                     ' The proc receives these arguments by position. A new column needs its
                     ' placeholder inserted at the matching place in this list as well as its own
                     ' SetParameter call below.
@@ -387,8 +387,8 @@ Partial Public Class SyncCashSales
                     dtDetailPayment = sDetailPaymentCmd.ExecuteDataTable(eRscMaster)
 
                     For Each drDetailPayment As DataRow In dtDetailPayment.Rows
-                        Dim SQLClientICenterInsertDetail As New SmartCommand("Exec pfICenterSyncAcCSMPaymentiCenterUploadInsert @DocumentNo#s, @ItemNo#n, @AcPaymentCode#s, @Amount#n, @CardNo#s, @ApprovalCode#s, @BankCharges#n, @BankName#s, @CardName#s, @PaymentType#s, @GLCode#s")
-                        With SQLClientICenterInsertDetail
+                        Dim SQLClientInsertPayment As New SmartCommand("Exec pfICenterSyncAcCSMPaymentiCenterUploadInsert @DocumentNo#s, @ItemNo#n, @AcPaymentCode#s, @Amount#n, @CardNo#s, @ApprovalCode#s, @BankCharges#n, @BankName#s, @CardName#s, @PaymentType#s, @GLCode#s")
+                        With SQLClientInsertPayment
 
                             ' Unlike the item lines, the payment rows supply their own DocumentNo.
                             .SetParameter("DocumentNo", drDetailPayment("DocumentNo").ToString)
@@ -412,8 +412,8 @@ Partial Public Class SyncCashSales
 
                     ' Built here but run only after the upload is verified below. RefNo is set to
                     ' the DocumentNo itself and Stamp to 0.
-                    Dim SmartSQLClientConfirmCMD As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
-                    With SmartSQLClientConfirmCMD
+                    Dim cmdConfirm As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
+                    With cmdConfirm
                         .SetParameter("DocumentNo", dr("DocumentNo").ToString)
                         .SetParameter("RefNo", dr("DocumentNo").ToString)
                         .SetParameter("CreateBy", "i-Center")
@@ -430,7 +430,7 @@ Partial Public Class SyncCashSales
 
                 ' Uses the same test as the BEGIN TRAN above, so BEGIN TRAN and COMMIT always
                 ' appear as a pair.
-                If dtConfirmOrderLocal.Rows.Count > 0 Then
+                If dtSaleHeaders.Rows.Count > 0 Then
                     sbBatchUploadiCenter.AppendLine("COMMIT")
                 End If
 
@@ -465,14 +465,14 @@ Partial Public Class SyncCashSales
                         Dim cDoc As New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
                         ' Only the last header's DocumentNo is looked up. The confirm batch holds
                         ' one confirm per header row, so all of them run on this single check.
-                        cDoc.SetParameter("DocumentNo", sDocunmetNo)
+                        cDoc.SetParameter("DocumentNo", sDocumentNo)
                         Dim dtCDOC As DataTable = cDoc.ExecuteDataTable(eRscMaster)
                         If dtCDOC.Rows.Count > 0 Then
                             ' The confirm batch runs after the upload transaction has committed
                             ' and outside it. If it fails, the sale stays uploaded but
                             ' unconfirmed.
-                            Dim SmartSQLClientConfirmCMD As New SmartCommand(sbBatchConfirmUploadiCenter.ToString)
-                            SmartSQLClientConfirmCMD.ExecuteNonQueryCommand(eRscMaster)
+                            Dim cmdConfirmBatch As New SmartCommand(sbBatchConfirmUploadiCenter.ToString)
+                            cmdConfirmBatch.ExecuteNonQueryCommand(eRscMaster)
                         End If
                     End If
                 Catch ex As Exception

@@ -9,12 +9,12 @@ Partial Public Class SyncCashSales
     ''' built.
     ''' </summary>
     Private Sub DoManualPostingInDetail(ByVal pbarMaster As DevExpress.XtraEditors.ProgressBarControl, ByRef eRscMaster As SmartAccErrMsgList)
-        Dim stpSQLClientCommand As New SmartCommand("EXEC pfSyncSQLSalesManualAcPaymentCodeCheck @AcCompanyID#s,@AcClientSocketSQLID#s")
-        stpSQLClientCommand.SetParameter("AcCompanyID", GetCompanyID)
-        stpSQLClientCommand.SetParameter("AcClientSocketSQLID", AcClientSocketID)
+        Dim stpPaymentCodeCheck As New SmartCommand("EXEC pfSyncSQLSalesManualAcPaymentCodeCheck @AcCompanyID#s,@AcClientSocketSQLID#s")
+        stpPaymentCodeCheck.SetParameter("AcCompanyID", GetCompanyID)
+        stpPaymentCodeCheck.SetParameter("AcClientSocketSQLID", AcClientSocketID)
         ' Errors from this query are added to eRscMaster, which is why the count is checked before
         ' the result is used.
-        Dim dtCheck As DataTable = stpSQLClientCommand.ExecuteDataTable(eRscMaster)
+        Dim dtCheck As DataTable = stpPaymentCodeCheck.ExecuteDataTable(eRscMaster)
 
         ' Any error from the check query ends the method before dtCheck is read. Nothing is posted
         ' when the mapping cannot be verified.
@@ -68,13 +68,13 @@ Partial Public Class SyncCashSales
 
             Dim dtSQL As DataTable = stpSQL.ExecuteDataTable(eRscMaster)
 
-            ' The BEGIN TRAN here and the COMMIT at 377 are decided by the same row count, so the
+            ' The BEGIN TRAN here and the COMMIT after the document loop are decided by the same row count, so the
             ' script always carries both or neither.
             If dtSQL.Rows.Count > 0 Then
                 sbSQL.AppendLine("SET NOCOUNT ON")
                 ' With XACT_ABORT ON, any runtime error inside the script rolls back the whole
                 ' open transaction. The headers, lines and payments of every document in this
-                ' batch therefore land together or not at all. The existence check at 396 tests
+                ' batch therefore land together or not at all. The AcCSMiCenterUpload check after the upload tests
                 ' only one document and relies on this all-or-nothing behaviour for the others.
                 sbSQL.AppendLine("SET XACT_ABORT ON")
                 sbSQL.AppendLine("BEGIN TRAN")
@@ -84,11 +84,11 @@ Partial Public Class SyncCashSales
 
             For Each drowDetail As DataRow In dtSQL.Rows
                 ' After this loop rDoc holds only the last document number of the batch. That is
-                ' the one document the check at 396 looks up.
+                ' the one document the AcCSMiCenterUpload check looks up.
                 rDoc = drowDetail("DocumentNo").ToString
 
                 ' No statement is executed in this loop. Each one is rendered into sbSQL, and the
-                ' whole script is sent once at 386. Adding a parameter means naming it in this
+                ' whole script is sent once after the loop. Adding a parameter means naming it in this
                 ' text and setting it below, with both kept in step with the procedure it calls.
                 Dim stpDetailSQL As New SmartCommand("Exec pfICenterSyncAcCSMiCenterUploadInsert @DocumentNo#s, @CardID#s, @DocumentDate#d, @SalesPerson#s, @Area#s, @ShipVia#s, @ShipAttention#s, @ShipAddress1#s, @ShipAddress2#s, @ShipAddress3#s, @ShipAddress4#s, @ShipTel1#s, @ShipTel2#s, @Amount#n, @Discount#n, @Tax#n, @Remark#s, @JobNo#s, @ControlAccount#s, @ControlDepartment#s, @DiscountAccount#s, @DiscountDepartment#s, @TaxAccount#s, @TaxDepartment#s, @TrxDate#d, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Counter#s, @Mirror_Front#s, @Mirror_Side1#s, @Mirror_Side2#s, @Mirror_Side3#s, @Mirror_Back#s, @Mirror_7Half#s, @Mirror_Other#s, @Install_Front_By#s, @Install_Side1_By#s, @Install_Side2_By#s, @Install_Side3_By#s, @Install_Back_By#s, @Install_7Half_By#s, @Install_Other_By#s, @Mechanic#s, @NewMileage#n, @LastMileage#n, @SalesOrder#s, @Package#s, @Card#n, @CardAccount#s, @BankCharges#n, @BankChargesAcc#s, @Cash#n, @Other#n, @OtherAccount#s, @DepositDate#d, @ReceiptNo#s, @Deposit#n, @CashDepartment#s, @CashRemark#s, @CardDepartment#s, @CardRemark#s, @OtherDepartment#s, @OtherRemark#s, @BankChargesDept#s, @BankChargesRemark#s, @ServiceID#s, @ServiceDesc#s, @TableNo#s, @POSCash#n, @Terminal#s, @Cashier#s, @TotalQty#n, @IsHold#s, @Tax1#n, @Tax1Account#s, @Tax1Department#s, @BankChargesType#s, @ReceiptType#s, @AllowPoint#s, @Point1#n, @Point2#n, @Point3#n, @PointMethod#s, @CollectionDate#d, @Points#n, @PointAmount#n, @Currency#s, @ExchangeRate#n, @IsPOS#s, @ExcludeDiscount#s, @Void#s, @CreditTermLogin#s, @ControlComm#n, @CardComm#n, @OtherComm#n, @Change#n, @OtherBalAcc#s, @OtherBalDept#s, @VatDate#d, @VatTrxDate#d, @IsEnableVat#s, @IsVatInclude#s, @VatType#s, @VatRate#n, @ApprovalCode#s, @CardType#s, @SupervisorLogin#s, @DocumentTime#t, @CardNo#s, @OtherBalance#n, @Point4#n, @VoidLogin#s, @DiscountLogin#s, @HandPhone#s, @VoucherAccount#s, @VoucherDepartment#s, @Voucher#n, @VoucherRemark#s, @CouponAccount#s, @CouponDepartment#s, @Coupon#n, @CouponRemark#s, @IsMemDay#s, @IsMemBonus#s, @sAllowGST#s, @fGSTAmt#n, @fGSTRate#n, @GSTAcc#s, @GSTDept#s, @DeleteLogin#s, @fLocalGSTAmt#n, @IsOnlineVOC#s, @IsRoundCents#s, @RoundAmt#n, @RoundDept#s, @RoundAcc#s, @RefundReceiptNo#s, @IsGstReg#s, @IsGstPrice#s, @CentsAdj#n, @LocalCentsAdj#n, @fGstAdj#n, @fLocalGstAdj#n, @IsIntegrate#s, @DepositNo#s, @IsCheque#s, @IsExportCSV#s, @fGSTAmtExc#n, @fLocalGSTAmtExc#n, @IsImpExp#s, @IsCapGoods#s, @Tax1fGSTAmt#n, @Tax1WGST#n, @Tax1WOGST#n, @IsTax1CompoundTax#s, @Tax1AcGstTaxCode#s")
                 With stpDetailSQL
@@ -455,7 +455,7 @@ Partial Public Class SyncCashSales
             End Try
 
             ' IsConfirm becomes True only when the uploaded document is found, and it gates the
-            ' IsSync update at 412.
+            ' IsSync update at the end of the batch.
             Dim IsConfirm As Boolean = False
 
             Try
@@ -463,20 +463,20 @@ Partial Public Class SyncCashSales
                 If eRscMaster.Count = intErrStart Then
                     ' Only the last document of the batch is looked up; the others share its
                     ' transaction in the upload script.
-                    Dim std2 As New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
-                    std2.SetParameter("DocumentNo", rDoc)
+                    Dim cmdUploadCheck As New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
+                    cmdUploadCheck.SetParameter("DocumentNo", rDoc)
 
-                    Dim dtx2 As DataTable = std2.ExecuteDataTable(eRscMaster)
+                    Dim dtUploaded As DataTable = cmdUploadCheck.ExecuteDataTable(eRscMaster)
 
-                    If dtx2.Rows.Count > 0 Then
+                    If dtUploaded.Rows.Count > 0 Then
                         IsConfirm = True
                         ' The confirmation statements were gathered in their own builder without
                         ' BEGIN TRAN. They run as a separate command after the upload script and
                         ' outside its transaction. They run only once the upload is found in
                         ' AcCSMiCenterUpload, so a batch whose upload reported an error never has
                         ' its documents confirmed.
-                        Dim scx2 As New SmartCommand(sbConfirmSQL.ToString)
-                        scx2.ExecuteNonQueryCommand(eRscMaster)
+                        Dim cmdConfirmBatch As New SmartCommand(sbConfirmSQL.ToString)
+                        cmdConfirmBatch.ExecuteNonQueryCommand(eRscMaster)
                     End If
                 End If
 
@@ -490,9 +490,8 @@ Partial Public Class SyncCashSales
             ' attempted. IsConfirm is set before the confirm runs, so a failure in that run is
             ' caught here through eRscMaster.Count instead. Otherwise IsSync is left unchanged.
             If eRscMaster.Count = intErrStart And IsConfirm = True Then
-                Dim stpUpdateMaster As New SmartCommand("")
                 ' Only the IsSync flag changes; the batch row is otherwise left as it was.
-                stpUpdateMaster.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
+                Dim stpUpdateMaster As New SmartCommand("Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s")
                 ' The key comes from the outer batch row, so only the batch just processed is
                 ' marked.
                 stpUpdateMaster.SetParameter("AcConfirmSalesMID", drowSQL("AcConfirmSalesMID").ToString)

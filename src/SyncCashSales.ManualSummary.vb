@@ -488,20 +488,20 @@ Partial Public Class SyncCashSales
             Try
                 ' Confirmations are attempted only when the batch reported no errors.
                 If eRscMaster.Count = intErrStart Then
-                    Dim oCmd1 As SmartSQLClientCommand = _
+                    Dim cmdUploadCheck As SmartSQLClientCommand = _
                         New SmartSQLClientCommand("Select 1 As rCount From AcCSMiCenterUpload Where DocumentNo=@DocumentNo#s")
-                    oCmd1.SetParameter("DocumentNo", strDocNo)
+                    cmdUploadCheck.SetParameter("DocumentNo", strDocNo)
 
-                    Dim dt1 As DataTable = oCmd1.ExecuteDataTable(eRscMaster)
+                    Dim dtUploaded As DataTable = cmdUploadCheck.ExecuteDataTable(eRscMaster)
 
                     ' Finding the row sets bConfirmInserted even if the confirmation command then
                     ' fails. The error it adds still keeps the day from being flagged.
-                    If dt1.Rows.Count > 0 Then
+                    If dtUploaded.Rows.Count > 0 Then
                         bConfirmInserted = True
                         ' All confirmation inserts for the day run as one command built from
                         ' StrBdr2.
-                        Dim oCmd2 As SmartCommand = New SmartCommand(StrBdr2.ToString)
-                        oCmd2.ExecuteNonQueryCommand(eRscMaster)
+                        Dim cmdConfirmBatch As SmartCommand = New SmartCommand(StrBdr2.ToString)
+                        cmdConfirmBatch.ExecuteNonQueryCommand(eRscMaster)
                     End If
                 End If
             Catch ex As Exception
@@ -510,13 +510,11 @@ Partial Public Class SyncCashSales
                 eRscMaster.Add("Unable to insert record to AcCsmConfirm." & vbCrLf & ex.ToString)
             End Try
 
-            Dim cmdUpdateProcess As SmartCommand
             ' The day is flagged IsSync='Y' only when nothing failed and the uploaded header was
             ' found. Otherwise AcConfirmSalesM keeps the day pending, so a later run selects it
             ' again.
             If eRscMaster.Count = intErrStart And bConfirmInserted = True Then
-                cmdUpdateProcess = New SmartCommand("")
-                cmdUpdateProcess.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
+                Dim cmdUpdateProcess As New SmartCommand("Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s")
                 ' The flag is set on the single AcConfirmSalesM row this iteration came from.
                 cmdUpdateProcess.SetParameter("AcConfirmSalesMID", oRowM("AcConfirmSalesMID").ToString)
                 cmdUpdateProcess.ExecuteNonQueryCommand(eRscMaster)

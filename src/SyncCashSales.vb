@@ -49,8 +49,7 @@ Partial Public Class SyncCashSales
                     ' CommandTimeout is in seconds, so 60000 allows about 16.7 hours (60000 /
                     ' 3600).
                     .CommandTimeout = 60000
-                    Dim Err As New SmartAccErrMsgList
-                    Err = SmartSQLClient.Instance.ExecuteNonQuery(Cmd)
+                    Dim Err As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(Cmd)
                     If Err.Count > 0 Then
                         eRscMaster.Add(Err.Text)
                     End If
