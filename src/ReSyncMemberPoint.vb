@@ -49,8 +49,8 @@ Public Class ReSyncMemberPoint
                         End If
                     Next
                     'POS Use Cut-Off Date Method
-                    Dim cmdRecalcutateSIMS As New SmartCommand("Exec pfAcCustomerPointRecalculate 'Y',''")
-                    cmdRecalcutateSIMS.ExecuteNonQueryCommand(eRscMaster)
+                    Dim cmdRecalculateSIMS As New SmartCommand("Exec pfAcCustomerPointRecalculate 'Y',''")
+                    cmdRecalculateSIMS.ExecuteNonQueryCommand(eRscMaster)
                 End If
             Else 'SIMS Default Method
                 Dim cmdMaster As New SmartSQLClientCommand("Select Code,PointBal1,PointBal2 From AcCard Where IsMember='Y'")

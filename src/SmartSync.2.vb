@@ -34,18 +34,18 @@ Public Class SmartSync
     Public Function GetLastSyncDateByType(ByVal enumSyncID As SmartSyncControl.AcClientSocketSyncIDEnum) As DateTime
         ' A null SyncDate becomes now minus 99 years, so a type never synced pulls everything
         ' changed since then.
-        Dim ConsoleObj As New SmartCommand("Select IsNull(SyncDate,DateAdd(yyyy,-99,GetDate())) As SyncDate From AcClientSocketSQLSyncAs WITH (NOLOCK) WHERE AcClientSocketSQLID = @AcClientSocketSQLID#s AND AcClientSocketSQLSyncID = @AcClientSocketSQLSyncID#s")
-        ConsoleObj.SetParameter("AcClientSocketSQLID", Me.AcClientSocketID)
-        ConsoleObj.SetParameter("AcClientSocketSQLSyncID", enumSyncID.ToString)
+        Dim cmdSyncDate As New SmartCommand("Select IsNull(SyncDate,DateAdd(yyyy,-99,GetDate())) As SyncDate From AcClientSocketSQLSyncAs WITH (NOLOCK) WHERE AcClientSocketSQLID = @AcClientSocketSQLID#s AND AcClientSocketSQLSyncID = @AcClientSocketSQLSyncID#s")
+        cmdSyncDate.SetParameter("AcClientSocketSQLID", Me.AcClientSocketID)
+        cmdSyncDate.SetParameter("AcClientSocketSQLSyncID", enumSyncID.ToString)
         ' If no row matches, Rows(0) throws an IndexOutOfRangeException.
-        Return CDate(ConsoleObj.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)("SyncDate"))
+        Return CDate(cmdSyncDate.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)("SyncDate"))
     End Function
 
     Public Function GetCompanyID() As String
-        Dim ConsoleObj As New SmartCommand("Select AcCompanyID FROM AcClientSocketSQL WITH (NOLOCK) WHERE AcClientSocketSQLID= @AcClientSocketSQLID#s ")
-        ConsoleObj.SetParameter("AcClientSocketSQLID", Me.AcClientSocketID)
+        Dim cmdCompanyID As New SmartCommand("Select AcCompanyID FROM AcClientSocketSQL WITH (NOLOCK) WHERE AcClientSocketSQLID= @AcClientSocketSQLID#s ")
+        cmdCompanyID.SetParameter("AcClientSocketSQLID", Me.AcClientSocketID)
         ' CStr on a DBNull AcCompanyID throws, so the column must hold a value.
-        Return CStr(ConsoleObj.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)("AcCompanyID"))
+        Return CStr(cmdCompanyID.ExecuteDataTable(New SmartAccErrMsgList).Rows(0)("AcCompanyID"))
     End Function
 
     Public Sub New()

@@ -167,17 +167,17 @@ Public Class SyncMember
 
                 ' The Not Exists check means an existing Code keeps its description, and running
                 ' this again adds no duplicate rows.
-                Dim syncGroupCmd As New SmartSQLClientCommand("Insert Into AcRace(Code,Description,CreateBy,CreateDate,EditBy,EditDate) Select @Code#s,@Description#s,@CreateBy#s,@CreateDate#t,@EditBy#s,@EditDate#t Where Not Exists (Select 1 From AcRace Where Code=@Code#s)")
-                syncGroupCmd.SetParameter("Code", row.Item("AcMemberEthnicID").ToString)
-                syncGroupCmd.SetParameter("Description", row.Item("AcMemberEthnicDesc").ToString)
-                syncGroupCmd.SetParameter("CreateBy", row.Item("CreateBy").ToString)
-                syncGroupCmd.SetParameter("CreateDate", row.Item("CreateDate").ToString)
-                syncGroupCmd.SetParameter("EditBy", row.Item("EditBy").ToString)
-                syncGroupCmd.SetParameter("EditDate", row.Item("EditDate").ToString)
+                Dim syncEthnicCmd As New SmartSQLClientCommand("Insert Into AcRace(Code,Description,CreateBy,CreateDate,EditBy,EditDate) Select @Code#s,@Description#s,@CreateBy#s,@CreateDate#t,@EditBy#s,@EditDate#t Where Not Exists (Select 1 From AcRace Where Code=@Code#s)")
+                syncEthnicCmd.SetParameter("Code", row.Item("AcMemberEthnicID").ToString)
+                syncEthnicCmd.SetParameter("Description", row.Item("AcMemberEthnicDesc").ToString)
+                syncEthnicCmd.SetParameter("CreateBy", row.Item("CreateBy").ToString)
+                syncEthnicCmd.SetParameter("CreateDate", row.Item("CreateDate").ToString)
+                syncEthnicCmd.SetParameter("EditBy", row.Item("EditBy").ToString)
+                syncEthnicCmd.SetParameter("EditDate", row.Item("EditDate").ToString)
 
                 Dim eRscTranMaster As New SmartAccErrMsgList
                 Try
-                    syncGroupCmd.ExecuteNonQueryCommand(eRscMaster)
+                    syncEthnicCmd.ExecuteNonQueryCommand(eRscMaster)
                 Catch ex As Exception
                     eRscTranMaster.Add(ex.ToString)
                     eRscMaster.Add(eRscTranMaster.Text)

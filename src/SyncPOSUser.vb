@@ -11,9 +11,9 @@ Public Class SyncPOSUser
     Public Sub SynchronizeData(ByVal pbarMaster As DevExpress.XtraEditors.ProgressBarControl, ByRef eRscMaster As SmartAccErrMsgList)
 
 
-        Dim SQLClientCmd As New SmartCommand("Exec pfSyncSQLAcPersonalSelect @AcCompanyID#s")
-        SQLClientCmd.SetParameter("AcCompanyID", GetCompanyID)
-        Dim dt As DataTable = SQLClientCmd.ExecuteDataTable(eRscMaster)
+        Dim cmdPersonalSelect As New SmartCommand("Exec pfSyncSQLAcPersonalSelect @AcCompanyID#s")
+        cmdPersonalSelect.SetParameter("AcCompanyID", GetCompanyID)
+        Dim dt As DataTable = cmdPersonalSelect.ExecuteDataTable(eRscMaster)
 
         pbarMaster.Position = 0
         pbarMaster.Properties.Maximum = dt.Rows.Count
@@ -24,8 +24,8 @@ Public Class SyncPOSUser
 
             ' Every permission flag is sent as "N" and OpeningAmt as 0, whatever the source holds.
             ' Only the fields read from LoopData carry over.
-            Dim SQLCmd As New SmartSQLClientCommand("Exec pfICenterSyncAcPersonalInsert @Code#s, @Name#s, @Password#s, @IsSupervisor#s, @OpeningAmt#n, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Active#s, @IsDelItem#s, @IsDelAllItem#s, @IsGiveDiscM#s, @IsGiveDiscD#s, @MaxDiscPercD#n, @IsChgPrice#s, @IsChgNegQty#s, @IsVoidHoldSales#s, @FNBPassword#s, @IsExcMinPrice#s")
-            With SQLCmd
+            Dim cmdPOSUserInsert As New SmartSQLClientCommand("Exec pfICenterSyncAcPersonalInsert @Code#s, @Name#s, @Password#s, @IsSupervisor#s, @OpeningAmt#n, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Active#s, @IsDelItem#s, @IsDelAllItem#s, @IsGiveDiscM#s, @IsGiveDiscD#s, @MaxDiscPercD#n, @IsChgPrice#s, @IsChgNegQty#s, @IsVoidHoldSales#s, @FNBPassword#s, @IsExcMinPrice#s")
+            With cmdPOSUserInsert
                 .SetParameter("Code", LoopData("Code").ToString)
                 .SetParameter("Name", LoopData("Name").ToString)
                 .SetParameter("Password", LoopData("Password").ToString)

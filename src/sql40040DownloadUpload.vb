@@ -170,9 +170,9 @@ Public Class sql40040DownloadUpload
         Dim myAcErrMsgList As New SmartAccErrMsgList
 
         If sql00000.txtAcCompanyID.Text = "" Then
-            Dim da As New SmartCommand("Select AcCompanyID From AcClientSocketSQL Where AcClientSocketSQLID=@AcClientSocketSQLID#s")
-            da.SetParameter("AcClientSocketSQLID", sql00000.txtAcClientSocketID.Text)
-            Dim dt As DataTable = da.ExecuteDataTable(myAcErrMsgList)
+            Dim cmdCompanyID As New SmartCommand("Select AcCompanyID From AcClientSocketSQL Where AcClientSocketSQLID=@AcClientSocketSQLID#s")
+            cmdCompanyID.SetParameter("AcClientSocketSQLID", sql00000.txtAcClientSocketID.Text)
+            Dim dt As DataTable = cmdCompanyID.ExecuteDataTable(myAcErrMsgList)
             If dt.Rows.Count > 0 Then
                 Dim ds As New DataSet
                 Dim dcx As DataColumn
