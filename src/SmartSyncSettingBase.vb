@@ -63,9 +63,8 @@ Public Class SmartSyncSettingBase
     ''' </summary>
     Public Function GenerateUpdateScript() As String
         Dim sb As New StringBuilder
-        Dim acS As New SmartCommand("")
+        Dim acS As New SmartCommand("Update AcClientSocketSQLSyncAs Set SyncAutoRunInMinute=@SyncAutoRunInMinute#s, SyncAutoRunEnabled=@SyncAutoRunEnabled#s, SyncIsUseFixedTime=@SyncIsUseFixedTime#s Where AcClientSocketSQLID=@AcClientSocketSQLID#s And AcClientSocketSQLSyncID=@AcClientSocketSQLSyncID#s")
 
-        acS.SQL = "Update AcClientSocketSQLSyncAs Set SyncAutoRunInMinute=@SyncAutoRunInMinute#s, SyncAutoRunEnabled=@SyncAutoRunEnabled#s, SyncIsUseFixedTime=@SyncIsUseFixedTime#s Where AcClientSocketSQLID=@AcClientSocketSQLID#s And AcClientSocketSQLSyncID=@AcClientSocketSQLSyncID#s"
         acS.SetParameter("SyncAutoRunInMinute", txtSyncMinutes.EditValue.ToString)
         acS.SetParameter("SyncAutoRunEnabled", chkSyncAutoRunEnabled.EditValue.ToString)
         acS.SetParameter("SyncIsUseFixedTime", chkSyncIsUseFixedTime.EditValue.ToString)
@@ -79,9 +78,8 @@ Public Class SmartSyncSettingBase
         Dim dt As DataTable = CType(grdTime.DataSource, DataTable)
         For Each dr As DataRow In dt.Rows
             If dr.RowState <> DataRowState.Deleted Then
-                Dim SQL As String = "Insert Into AcClientSocketSQLSyncFixedTime(AcClientSocketSQLSyncFixedTimeID,AcClientSocketSQLID,AcClientSocketSQLSyncID,SyncFixedTime)Select NEWID(),@AcClientSocketSQLID#s,@AcClientSocketSQLSyncID#s,@SyncFixedTime#t"
                 ' The command is reused, so every parameter is set again before each script line.
-                acS.SQL = SQL
+                acS.SQL = "Insert Into AcClientSocketSQLSyncFixedTime(AcClientSocketSQLSyncFixedTimeID,AcClientSocketSQLID,AcClientSocketSQLSyncID,SyncFixedTime)Select NEWID(),@AcClientSocketSQLID#s,@AcClientSocketSQLSyncID#s,@SyncFixedTime#t"
                 acS.SetParameter("AcClientSocketSQLID", SmartSyncSetting.AcClientSocketSQLID)
                 acS.SetParameter("AcClientSocketSQLSyncID", AcClientSocketSQLSyncID)
                 acS.SetParameter("SyncFixedTime", dr("SyncFixedTime").ToString)

@@ -278,14 +278,10 @@ Public Class SyncMemberPoint
     ''' when it has no lines.
     ''' </summary>
     Private Function getMaxItemNumber(ByVal sDocumentNo As String) As Integer
-        Dim iItemnumber As Integer = 1
-
         '-- Get max of ItemNo
         Dim SQLClientCmd As New SmartSQLClientCommand("Select IsNull(Max(ItemNo) + 1,1) as ItemNo From AcPointAdjD Where DocumentNo = @DocumentNo#s")
         SQLClientCmd.SetParameter("DocumentNo", sDocumentNo)
-        iItemnumber = Convert.ToInt32(SQLClientCmd.ExecuteDataTable.Rows(0)("ItemNo"))
-
-        Return iItemnumber
+        Return Convert.ToInt32(SQLClientCmd.ExecuteDataTable.Rows(0)("ItemNo"))
     End Function
 
 End Class

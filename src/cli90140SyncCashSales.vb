@@ -20,14 +20,7 @@ Public Class cli90140SyncCashSales
         Dim SyncCashSales As SyncCashSales
         SyncCashSales = New SyncCashSales(ProcessIsDownloadAll)
 
-        ' Passed through a local and assigned back, so ProcessLog ends as whatever the call leaves
-        ' there.
-        Dim _ProcessLog As SmartAccErrMsgList = ProcessLog
-
-        SyncCashSales.SynchronizeData(Me.pbarMaster, _ProcessLog)
-
-
-        ProcessLog = _ProcessLog
+        SyncCashSales.SynchronizeData(Me.pbarMaster, ProcessLog)
 
     End Sub
 

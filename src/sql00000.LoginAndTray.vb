@@ -25,11 +25,10 @@ Partial Public Class sql00000
 
                 Try
                     txtTest01_iCenterConnection.SelectedIndex = 0
-                    Dim strPOSCounterDownload As String
                     lblConnectDatabase.Visible = False
                     ' Read before the compatibility checks below, which read SmartUpdaterInfo
                     ' values.
-                    strPOSCounterDownload = SmartSQLClient.Instance.GetPOSCounterDownload
+                    SmartSQLClient.Instance.GetPOSCounterDownload()
                     SmartSQLClient.Instance.GetSmartSQLSysParam()
                     ' This is a character-by-character string comparison, so both sides must keep
                     ' the same layout and zero-padded build numbers. For example, a required
