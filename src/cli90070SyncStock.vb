@@ -63,7 +63,8 @@ Public Class cli90070SyncStock
         ' mode.
         Dim SynchronizeStockBrand As New SyncStockBrand(Me.ProcessIsDownloadAll)
         ' ProcessLog is the same object for every step, and nothing here clears it between steps.
-        ' Text left by an earlier step is still present when this step's status is decided.
+        ' Its count before the sync marks where this step's own messages begin.
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockBrand.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         ' Collects errors from the logging command only. Those errors reach ProcessLog only if an
         ' exception is then thrown and the Catch copies ls into it.
@@ -82,24 +83,23 @@ Public Class cli90070SyncStock
                 ' Now() is read once the sync call has returned.
                 .SetParameter("SyncEndTime", Now())
 
-                ' Success only when ProcessLog holds no text at all. Any leftover or new message,
+                ' Success only when this step added no message to ProcessLog. Any new message,
                 ' even a warning, is logged as Failed.
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                ' The whole accumulated log text goes to the server, including any text from
-                ' earlier steps.
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                ' Only this step's messages go to the server, not those of earlier steps.
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
         Catch ex As Exception
             ls.Add(ex.ToString())
             ' Replaces the shared ProcessLog with ls. Earlier text is dropped, and the non-empty
-            ' ls makes every later step in this run log as Failed.
+            ' ls makes the whole run end as Failed.
             Me.ProcessLog = ls
         End Try
 
@@ -111,6 +111,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern as DownloadStockBrand, logged under the StockGroup sync ID.
         Dim SynchronizeStockGroup As New SyncStockGroup(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockGroup.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -122,20 +123,20 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                ' Same rule as above: empty log text means Success, anything else means Failed.
-                If Me.ProcessLog.Text = String.Empty Then
+                ' Same rule as above: no new message means Success, anything else means Failed.
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
         Catch ex As Exception
             ls.Add(ex.ToString())
-            ' Replaces the shared log, so later steps in this run report Failed.
+            ' Replaces the shared log, so the run ends as Failed.
             Me.ProcessLog = ls
         End Try
 
@@ -147,6 +148,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern, logged under the StockCategory sync ID.
         Dim SynchronizeStockCategory As New SyncStockCategory(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockCategory.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -158,13 +160,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -181,6 +183,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern, logged under the StockColor sync ID.
         Dim SynchronizeStockColor As New SyncStockColor(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockColor.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -192,13 +195,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -215,6 +218,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern, logged under the StockSize sync ID.
         Dim SynchronizeStockSize As New SyncStockSize(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockSize.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -226,13 +230,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -249,6 +253,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern, logged under the StockUom sync ID.
         Dim SynchronizeStockUom As New SyncStockUom(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockUom.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -260,13 +265,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -283,6 +288,7 @@ Public Class cli90070SyncStock
 
         ' Same pattern, logged under the Location sync ID.
         Dim SynchronizeLocation As New SyncLocation(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeLocation.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -294,13 +300,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -318,6 +324,7 @@ Public Class cli90070SyncStock
         ' Runs last in StartProcess. It is logged under the Stock sync ID, the same ID the
         ' constructor gives the whole panel.
         Dim SynchronizeStock As New SyncStock(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStock.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -329,13 +336,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 
@@ -354,6 +361,7 @@ Public Class cli90070SyncStock
         ' ID below. Any change to one name must keep the server log records consistent with the
         ' other.
         Dim SynchronizeStockLocation As New SyncStockLocationPrice(Me.ProcessIsDownloadAll)
+        Dim intLogStart As Integer = Me.ProcessLog.Count
         SynchronizeStockLocation.SynchronizeData(Me.pbarMaster, Me.ProcessLog)
         Dim ls As New SmartAccLibrary.SmartAccErrMsgList
         Try
@@ -367,13 +375,13 @@ Public Class cli90070SyncStock
                 .SetParameter("SyncStartTime", dtProcessStart)
                 .SetParameter("SyncEndTime", Now())
 
-                If Me.ProcessLog.Text = String.Empty Then
+                If Me.ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString())
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString())
                 End If
                 .SetParameter("SyncTriggerMethod", Me.ProcessTriggerMethod.ToString())
-                .SetParameter("SyncLog", Me.ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, Me.ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(ls)
             End With
 

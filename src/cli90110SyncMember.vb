@@ -46,6 +46,7 @@ Public Class cli90110SyncMember
         ' property unchanged. The value only feeds SyncStartTime.
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMemberEthnic(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -63,16 +64,15 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                ' The status depends only on whether ProcessLog has any text at this point.
-                ' Nothing in this method clears it, so text already there before this step also
-                ' gives Failed unless SynchronizeData clears it.
-                If ProcessLog.Text = String.Empty Then
+                ' The status depends only on whether this step added a message to ProcessLog;
+                ' text already there from an earlier step is neither counted nor logged again.
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 ' Messages the command reports go into sErrMsgList. They reach ProcessLog only if
                 ' an exception follows.
                 .ExecuteNonQueryCommand(sErrMsgList)
@@ -94,6 +94,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadCustomerGroup()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncCusGroup(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -108,13 +109,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -127,6 +128,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadSalesman()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncSalesman(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -139,13 +141,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -158,6 +160,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadMemberIncome()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMemberIncome(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -170,13 +173,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -189,6 +192,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadMemberInterest()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMemberInterest(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -201,13 +205,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -220,6 +224,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadMemberOccupation()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMemberOccupation(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -232,13 +237,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -251,6 +256,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadArea()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncArea(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -263,13 +269,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -282,6 +288,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadTerm()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncTerm(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -294,13 +301,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -313,6 +320,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadMemberSetting()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMemberSetting(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -325,13 +333,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 
@@ -344,6 +352,7 @@ Public Class cli90110SyncMember
     Private Sub DownloadMember()
         Dim ProcessStartTime As Date = Now
         Dim Sync As New SyncMember(ProcessIsDownloadAll)
+        Dim intLogStart As Integer = ProcessLog.Count
         Sync.SynchronizeData(pbarMaster, ProcessLog)
 
         'Write ProcessLog
@@ -357,13 +366,13 @@ Public Class cli90110SyncMember
                 .SetParameter("SyncDate", Today)
                 .SetParameter("SyncStartTime", ProcessStartTime)
                 .SetParameter("SyncEndTime", Now)
-                If ProcessLog.Text = String.Empty Then
+                If ProcessLog.Count = intLogStart Then
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Success.ToString)
                 Else
                     .SetParameter("SyncStatus", SmartSyncControl.ProcessStatusEnum.Failed.ToString)
                 End If
                 .SetParameter("SyncTriggerMethod", ProcessTriggerMethod.ToString)
-                .SetParameter("SyncLog", ProcessLog.Text)
+                .SetParameter("SyncLog", String.Join(vbCrLf, ProcessLog.Skip(intLogStart)))
                 .ExecuteNonQueryCommand(sErrMsgList)
             End With
 

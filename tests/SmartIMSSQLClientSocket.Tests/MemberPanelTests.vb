@@ -105,6 +105,22 @@ Public Class MemberPanelTests
         Assert.Contains("DBNull", CStr(log("SyncLog")))
     End Sub
 
+    <Fact>
+    Public Sub AFailedStepIsLoggedFailedAndTheStepsAfterItAreLoggedByTheirOwnResult()
+        StandIns.Login()
+        StandIns.Pos("Alter Table AcRace Rename To AcRaceMoved")
+        Dim panel As New cli90110SyncMember
+        Try
+            StandIns.Click(panel.btnSynchronize)
+            StandIns.Tick(panel)
+        Finally
+            StandIns.Pos("Alter Table AcRaceMoved Rename To AcRace")
+        End Try
+        Assert.Equal(SmartSyncControl.ProcessStatusEnum.Failed, panel.ProcessStatus)
+        Assert.Equal("Failed", StandIns.SyncStatus("MemberEthnic"))
+        Assert.Equal("Success|", String.Join("|", StandIns.IcRows("Select SyncStatus, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'CusGroup'").Rows(0).ItemArray))
+    End Sub
+
     ''' <summary>Clicks Synchronize on a new Member panel and lets the timer run it; the run must succeed.</summary>
     Private Shared Sub Synchronize()
         Dim panel As New cli90110SyncMember

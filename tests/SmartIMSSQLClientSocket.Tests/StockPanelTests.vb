@@ -87,6 +87,7 @@ Public Class StockPanelTests
             Pos("Alter Table AcBrandMoved Rename To AcBrand", Now)
         End Try
         Assert.True(IsDBNull(ICenter("Select SyncDate From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'StockBrand'").Rows(0)(0)))
+        Assert.Equal("Success|", String.Join("|", ICenter("Select SyncStatus, SyncLog From AcClientSocketSQLSyncAs Where AcClientSocketSQLID = 'SOCKET01' And AcClientSocketSQLSyncID = 'StockGroup'").Rows(0).ItemArray))
     End Sub
 
     ''' <summary>A stock item with notes and one unit, UNIT, priced 12.5 and costed by average, created and edited at edited.</summary>
