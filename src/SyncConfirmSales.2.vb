@@ -34,6 +34,7 @@ Public Class SyncConfirmSales
         For Each v_Row In dtServerData.Rows
             pbarMaster.Position += 1
             Application.DoEvents()
+            Dim intErrStart As Integer = eRscMaster.Count
 
             v_CmdLocal = New SmartCommand(String.Empty)
             v_CmdSQLCenterLocal = New SmartSQLClientCommand(String.Empty)
@@ -77,9 +78,10 @@ Public Class SyncConfirmSales
                             .Parameters.Add("@JobNo", SqlDbType.NVarChar).Value = y_Row.Item("JobNo")
                             .Parameters.Add("@Amount", SqlDbType.Decimal).Value = y_Row.Item("Amount")
 
-                            ' eRscMaster is replaced by the result of each call, so entries the
-                            ' list held before are not kept.
-                            eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(ySQLCmd)
+                            ' The errors of each call are added to eRscMaster, after the entries
+                            ' it already holds.
+                            Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(ySQLCmd)
+                            If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
                         End With
                     End Using
                 Next
@@ -109,7 +111,8 @@ Public Class SyncConfirmSales
                             .Parameters.Add("@EditBy", SqlDbType.NVarChar).Value = y_Row2.Item("EditBy")
                             .Parameters.Add("@EditDate", SqlDbType.DateTime).Value = y_Row2.Item("EditDate")
                             .Parameters.Add("@UOM", SqlDbType.NVarChar).Value = y_Row2.Item("UOM")
-                            eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(ySQLCmd)
+                            Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(ySQLCmd)
+                            If eRscSQL.Count > 0 Then eRscMaster.Add(eRscSQL.Text)
                         End With
                     End Using
                 Next
@@ -121,13 +124,16 @@ Public Class SyncConfirmSales
                 v_CmdSQLCenterLocal.SetParameter("vcDocumentCounter", v_Row.Item("AcLocationID").ToString)
                 v_CmdSQLCenterLocal.ExecuteNonQueryCommand(eRscMaster)
 
-                ' IsSync is set last, so an exception at any earlier step leaves the document
-                ' unmarked.
-                v_CmdLocal.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
-                v_CmdLocal.SetParameter("AcConfirmSalesMID", v_Row.Item("AcConfirmSalesMID").ToString)
-                v_CmdLocal.ExecuteNonQueryCommand(eRscMaster)
+                ' IsSync is set last, and only when no earlier step of this document threw or
+                ' reported an error; otherwise the document stays unmarked.
+                If eRscMaster.Count = intErrStart Then
+                    v_CmdLocal.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
+                    v_CmdLocal.SetParameter("AcConfirmSalesMID", v_Row.Item("AcConfirmSalesMID").ToString)
+                    v_CmdLocal.ExecuteNonQueryCommand(eRscMaster)
+                End If
 
             Catch ex As Exception
+                eRscMaster.Add(ex.ToString)
                 vCmd = New SmartCommand("Exec pfSyncSQLAcConfirmSalesMPostTrxDeleteByDocumentNo @DocumentNo#s")
                 vCmd.SetParameter("DocumentNo", v_Row.Item("AcConfirmSalesMDocNo").ToString)
                 vCmd.ExecuteNonQueryCommand(eRscMaster)

@@ -35,6 +35,7 @@ Public Class SyncConfirmSales
             pbarMaster.Position += 1
             ' Lets the form repaint during the loop, so other UI events can also run mid-sync.
             System.Windows.Forms.Application.DoEvents()
+            Dim intErrStart As Integer = eRscMaster.Count
 
             ' New commands per document so parameters set for the previous document are not
             ' carried over.
@@ -127,11 +128,16 @@ Public Class SyncConfirmSales
                 scmdICenterTemp.ExecuteNonQueryCommand(eRscMaster)
 
                 'UPDATE SOURCE TABALE FOR SYNC STATUS
-                scmd.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
-                scmd.SetParameter("AcConfirmSalesMID", _drMaster("AcConfirmSalesMID").ToString)
-                scmd.ExecuteNonQueryCommand(eRscMaster)
+                ' Only a document whose steps reported no error is flagged; any other is sent again
+                ' by a later run.
+                If eRscMaster.Count = intErrStart Then
+                    scmd.SQL = "Update AcConfirmSalesM Set IsSync='Y' WHERE AcConfirmSalesMID = @AcConfirmSalesMID#s"
+                    scmd.SetParameter("AcConfirmSalesMID", _drMaster("AcConfirmSalesMID").ToString)
+                    scmd.ExecuteNonQueryCommand(eRscMaster)
+                End If
 
             Catch ex As Exception
+                eRscMaster.Add(ex.ToString)
                 'Delete data di Temp Table di Server
                 Dim scmdErr As New SmartCommand("Exec pfSyncSQLAcConfirmSalesMPostTrxDeleteByDocumentNo @DocumentNo#s")
                 scmdErr.SetParameter("DocumentNo", _drMaster("AcConfirmSalesMDocNo").ToString)
