@@ -51,18 +51,19 @@ Public Class SyncAcTax
                 eRscMaster.Add(eRcSub.Text)
             End Try
         Next
-        ' This UPDATE has no WHERE clause, so each row overwrites every AcCompanySystemSetting row
-        ' and the last row read wins.
+        ' Each row updates the current company's AcCompanySystemSetting row, so the last row read
+        ' wins.
         Dim cmdSyncGST As New SmartSQLClientCommand("SELECT sIsGst, GSTEffectiveDate FROM AcDefAcc")
         Dim dtSyncGST As DataTable = cmdSyncGST.ExecuteDataTable(eRscMaster)
         For Each rowMaster As DataRow In dtSyncGST.Rows
             pbarMaster.Position += 1
             Application.DoEvents()
             Dim sbSQL As New StringBuilder
-            Dim cmdEditGST As New SmartCommand("UPDATE AcCompanySystemSetting SET IsEnableGST = @IsEnableGST#s, GSTEffectiveDate = @GSTEffectiveDate#d ")
+            Dim cmdEditGST As New SmartCommand("UPDATE AcCompanySystemSetting SET IsEnableGST = @IsEnableGST#s, GSTEffectiveDate = @GSTEffectiveDate#d Where AcCompanyID = @AcCompanyID#s")
             With cmdEditGST
                 .SetParameter("IsEnableGST", rowMaster.Item("sIsGst").ToString)
                 .SetParameter("GSTEffectiveDate", Convert.ToDateTime(rowMaster.Item("GSTEffectiveDate")))
+                .SetParameter("AcCompanyID", GetCompanyID)
                 sbSQL.AppendLine(cmdEditGST.GenerateScript(cmdEditGST.SQL))
             End With
             Dim eRcSub As New SmartAccErrMsgList
