@@ -274,32 +274,31 @@ Partial Public Class SyncCashSales : Inherits SmartSync
                     ' below.
                     strCommand.AppendLine(.GenerateScript(.SQL))
                 End With
+            Next
 
-                ' The confirm list is selected again for every header row. Each header row
-                ' therefore adds its own set of confirm statements, each with RefNo set to that
-                ' header's DocumentNo.
-                Dim dt As DataTable = cmdCSMConfirm.ExecuteDataTable(eRscMaster)
-                For Each drCFM As DataRow In dt.Rows
-                    Dim cmdCSMConfirmUpdate As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
-                    With cmdCSMConfirmUpdate
-                        .SetParameter("DocumentNo", drCFM.Item("DocumentNo").ToString)
-                        ' RefNo links each source receipt to the summary DocumentNo it was posted
-                        ' under.
-                        .SetParameter("RefNo", drCSMSum.Item("DocumentNo").ToString)
-                        .SetParameter("CreateBy", "i-Center")
-                        ' Now is read from the local clock when the script is generated, not when
-                        ' it runs. CreateDate and EditDate are read separately and can differ
-                        ' slightly.
-                        .SetParameter("CreateDate", Now)
-                        .SetParameter("EditBy", "i-Center")
-                        .SetParameter("EditDate", Now)
-                        ' Stamp is always 0 in these confirm statements.
-                        .SetParameter("Stamp", 0)
+            ' The confirm list is selected once, after the header rows, so each receipt gets one
+            ' confirm statement, with RefNo set to the last header's DocumentNo, the one the
+            ' upload check below looks up.
+            Dim dt As DataTable = cmdCSMConfirm.ExecuteDataTable(eRscMaster)
+            For Each drCFM As DataRow In dt.Rows
+                Dim cmdCSMConfirmUpdate As New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
+                With cmdCSMConfirmUpdate
+                    .SetParameter("DocumentNo", drCFM.Item("DocumentNo").ToString)
+                    ' RefNo links each source receipt to the summary DocumentNo it was posted
+                    ' under.
+                    .SetParameter("RefNo", strDocNo)
+                    .SetParameter("CreateBy", "i-Center")
+                    ' Now is read from the local clock when the script is generated, not when
+                    ' it runs. CreateDate and EditDate are read separately and can differ
+                    ' slightly.
+                    .SetParameter("CreateDate", Now)
+                    .SetParameter("EditBy", "i-Center")
+                    .SetParameter("EditDate", Now)
+                    ' Stamp is always 0 in these confirm statements.
+                    .SetParameter("Stamp", 0)
 
-                        strConfirm.AppendLine(.GenerateScript(.SQL))
-                    End With
-                Next
-
+                    strConfirm.AppendLine(.GenerateScript(.SQL))
+                End With
             Next
 
             ' Lines and payments are selected per group, not per header. They are appended after

@@ -283,33 +283,33 @@ Partial Public Class SyncCashSales
                 StrBdr.AppendLine(oCmdCSM.GenerateScript(oCmdCSM.SQL))
 
                 oCmdCSM = Nothing
+            Next
 
-                ' The confirm query takes only the day and location, so each header reruns it with
-                ' the same arguments. Each row it returns is tied through RefNo to the header
-                ' currently being scripted.
-                Dim dtCSMConfirm As DataTable = cmdConfirm.ExecuteDataTable(eRscMaster)
-                For Each oRowCSMConfirm As DataRow In dtCSMConfirm.Rows
-                    ' Now is read while the script is built, not when it runs, so CreateDate and
-                    ' EditDate record build time. The author is always the literal "i-Center" and
-                    ' Stamp is always 0.
-                    Dim oCmdCSMConfirm As SmartCommand = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
-                    With oCmdCSMConfirm
-                        .SetParameter("DocumentNo", oRowCSMConfirm("DocumentNo").ToString)
-                        ' RefNo is the header's DocumentNo, while DocumentNo comes from the
-                        ' confirm row.
-                        .SetParameter("RefNo", oRow.Item("DocumentNo").ToString)
-                        .SetParameter("CreateBy", "i-Center")
-                        .SetParameter("CreateDate", Now)
-                        .SetParameter("EditBy", "i-Center")
-                        .SetParameter("EditDate", Now)
-                        .SetParameter("Stamp", 0)
-                    End With
-                    ' Confirmations go to StrBdr2, not StrBdr, so they are not part of the
-                    ' transaction sent to SmartSQL. They run on their own connection, and only
-                    ' after the upload check below finds the posted header.
-                    StrBdr2.AppendLine(oCmdCSMConfirm.GenerateScript(oCmdCSMConfirm.SQL))
-                    oCmdCSMConfirm = Nothing
-                Next
+            ' The confirm query takes only the day and location, so it runs once, after the
+            ' headers. Each row it returns is tied through RefNo to the last header, the one the
+            ' upload check below looks up.
+            Dim dtCSMConfirm As DataTable = cmdConfirm.ExecuteDataTable(eRscMaster)
+            For Each oRowCSMConfirm As DataRow In dtCSMConfirm.Rows
+                ' Now is read while the script is built, not when it runs, so CreateDate and
+                ' EditDate record build time. The author is always the literal "i-Center" and
+                ' Stamp is always 0.
+                Dim oCmdCSMConfirm As SmartCommand = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
+                With oCmdCSMConfirm
+                    .SetParameter("DocumentNo", oRowCSMConfirm("DocumentNo").ToString)
+                    ' RefNo is the header's DocumentNo, while DocumentNo comes from the
+                    ' confirm row.
+                    .SetParameter("RefNo", strDocNo)
+                    .SetParameter("CreateBy", "i-Center")
+                    .SetParameter("CreateDate", Now)
+                    .SetParameter("EditBy", "i-Center")
+                    .SetParameter("EditDate", Now)
+                    .SetParameter("Stamp", 0)
+                End With
+                ' Confirmations go to StrBdr2, not StrBdr, so they are not part of the
+                ' transaction sent to SmartSQL. They run on their own connection, and only
+                ' after the upload check below finds the posted header.
+                StrBdr2.AppendLine(oCmdCSMConfirm.GenerateScript(oCmdCSMConfirm.SQL))
+                oCmdCSMConfirm = Nothing
             Next
 
             ' Lines are fetched once for the whole day and location, not per header. They are
