@@ -84,10 +84,10 @@ Public Class SyncCashSales
                     ' SqlCommand.CommandTimeout is in seconds, so 60000 means 1000 minutes, about
                     ' 16.7 hours, before the client gives up on the upload procedure.
                     .CommandTimeout = 60000
-                    ' eRscMaster is reassigned to the list this call returns rather than added to.
-                    ' Afterwards the caller holds that returned list, not the one the posting
-                    ' routine filled.
-                    eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                    ' The errors this call returns are added to eRscMaster, after those the
+                    ' posting routine added.
+                    Dim eRscUpload As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                    If eRscUpload.Count > 0 Then eRscMaster.Add(eRscUpload.Text)
                 End With
             End Using
         Catch ex As Exception
@@ -379,37 +379,35 @@ Public Class SyncCashSales
                     ' executed later with the rest of the batch.
                     strSQL.AppendLine(.GenerateScript(.SQL))
                 End With
+            Next
 
-                'CallPost - AcCsmConfirm
-                dtConfirmSales = objCmdAcCsmToConfirmSelectAsSummary.ExecuteDataTable(eRscMaster)
+            'CallPost - AcCsmConfirm
+            dtConfirmSales = objCmdAcCsmToConfirmSelectAsSummary.ExecuteDataTable(eRscMaster)
 
-                ' The confirm query runs again for every summary header, always with the same date
-                ' and location. Each document it returns is therefore scripted once per header,
-                ' each time under that header's RefNo. For example, if it returns 5 documents and
-                ' the day has 2 summary headers, 10 confirm calls are appended.
-                For Each drConfirmData In dtConfirmSales.Rows
-                    objSmartCmd = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
+            ' The confirm query takes only the date and location, so it runs once, after the
+            ' summary headers, and each document it returns is scripted once.
+            For Each drConfirmData In dtConfirmSales.Rows
+                objSmartCmd = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
 
-                    With objSmartCmd
-                        .SetParameter("DocumentNo", drConfirmData.Item("DocumentNo").ToString)
-                        ' RefNo is taken from the outer header row, not from drConfirmData. This
-                        ' links each confirmed document to the summary header it was posted under,
-                        ' while DocumentNo names the document itself.
-                        .SetParameter("RefNo", drDetail.Item("DocumentNo").ToString)
-                        ' Every confirmation is written with the fixed name i-Center as both
-                        ' creator and editor.
-                        .SetParameter("CreateBy", "i-Center")
-                        ' Now is read separately for CreateDate and EditDate, so the two stamps
-                        ' can differ slightly. Both are local time.
-                        .SetParameter("CreateDate", Now)
-                        .SetParameter("EditBy", "i-Center")
-                        .SetParameter("EditDate", Now)
-                        .SetParameter("Stamp", 0)
-                        ' Confirmations go into a script of their own. This keeps them out of the
-                        ' SQL transaction, which runs on a different connection.
-                        strSQLAcCsmConfirm.AppendLine(.GenerateScript(.SQL))
-                    End With
-                Next
+                With objSmartCmd
+                    .SetParameter("DocumentNo", drConfirmData.Item("DocumentNo").ToString)
+                    ' RefNo is taken from the last summary header row (drDetail keeps it after
+                    ' the loop), not from drConfirmData, while DocumentNo names the document
+                    ' itself.
+                    .SetParameter("RefNo", drDetail.Item("DocumentNo").ToString)
+                    ' Every confirmation is written with the fixed name i-Center as both
+                    ' creator and editor.
+                    .SetParameter("CreateBy", "i-Center")
+                    ' Now is read separately for CreateDate and EditDate, so the two stamps
+                    ' can differ slightly. Both are local time.
+                    .SetParameter("CreateDate", Now)
+                    .SetParameter("EditBy", "i-Center")
+                    .SetParameter("EditDate", Now)
+                    .SetParameter("Stamp", 0)
+                    ' Confirmations go into a script of their own. This keeps them out of the
+                    ' SQL transaction, which runs on a different connection.
+                    strSQLAcCsmConfirm.AppendLine(.GenerateScript(.SQL))
+                End With
             Next
 
             'CallPost - AcCsd
@@ -573,10 +571,13 @@ Public Class SyncCashSales
                         ' carries every header, line and payment for the batch, however many there
                         ' are.
                         .CommandTimeout = 60000
-                        ' eRscMaster is replaced by the list this call returns. The
-                        ' ExecuteDataTable calls and catches that follow, including those for
-                        ' later batches, add to that returned list.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        ' The errors this call returns are added to eRscMaster, and a failed batch
+                        ' skips the steps below for it, as an exception does.
+                        Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        If eRscSQL.Count > 0 Then
+                            eRscMaster.Add(eRscSQL.Text)
+                            Continue For
+                        End If
                     End With
                 End Using
             Catch ex As Exception
@@ -1007,9 +1008,13 @@ Public Class SyncCashSales
                         ' CommandTimeout is in seconds, so the batch may run for up to 60000 s,
                         ' about 16.7 hours.
                         .CommandTimeout = 60000
-                        ' The list this call returns replaces eRscMaster, so later messages are
-                        ' added to it.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        ' The errors this call returns are added to eRscMaster, and a failed batch
+                        ' skips the steps below for it, as an exception does.
+                        Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        If eRscSQL.Count > 0 Then
+                            eRscMaster.Add(eRscSQL.Text)
+                            Continue For
+                        End If
                     End With
                 End Using
             Catch ex As Exception
@@ -1271,31 +1276,29 @@ Public Class SyncCashSales
                     ' The header is appended as text and runs later with the whole batch.
                     strSQL.AppendLine(.GenerateScript(.SQL))
                 End With
+            Next
 
-                'CallPost - AcCsmConfirm
-                dtConfirmSales = objCmdAcCsmToConfirmSelectAsSummary.ExecuteDataTable(eRscMaster)
+            'CallPost - AcCsmConfirm
+            dtConfirmSales = objCmdAcCsmToConfirmSelectAsSummary.ExecuteDataTable(eRscMaster)
 
-                ' The confirm query runs once per summary header with the same date and location
-                ' each time. Every document it returns is confirmed again under each header's
-                ' RefNo. With 3 headers and 4 returned documents, 12 confirm calls end up in the
-                ' script.
-                For Each drConfirmData In dtConfirmSales.Rows
-                    objSmartCmd = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
+            ' The confirm query takes only the date and location, so it runs once, after the
+            ' summary headers, and every document it returns is confirmed once.
+            For Each drConfirmData In dtConfirmSales.Rows
+                objSmartCmd = New SmartCommand("Exec pfSyncSQLPostSalesAcCsmConfirm @DocumentNo#s, @RefNo#s, @CreateBy#s, @CreateDate#t, @EditBy#s, @EditDate#t, @Stamp#n")
 
-                    With objSmartCmd
-                        .SetParameter("DocumentNo", drConfirmData.Item("DocumentNo").ToString)
-                        ' RefNo comes from the summary header currently being scripted, not from
-                        ' the confirm row. The confirm call pairs the header number with each
-                        ' listed document number.
-                        .SetParameter("RefNo", drDetail.Item("DocumentNo").ToString)
-                        .SetParameter("CreateBy", "i-Center")
-                        .SetParameter("CreateDate", Now)
-                        .SetParameter("EditBy", "i-Center")
-                        .SetParameter("EditDate", Now)
-                        .SetParameter("Stamp", 0)
-                        strSQLAcCsmConfirm.AppendLine(.GenerateScript(.SQL))
-                    End With
-                Next
+                With objSmartCmd
+                    .SetParameter("DocumentNo", drConfirmData.Item("DocumentNo").ToString)
+                    ' RefNo comes from the last summary header (drDetail keeps it after the
+                    ' loop), not from the confirm row. The confirm call pairs the header number
+                    ' with each listed document number.
+                    .SetParameter("RefNo", drDetail.Item("DocumentNo").ToString)
+                    .SetParameter("CreateBy", "i-Center")
+                    .SetParameter("CreateDate", Now)
+                    .SetParameter("EditBy", "i-Center")
+                    .SetParameter("EditDate", Now)
+                    .SetParameter("Stamp", 0)
+                    strSQLAcCsmConfirm.AppendLine(.GenerateScript(.SQL))
+                End With
             Next
 
             'CallPost - AcCsd
@@ -1450,9 +1453,13 @@ Public Class SyncCashSales
                         .CommandText = strSQL.ToString
                         ' The 60000 s timeout is roughly 16.7 hours.
                         .CommandTimeout = 60000
-                        ' eRscMaster is replaced by the list this call returns, and later messages
-                        ' for the next rows are added to that list.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        ' The errors this call returns are added to eRscMaster, and a failed batch
+                        ' skips the steps below for it, as an exception does.
+                        Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        If eRscSQL.Count > 0 Then
+                            eRscMaster.Add(eRscSQL.Text)
+                            Continue For
+                        End If
                     End With
                 End Using
             Catch ex As Exception
@@ -1860,8 +1867,13 @@ Public Class SyncCashSales
                         .CommandText = strSQL.ToString
                         ' The timeout is in seconds, so 60000 gives the batch about 16.7 hours.
                         .CommandTimeout = 60000
-                        ' The returned list replaces eRscMaster for the rest of the run.
-                        eRscMaster = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        ' The errors this call returns are added to eRscMaster, and a failed batch
+                        ' skips the steps below for it, as an exception does.
+                        Dim eRscSQL As SmartAccErrMsgList = SmartSQLClient.Instance.ExecuteNonQuery(objSQLCmd)
+                        If eRscSQL.Count > 0 Then
+                            eRscMaster.Add(eRscSQL.Text)
+                            Continue For
+                        End If
                     End With
                 End Using
             Catch ex As Exception
